@@ -1,0 +1,152 @@
+Imports DevComponents.AdvTree
+Imports SF4Library.SF4Helper
+Imports DevComponents.DotNetBar.Controls
+
+Namespace Controls
+''' <summary>
+''' A DotNetBar combo box that tracks edits and the last committed selection. Changes can be vetoed
+''' through PreIndexChange.
+''' </summary>
+Public Class SF4_ComboBox
+    Inherits ComboBoxEx
+    Private _BackColor As Color
+    Public isDirty As Boolean = False
+    Public IAmValidated As Boolean = False
+    Public LaunguageNode As String = ""
+    Public Event ISValid(ByRef sender As SF4_ComboBox, ByRef IsValid As Boolean, ByVal FromForm As Boolean) 'kalaný kaheýnda sender yolluýordum dili deđiţsin..
+    Private _useframework As Boolean
+    <System.ComponentModel.DefaultValue(True)> _
+    Public Property UseFrameWork() As Boolean
+        Get
+            Return _useframework
+        End Get
+        Set(ByVal value As Boolean)
+            _useframework = value
+        End Set
+    End Property
+    Private _onPanel As Boolean = False
+    Private _oldtext As String = ""
+    Public ReadOnly Property OldText() As String
+        Get
+            Return _oldtext
+        End Get
+    End Property
+    Private _oldindex As Integer = 0
+    Public ReadOnly Property OldIndex() As Integer
+        Get
+            Return _oldindex
+        End Get
+    End Property
+    Public Property OnPanel() As Boolean
+        Get
+            Return _onPanel
+        End Get
+        Set(ByVal value As Boolean)
+            _onPanel = value
+        End Set
+    End Property
+    ''' <summary>
+    ''' Always notifies the base form. OnPanel is not consulted.
+    ''' </summary>
+    Private Sub Edit()
+        Try
+            GoApplication.Baseform.edit()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Uses only the base form's current control, whatever OnPanel holds.
+    ''' </summary>
+    Friend Sub _GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles Me.GotFocus
+        Try
+            If GoApplication.Baseform.CurrentControl IsNot Nothing Then
+                If GoApplication.Baseform.CurrentControl.isdirty Then
+                    If Not GoApplication.Baseform.CurrentControl.DoValidate(False) Then
+                        GoApplication.Baseform.CurrentControl.focus()
+                    Else
+                        GoApplication.Baseform.CurrentControl = Me
+                    End If
+                Else
+                    GoApplication.Baseform.CurrentControl = Me
+                End If
+            Else
+                GoApplication.Baseform.CurrentControl = Me
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+    Public Function DoValidate(ByVal bySave As Boolean) As Boolean
+        If isDirty = True Or bySave = True Then
+            IAmValidated = True
+            RaiseEvent ISValid(Me, IAmValidated, False)
+        End If
+        SetDirty(Not IAmValidated)
+        If IAmValidated = False Then
+            GoApplication.Baseform.SF4ErrorMessage.Enabled = True
+            GoApplication.Baseform.SF4Tooltip.HideTooltip()
+            GoApplication.Baseform.SF4Tooltip.Enabled = False
+            GoApplication.Baseform.SF4ErrorMessage.ShowTooltip(Me)
+        Else
+            GoApplication.Baseform.SF4ErrorMessage.HideTooltip()
+            GoApplication.Baseform.SF4ErrorMessage.Enabled = False
+            GoApplication.Baseform.SF4Tooltip.Enabled = True
+        End If
+        Return IAmValidated
+    End Function
+    ''' <summary>
+    ''' Restores the selection saved at the last SelectionChangeCommitted. The index is set before
+    ''' the text.
+    ''' </summary>
+    Public Sub Reset()
+        SelectedIndex = OldIndex
+        Text = OldText
+    End Sub
+    Public Event PreIndexChange(ByVal sender As Object, ByVal e As EventArgs, ByRef llok As Boolean)
+    Public Event PostIndexChange(ByVal sender As Object, ByVal e As EventArgs)
+    Private _changing As Boolean = False
+    ''' <summary>
+    ''' Reset changes SelectedIndex, which raises this event again. The _changing flag stops that
+    ''' nested call from firing PreIndexChange a second time. A handler vetoes the change by setting
+    ''' llok to False.
+    ''' </summary>
+    Private Sub New_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.SelectedIndexChanged
+        If Not _changing Then
+            _changing = True
+            Dim llOK As Boolean = True
+            If llOK Then RaiseEvent PreIndexChange(sender, e, llOK)
+            If llOK Then
+                RaiseEvent PostIndexChange(sender, e)
+            Else
+                Reset()
+            End If
+            _changing = False
+        End If
+    End Sub
+    ''' <summary>
+    ''' The only place OldText and OldIndex are updated. SelectionChangeCommitted is raised for user
+    ''' picks, not for assignments made in code.
+    ''' </summary>
+    Private Sub SF4_ComboBox_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles Me.SelectionChangeCommitted
+        _oldtext = Text
+        _oldindex = SelectedIndex
+    End Sub
+    ''' <summary>
+    ''' Also runs when Reset changes the text, so a rollback can leave the box dirty.
+    ''' </summary>
+    Private Sub _TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.TextChanged
+        SetDirty(True)
+        Edit()
+    End Sub
+    Private Sub SetDirty(ByRef _dirty As Boolean)
+        isDirty = _dirty
+        IAmValidated = Not _dirty
+    End Sub
+
+    Public Sub New()
+        MyBase.New()
+        Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2007
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,5 @@
+''' <summary>
+''' Declares no members; it adds nothing beyond what Object provides.
+''' </summary>
+Public Class MainIconList
+End Class   'MainIconList

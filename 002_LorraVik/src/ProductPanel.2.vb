@@ -1,0 +1,371 @@
+Imports DevComponents.DotNetBar
+Imports DevComponents.DotNetBar.Rendering
+Imports LorraVik.Classes
+Imports System.Drawing.Imaging
+Imports System.Data
+
+Partial Public Class ProductPanel
+    Inherits System.Windows.Forms.UserControl
+
+    Public ReadOnly Property DockContainer() As DockContainerItem
+        Get
+            Return _DockContainer
+        End Get
+    End Property
+
+    Public Sub SetContainer(ByRef _Container As DockContainerItem)
+        _DockContainer = _Container
+    End Sub
+
+
+    ''' <summary>
+    ''' 0 is view, 1 is add and 2 is edit. Any other value is stored but leaves the label and
+    ''' buttons as they were.
+    ''' </summary>
+    Public Sub SetStatus(ByVal _status As Integer)
+
+        Status = _status
+
+        Select Case _status
+
+            Case 0
+                'View...
+
+                LabelStatus.Text = "View..."
+                ButtonSave.Enabled = False
+                ButtonItem2.Text = "&Close"
+                ButtonItem2.Refresh()
+
+
+            Case 1
+                'New...
+
+                LabelStatus.Text = "Adding..."
+                ButtonSave.Enabled = True
+                ButtonItem2.Text = "&Cancel"
+                ButtonItem2.Refresh()
+
+
+            Case 2
+                'Edit...
+
+                LabelStatus.Text = "Editing..."
+                ButtonSave.Enabled = True
+                ButtonItem2.Text = "&Cancel"
+                ButtonItem2.Refresh()
+
+        End Select
+
+
+    End Sub
+
+    Public Function GetStatus() As Integer
+        Return Status
+    End Function
+
+    ''' <summary>
+    ''' Edit mode is entered only from view mode, and only after both the application and this
+    ''' product have finished loading. Otherwise the call does nothing.
+    ''' </summary>
+    Public Sub Edit()
+
+        If GoApplication.LoadingComplete = True Then
+
+            If ProductLoadComplete = True Then
+
+                Dim _status As Boolean = True
+
+                If GetStatus() = 0 Then
+
+                    ' The flag is passed to PreEdit. This second check sees a handler's change
+                    ' only if PreEditEventHandler takes it ByRef.
+                    If _status Then
+                        RaiseEvent PreEdit(_status)
+                    End If
+
+                    If _status Then
+                        SetStatus(2)
+                        RaiseEvent PostEdit()
+                    End If
+
+                End If
+
+            End If
+
+        End If
+
+    End Sub
+
+    Friend Sub LoadProduct()
+
+        ' This stays False for the whole load, so Edit is ignored until every control is filled.
+        ' It is set back to True before the option refresh at the end.
+        ProductLoadComplete = False
+
+        'Load details
+
+        checkExclude.Checked = Product.GetExclude()
+        textboxAltinc.Text = Product.AltIncFile
+        textboxCATAltinc.Text = Product.AltIncCATFile
+        textboxCATAltClass.Text = Product.AltIncCATClass
+        textName.Text = Product.GetName()
+        up_down_price.Value = Product.GetPrice()
+        ' Keeps the loaded price as text on the control.
+        up_down_price.Tag = up_down_price.GetValue().ToString()
+        up_down_default_qauntity.Value = Product.GetDefaultQauntity()
+        textShopkeeperID.Text = Product.GetShopkeeperID
+        text_metatitle.Text = Product.GetMetatitle()
+        text_metadescription.Text = Product.GetMetadescription()
+        textKeywords.Text = Product.GetKeywords()
+        textShortDesc.Text = Product.GetShortDescription()
+        textDetailedDesc.Text = Product.GetDescription()
+
+        'comboTaxItems
+        check_tax_exclude.Checked = Product.GetTaxExempt()
+        comboTaxItems.Enabled = Not check_tax_exclude.Checked
+
+        Dim _choose As String = ""
+        comboTaxItems.Items.Clear()
+        ' The empty first item is the "no tax rate" choice that the Else branch selects.
+        comboTaxItems.Items.Add(_choose)
+
+        Dim tax As DictionaryEntry
+
+        For Each tax In GoApplication.ShopData.GetTaxList
+
+            comboTaxItems.Items.Add(tax.Key.ToString & " @ " & _
+                                    ShopHelper.Decimalise2Places(tax.Value.ToString) & "%")
+
+        Next
+
+        If Not Product.GetTaxRateName.Equals("") Then
+
+            ' This text is built the same way as the list items, name then " @ " then the rate and
+            ' "%", so it can match one of them.
+            comboTaxItems.Text = Product.GetTaxRateName & " @ " & _
+                                    ShopHelper.Decimalise2Places(Product.GetTaxRate.ToString) & "%"
+
+        Else
+
+            Dim boo As String = comboTaxItems.Items(0).ToString
+            comboTaxItems.Text = comboTaxItems.Items(0).ToString
+
+        End If
+
+        'Shipping 
+        check_shipping_apply.Checked = Product.GetShippingApply
+        up_down_shipping_fixedPrice.Value = Product.GetShippingPriceAdjustment
+        ' Any exception from setting the weight text is swallowed, and the combo keeps its
+        ' previous text.
+        Try
+            combo_shipping_weights.Text = Product.GetShippingPerWeight
+        Catch ex As Exception
+        End Try
+
+        'Image
+        text_image_alt.Text = Product.GetImageAltText
+
+        If Product.GetImage <> "" Then
+            LoadImage(Product.GetImage)
+        Else
+            LoadImage("")
+
+        End If
+
+        'Options
+        list_option_items.Items.Clear()
+        text_option_name.Text = ""
+
+        combo_option_selection.Items.Clear()
+        ' "<None>" must stay at index 0, because the option label below falls back to Items(0).
+        combo_option_selection.Items.Add("<None>")
+        combo_option_selection.Text = "<None>"
+
+        Dim OptionName As String
+
+        For Each OptionName In GoApplication.ShopData.GetOptions
+
+            combo_option_selection.Items.Add(OptionName)
+
+        Next
+
+        'The custom option goes at the end
+        combo_option_selection.Items.Add("<Custom>")
+
+        If label_option1_value.Text.Equals("") Then label_option1_value.Text = combo_option_selection.Items(0).ToString
+
+        ' Categories
+
+        list_categories_source.Items.Clear()
+
+        list_categories_destination.Items.Clear()
+
+
+        PopulateSourceCategoryList(ShopHelper.getRefToItemsNode)
+
+        ' Run through destination and remove items from source
+        PopulateDestinationCategoryList()
+
+        Dim dstItem As ListViewItem
+        Dim srcItem As ListViewItem
+
+        ' Categories are matched by their Tag strings, so the destination list must be filled
+        ' before this pass. Whatever is left in the source is what the product is not in.
+        For Each dstItem In list_categories_destination.Items
+            For Each srcItem In list_categories_source.Items
+
+                If srcItem.Tag.ToString.Equals(dstItem.Tag.ToString) Then
+                    list_categories_source.Items.Remove(srcItem)
+                End If
+            Next
+        Next
+
+
+        ' With more than 8 items the column is drawn 17 pixels narrower, 219 instead of 236.
+        If list_categories_source.Items.Count > 8 Then
+            columnCategorySource.Width = 219
+        Else
+            columnCategorySource.Width = 236
+        End If
+
+        If list_categories_destination.Items.Count > 8 Then
+            columnCategoryDestination.Width = 219
+        Else
+            columnCategoryDestination.Width = 236
+        End If
+
+
+        'Hotspots
+        WebControl1.Loadsf4(Product.GetHotspot1(), GoApplication.WrapProduct1, GoApplication.ThemeCSS)
+        WebControl2.Loadsf4(Product.GetHotspot2(), GoApplication.WrapProduct2, GoApplication.ThemeCSS)
+        WebControl3.Loadsf4(Product.GetHotspot3(), GoApplication.WrapProduct3, GoApplication.ThemeCSS)
+
+        'Thumb
+
+        If Product.GetThumbAspect() = "X" Then
+            radioThumbWidth.Checked = True
+            radioThumbHeight.Checked = False
+        Else
+            radioThumbWidth.Checked = False
+            radioThumbHeight.Checked = True
+        End If
+
+        up_down_ThumbHeight.Value = Product.GetThumbY
+        up_down_ThumbWidth.Value = Product.GetThumbX
+
+        ' Stock
+        Chk_out_of_stock.Checked = Product.GetOutOfStock
+        txt_out_of_stock.Text = Product.GetOutOfStockCaption
+
+        'User Fields
+
+        TextBoxUserString1.Text = Product.UserString1
+        TextBoxUserString2.Text = Product.UserString2
+        TextBoxUserString3.Text = Product.UserString3
+        TextBoxUserString4.Text = Product.UserString4
+        TextBoxUserString5.Text = Product.UserString5
+        TextBoxUserString6.Text = Product.UserString6
+        TextBoxUserString7.Text = Product.UserString7
+        TextBoxUserString8.Text = Product.UserString8
+        TextBoxUserString9.Text = Product.UserString9
+        TextBoxUserString10.Text = Product.UserString10
+
+
+        UserNumer1.Value = Product.UserNumber1
+        UserNumer2.Value = Product.UserNumber2
+        UserNumer3.Value = Product.UserNumber3
+        UserNumer4.Value = Product.UserNumber4
+        UserNumer5.Value = Product.UserNumber5
+        UserNumer6.Value = Product.UserNumber6
+        UserNumer7.Value = Product.UserNumber7
+        UserNumer8.Value = Product.UserNumber8
+        UserNumer9.Value = Product.UserNumber9
+        UserNumer10.Value = Product.UserNumber10
+
+        chkUserFlag1.Checked = Product.UserFlag1
+        chkUserFlag2.Checked = Product.UserFlag2
+        chkUserFlag3.Checked = Product.UserFlag3
+        chkUserFlag4.Checked = Product.UserFlag4
+        chkUserFlag5.Checked = Product.UserFlag5
+        chkUserFlag6.Checked = Product.UserFlag6
+        chkUserFlag7.Checked = Product.UserFlag7
+        chkUserFlag8.Checked = Product.UserFlag8
+        chkUserFlag9.Checked = Product.UserFlag9
+        chkUserFlag10.Checked = Product.UserFlag10
+
+        '2,3,4 Images
+        TextImage2.Text = Product.Picture2
+        TextAltImage2.Text = Product.AltPicture2
+
+        TextImage3.Text = Product.Picture3
+        TextAltImage3.Text = Product.AltPicture3
+
+
+        'Related products
+
+        Dim pid As String
+
+        ' Each of the six combos gets the same list in the same order, so one lookup value finds
+        ' its match in each of them.
+        For Each pid In GoApplication.AllProducts.Values
+
+            combo_related_1.Items.Add(pid)
+            combo_related_2.Items.Add(pid)
+            combo_related_3.Items.Add(pid)
+            combo_related_4.Items.Add(pid)
+            combo_related_5.Items.Add(pid)
+            combo_related_6.Items.Add(pid)
+
+        Next
+
+        'Tidy up for labels
+
+        FindInCombo(combo_related_1, Product.RelatedProduct1)
+        FindInCombo(combo_related_2, Product.RelatedProduct2)
+        FindInCombo(combo_related_3, Product.RelatedProduct3)
+        FindInCombo(combo_related_4, Product.RelatedProduct4)
+        FindInCombo(combo_related_5, Product.RelatedProduct5)
+        FindInCombo(combo_related_6, Product.RelatedProduct6)
+
+        ProductLoadComplete = True
+
+        ' The first option is selected before the refresh, and SwappingProducts is True for the
+        ' duration, so code run by the refresh can tell a product swap from a user edit.
+        CurrentSelectedOption = Product.getOptionByIndex(0)
+        SwappingProducts = True
+        UpdateOptions()
+        UpdateOptionsLabels()
+        SwappingProducts = False
+
+    End Sub
+    ''' <summary>
+    ''' Selects the entry equal to the value that AllProducts.ReturnValue gives for _item. If that
+    ''' value is Nothing, the selection is left unchanged.
+    ''' </summary>
+    Private Sub FindInCombo(ByVal _combo As Windows.Forms.ComboBox, ByVal _item As String)
+
+        Dim index As String = GoApplication.AllProducts.ReturnValue(_item)
+
+        If index IsNot Nothing Then
+
+            Dim _key As Integer = 0
+
+            ' Every item must be a String, or the loop's cast fails. The loop does not stop at a
+            ' match, so if the value appears more than once, the last match is selected.
+            For Each it As String In _combo.Items
+
+                If it = index Then
+                    _combo.SelectedIndex = _key
+                End If
+
+                _key += 1
+
+            Next
+
+        End If
+
+
+    End Sub
+
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class ShopForm
+    Inherits SF4BaseForm
+
+End Class

@@ -1,0 +1,7 @@
+Namespace quavelor.Security
+Public Class Decryption
+    Public Function Decrypt(ByVal msgtodecrypt As String, ByVal inc As String) As String
+        Decrypt = "Not Done"
+    End Function
+End Class
+End Namespace
