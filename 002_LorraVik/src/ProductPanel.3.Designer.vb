@@ -60,6 +60,6 @@ Partial Class ProductPanel
     Friend WithEvents list_categories_destination As SF4_Listview
     Friend WithEvents columnCategoryDestination As System.Windows.Forms.ColumnHeader
     Friend WithEvents label_selected_cats As SF4_Label
-    Friend WithEvents buttonCategoryRemoveAll As SF4_Button
-    Friend WithEvents buttonCategoryRemove As SF4_Button
+    Friend WithEvents buttonCategoryRemoveAll As LorraVik.Controls.SF4_Button
+    Friend WithEvents buttonCategoryRemove As LorraVik.Controls.SF4_Button
 End Class

@@ -6,8 +6,8 @@ Partial Class AddLinkDialog
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
     Private groupBox1 As SF4_GroupBox
-    Private okButton As SF4_Button
-    Private lccancelbutton As SF4_Button
+    Private okButton As LorraVik.Controls.SF4_Button
+    Private lccancelbutton As LorraVik.Controls.SF4_Button
     Private linkTypeLabel As SF4_Label
     Private label2 As SF4_Label
     Private WithEvents typeHTTP As SF4_RadioButton

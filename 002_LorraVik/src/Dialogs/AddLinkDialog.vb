@@ -23,7 +23,7 @@ Public Class AddLinkDialog
         End If
 
         ' Shift+2 marks the box invalid and returns without changing OK.
-        If args.KeyCode = Keys.D2 AndAlso args.Shift Then
+        If args.KeyCode = System.Windows.Forms.Keys.D2 AndAlso args.Shift Then
             errorProvider1.SetError(control, "Invalid character")
             Exit Sub
         End If
@@ -39,7 +39,7 @@ Public Class AddLinkDialog
         End If
 
         ' Enter closes with OK only if the check above left OK enabled.
-        If args.KeyCode = Keys.Enter AndAlso okButton.Enabled Then
+        If args.KeyCode = System.Windows.Forms.Keys.Enter AndAlso okButton.Enabled Then
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()
         End If

@@ -108,7 +108,7 @@ Namespace Dialogs
                 End If
                 ' Shift+2 is treated as the double-quote key and flagged before the text itself is
                 ' checked.
-                If args.KeyCode = Keys.D2 AndAlso args.Shift Then
+                If args.KeyCode = System.Windows.Forms.Keys.D2 AndAlso args.Shift Then
                     DoError(errorSpeechMarksCaption, errorSpeechMarksContent)
                 ElseIf Myname.Text.IndexOf("""") <> -1 Then
                     DoError(errorSpeechMarksCaption, errorSpeechMarksContent)
@@ -118,7 +118,7 @@ Namespace Dialogs
                     buttonOk.Enabled = Myname.Text <> legacyName
                     ' Enter commits only when OK is enabled, calling the click handler with
                     ' Nothing arguments.
-                    If args.KeyCode = Keys.Enter AndAlso buttonOk.Enabled Then
+                    If args.KeyCode = System.Windows.Forms.Keys.Enter AndAlso buttonOk.Enabled Then
                         buttonOk_Click(Nothing, Nothing)
                     End If
                 End If

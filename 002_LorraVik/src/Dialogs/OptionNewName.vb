@@ -28,7 +28,7 @@ Namespace Dialogs
                 buttonCreate.Enabled = False
             Else
                 ' Shift+2 sets the error but leaves Create as it was.
-                If args.KeyCode = Keys.D2 AndAlso args.Shift Then
+                If args.KeyCode = System.Windows.Forms.Keys.D2 AndAlso args.Shift Then
                     errorProvider1.SetError(myname, "Option add error")
                 ElseIf myname.Text.IndexOf("""") = -1 Then
                     errorProvider1.SetError(myname, "")
@@ -40,7 +40,7 @@ Namespace Dialogs
                     buttonCreate.Enabled = False
                 End If
 
-                If args.KeyCode = Keys.Enter AndAlso buttonCreate.Enabled Then
+                If args.KeyCode = System.Windows.Forms.Keys.Enter AndAlso buttonCreate.Enabled Then
                     ' Setting DialogResult closes the dialog when it is shown modally.
                     DialogResult = Windows.Forms.DialogResult.OK
                 End If

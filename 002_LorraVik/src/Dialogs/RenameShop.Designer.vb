@@ -16,8 +16,8 @@ Partial Class RenameShop
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
-    Private WithEvents buttonCancel As SF4_Button
-    Private WithEvents buttonRename As SF4_Button
+    Private WithEvents buttonCancel As LorraVik.Controls.SF4_Button
+    Private WithEvents buttonRename As LorraVik.Controls.SF4_Button
     Private label_new_name As SF4_Label
     Private text_old_name As SF4_TextBox
     Private text_new_name As SF4_TextBox

@@ -97,7 +97,7 @@ Public Class RenameShop
         End If
 
         ' Shift+2 counts as a quotation mark whatever character it actually produced.
-        If args.KeyCode = Keys.D2 AndAlso args.Shift = True Then
+        If args.KeyCode = System.Windows.Forms.Keys.D2 AndAlso args.Shift = True Then
             DoError(errorSpeechMarksCaption, errorSpeechMarksContent)
         ElseIf text_new_name.Text.IndexOf("""") <> -1 Then
             DoError(errorSpeechMarksCaption, errorSpeechMarksContent)
@@ -106,7 +106,7 @@ Public Class RenameShop
             text_new_name.Width = 174
             buttonRename.Enabled = (text_new_name.Text <> text_old_name.Text)
             ' Enter renames only while the button itself is enabled.
-            If args.KeyCode = Keys.Enter AndAlso buttonRename.Enabled = True Then buttonOk_Click(Nothing, Nothing)
+            If args.KeyCode = System.Windows.Forms.Keys.Enter AndAlso buttonRename.Enabled = True Then buttonOk_Click(Nothing, Nothing)
         End If
 
     End Sub

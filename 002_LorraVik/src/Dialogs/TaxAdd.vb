@@ -61,7 +61,7 @@ Public Class TaxAdd
         ' If they add an encumbrance, we find and terminate
         ' the quotes since a name item value cannot contain a
         ' quote.
-        If args.KeyCode = Keys.D2 AndAlso args.Shift = True Then
+        If args.KeyCode = System.Windows.Forms.Keys.D2 AndAlso args.Shift = True Then
             ' Shift+2 is taken as a typed quote. The error stays set until a key up finds no
             ' quote, and while it is set the rate handlers keep the buttons disabled.
             errorProvider1.SetError(Myname, "Tax add")
@@ -84,7 +84,7 @@ Public Class TaxAdd
 
         ' Allow for the use of the Enter key to trigger
         ' the okButton_Click method.
-        If args.KeyCode = Keys.Enter AndAlso okButton.Enabled = True Then
+        If args.KeyCode = System.Windows.Forms.Keys.Enter AndAlso okButton.Enabled = True Then
             ' Setting DialogResult on a modal form closes it, and ShowDialog returns OK.
             Me.DialogResult = DialogResult.OK
         End If

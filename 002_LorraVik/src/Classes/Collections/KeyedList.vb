@@ -54,7 +54,7 @@ Public Class VBKeyedList
     End Sub
 
     Public Sub Insert(ByVal idx As Integer, ByVal key As Object, _
-        ByVal value As Object)
+        ByVal value As Object) Implements IOrderedDictionary.Insert
 
         ' An idx equal to Count appends. The table is updated first, so a duplicate key throws
         ' from Hashtable.Add before the list changes.
@@ -74,7 +74,7 @@ Public Class VBKeyedList
         objectList.RemoveAt(Me.IndexOf(key))
     End Sub
 
-    Public Sub RemoveAt(ByVal idx As Integer)
+    Public Sub RemoveAt(ByVal idx As Integer) Implements IOrderedDictionary.RemoveAt
 
         If idx >= Me.Count Then
             Throw New ArgumentOutOfRangeException("index")
@@ -90,7 +90,7 @@ Public Class VBKeyedList
     ''' Enumeration follows insertion order because the enumerator walks objectList.
     ''' </summary>
     Private Function GetEnumerator() As IDictionaryEnumerator _
-        Implements IDictionary.GetEnumerator
+        Implements IDictionary.GetEnumerator, IOrderedDictionary.GetEnumerator
 
         ' Note: This method is exposed to consumers with the
         ' implementation cast to IDictionary or IOrderedDictionary.
@@ -131,7 +131,7 @@ Public Class VBKeyedList
         End Get
     End Property
 
-    Public Property Item(ByVal idx As Integer) As Object _
+    Default Public Property Item(ByVal idx As Integer) As Object _
         Implements IOrderedDictionary.Item
         Get
             Return CType(objectList(idx), DictionaryEntry).Value
