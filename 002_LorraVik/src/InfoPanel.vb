@@ -160,7 +160,7 @@ Public Class InfoPanel
         ' If Info.Save throws, the status stays in adding or editing, so closing still asks about
         ' saving.
         Info.Save()
-        Shopform.EnsureNodeIsVisible(Info.GetNode)
+        GoApplication.Shopform.EnsureNodeIsVisible(Info.GetNode)
 
         SetStatus(0)
     End Sub
@@ -249,8 +249,8 @@ Public Class InfoPanel
 
     Private Sub CloseForm()
         WebControl1.tidy()
-        DestroyPanel(Info.GetFileName(True))
-        Shopform.RefreshAddButtons()
+        GoInfo.DestroyPanel(Info.GetFileName(True))
+        GoApplication.Shopform.RefreshAddButtons()
     End Sub
 
     Private Sub InfoPanel_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp

@@ -608,7 +608,7 @@ Public Class CategoryData
         myWriter.Close()
 
         'now add the correct encoding
-        FileHandler.addEncoding(_newFilename)
+        ShopHelper.addEncoding(_newFilename)
 
         'now add this category to the parent
         Dim myParentXml As New XmlDocument

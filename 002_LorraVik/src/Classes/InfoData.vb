@@ -219,7 +219,7 @@ Namespace Classes
         ''' <summary>
         ''' Without a path separator between them, the stored path must end with "\".
         ''' </summary>
-        Friend Function GetFileName(ByVal _withPath As Boolean) As String
+        Friend Function GetFileName(Optional ByVal _withPath As Boolean = True) As String
             If _withPath Then
                 Return myPath & myFilename
             Else

@@ -1328,7 +1328,7 @@ Namespace Classes
             writer.Flush()
             writer.Close()
             writer = Nothing
-            FileHandler.addEncoding(_fileName)
+            ShopHelper.addEncoding(_fileName)
 
             Dim tempDoc As New XmlDocument()
             tempDoc.XmlResolver = Nothing
@@ -2129,7 +2129,7 @@ Namespace Classes
             End If
         End Sub
 
-        Friend Function GetFileName(ByVal _withPath As Boolean) As String
+        Friend Function GetFileName(Optional ByVal _withPath As Boolean = True) As String
 
             If _withPath Then
                 Return myPath + myFilename

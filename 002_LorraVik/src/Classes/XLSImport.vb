@@ -144,7 +144,7 @@ Public Class XLSImport
                     If dr(7).EndsWith(";") Then dr(7) = dr(7).Substring(0, dr(7).Length - 1)
                     sd.SetKeywords(dr(7).Replace(";", ",").Trim)
 
-                    sd.Save()
+                    sd.Save(False)
 
                     ' Key 0 maps to the shop file, so categories whose column 2 is 0 get the shop
                     ' as their parent.

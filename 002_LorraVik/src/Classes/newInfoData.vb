@@ -204,7 +204,7 @@ Namespace Classes
             strWriter = Nothing
 
 
-            FileHandler.addEncoding(_fileName)
+            ShopHelper.addEncoding(_fileName)
             Dim serverDoc As New Xml.XmlDocument
             ' The reload and save passes the file through XmlDocument, so it must be well formed
             ' by now or Load throws.
