@@ -28,38 +28,38 @@ Partial Class ProductPanel
     Friend WithEvents up_down_default_qauntity As SF4_NumericUpDown
     Friend WithEvents up_down_price As SF4_NumericUpDown
 
-    Friend WithEvents label_shopkeeper_id As SF4_Label
-    Friend WithEvents label_quantity As SF4_Label
-    Friend WithEvents label_price As SF4_Label
+    Friend WithEvents label_shopkeeper_id As LorraVik.Controls.SF4_Label
+    Friend WithEvents label_quantity As LorraVik.Controls.SF4_Label
+    Friend WithEvents label_price As LorraVik.Controls.SF4_Label
     Friend WithEvents textName As SF4_TextBox
-    Friend WithEvents labelName As SF4_Label
+    Friend WithEvents labelName As LorraVik.Controls.SF4_Label
     Friend WithEvents group_metadata As SF4_GroupBox
     Friend WithEvents text_metatitle As SF4_TextBox
-    Friend WithEvents label_metatitle As SF4_Label
-    Friend WithEvents labelDesc As SF4_Label
+    Friend WithEvents label_metatitle As LorraVik.Controls.SF4_Label
+    Friend WithEvents labelDesc As LorraVik.Controls.SF4_Label
     Friend WithEvents textShortDesc As SF4_TextBox
-    Friend WithEvents labelShortDesc As SF4_Label
+    Friend WithEvents labelShortDesc As LorraVik.Controls.SF4_Label
     Friend WithEvents textShopkeeperID As SF4_TextBox
     Friend WithEvents group_tax As SF4_GroupBox
     Friend WithEvents check_tax_exclude As SF4_CheckBox
-    Friend WithEvents label_tax_rate As SF4_Label
+    Friend WithEvents label_tax_rate As LorraVik.Controls.SF4_Label
     Friend WithEvents textKeywords As SF4_TextBox
-    Friend WithEvents label_keywords As SF4_Label
+    Friend WithEvents label_keywords As LorraVik.Controls.SF4_Label
     Friend WithEvents text_metadescription As SF4_TextBox
-    Friend WithEvents label_metadescription As SF4_Label
+    Friend WithEvents label_metadescription As LorraVik.Controls.SF4_Label
     Friend WithEvents group_shipping As SF4_GroupBox
     Friend WithEvents combo_shipping_weights As SF4_TextBox
     Friend WithEvents up_down_shipping_fixedPrice As SF4_NumericUpDown
-    Friend WithEvents label_weight As SF4_Label
-    Friend WithEvents label_price_adjustment As SF4_Label
+    Friend WithEvents label_weight As LorraVik.Controls.SF4_Label
+    Friend WithEvents label_price_adjustment As LorraVik.Controls.SF4_Label
     Friend WithEvents check_shipping_apply As SF4_CheckBox
     Friend WithEvents comboTaxItems As SF4_ComboBox
     Friend WithEvents list_categories_source As SF4_Listview
-    Friend WithEvents label_available_cats As SF4_Label
+    Friend WithEvents label_available_cats As LorraVik.Controls.SF4_Label
     Friend WithEvents checkExclude As SF4_CheckBox
     Friend WithEvents list_categories_destination As SF4_Listview
     Friend WithEvents columnCategoryDestination As System.Windows.Forms.ColumnHeader
-    Friend WithEvents label_selected_cats As SF4_Label
+    Friend WithEvents label_selected_cats As LorraVik.Controls.SF4_Label
     Friend WithEvents buttonCategoryRemoveAll As LorraVik.Controls.SF4_Button
     Friend WithEvents buttonCategoryRemove As LorraVik.Controls.SF4_Button
 End Class

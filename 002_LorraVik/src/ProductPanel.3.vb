@@ -5,7 +5,6 @@ Imports System.Drawing
 Imports PelradexLibrary.Collections
 Imports LorraVik.Controls
 Imports System.Drawing.Printing
-Imports SF4FckEditor
 
 Partial Public Class ProductPanel
     Inherits System.Windows.Forms.UserControl

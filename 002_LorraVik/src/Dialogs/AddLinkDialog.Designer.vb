@@ -8,13 +8,13 @@ Partial Class AddLinkDialog
     Private groupBox1 As SF4_GroupBox
     Private okButton As LorraVik.Controls.SF4_Button
     Private lccancelbutton As LorraVik.Controls.SF4_Button
-    Private linkTypeLabel As SF4_Label
-    Private label2 As SF4_Label
+    Private linkTypeLabel As LorraVik.Controls.SF4_Label
+    Private label2 As LorraVik.Controls.SF4_Label
     Private WithEvents typeHTTP As SF4_RadioButton
     Private WithEvents typeMAILTO As SF4_RadioButton
     Private errorProvider1 As ErrorProvider
     Private linkText As SF4_TextBox
-    Private label1 As SF4_Label
+    Private label1 As LorraVik.Controls.SF4_Label
     Private WithEvents openWindowCheck As SF4_CheckBox
     Private components As System.ComponentModel.IContainer
     Private urlText As SF4_TextBox

@@ -18,12 +18,12 @@ Partial Class RenameShop
     'Do not modify it using the code editor.
     Private WithEvents buttonCancel As LorraVik.Controls.SF4_Button
     Private WithEvents buttonRename As LorraVik.Controls.SF4_Button
-    Private label_new_name As SF4_Label
+    Private label_new_name As LorraVik.Controls.SF4_Label
     Private text_old_name As SF4_TextBox
     Private text_new_name As SF4_TextBox
     Private WithEvents timer1 As System.Windows.Forms.Timer
     Private errorProvider1 As System.Windows.Forms.ErrorProvider
-    Private label_name As SF4_Label
+    Private label_name As LorraVik.Controls.SF4_Label
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Me.errorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
