@@ -83,4 +83,340 @@ Partial Public Class CategoryPanel
 			End If
 		End If
 	End Sub
+
+	''' <summary>
+	''' Fills every tab from Category. The SF4 controls call Edit on each change, so LoadingComplete
+	''' is held False while they are filled; the panel ends in view status.
+	''' </summary>
+	Public Sub LoadCategory()
+		Dim _loading As Boolean = GoApplication.LoadingComplete
+		GoApplication.LoadingComplete = False
+		Try
+			'Main
+			text_metatitle.Text = Category.GetMetaTitle()
+			text_metadescription.Text = Category.GetMetadescription()
+			textKeywords.Text = Category.GetKeywords()
+			checkExclude.Checked = Not Category.GetActive()
+			' The category keeps no shopkeeper id of its own; its id is shown.
+			textShopkeeperID.Text = Category.GetID()
+			LoadProductList()
+
+			'Intro and description
+			textIntro.Text = Category.IntroText
+			txtDescription.Text = Category.GetDescription()
+
+			'Image
+			text_image_alt.Text = Category.AltImageText
+			LoadImage(Category.Image)
+
+			'Hotspots
+			WebControl1.Loadsf4(Category.GetHotspot1(), GoApplication.WrapCategory1, GoApplication.ThemeCSS)
+			WebControl2.Loadsf4(Category.GetHotspot2(), GoApplication.WrapCategory2, GoApplication.ThemeCSS)
+
+			'Layout: no inc file is the standard layout, any other is the alternative inc file
+			textboxAltinc.Text = Category.AltIncFile
+			LabelAltINCFile.Checked = (Category.AltIncFile <> "")
+			labelStandardLayout.Checked = (Category.AltIncFile = "")
+			textboxAltinc.Enabled = LabelAltINCFile.Checked
+
+			'User Fields
+			TextBoxUserString1.Text = Category.UserString1
+			TextBoxUserString2.Text = Category.UserString2
+			TextBoxUserString3.Text = Category.UserString3
+			TextBoxUserString4.Text = Category.UserString4
+			TextBoxUserString5.Text = Category.UserString5
+			TextBoxUserString6.Text = Category.UserString6
+			TextBoxUserString7.Text = Category.UserString7
+			TextBoxUserString8.Text = Category.UserString8
+			TextBoxUserString9.Text = Category.UserString9
+			TextBoxUserString10.Text = Category.UserString10
+
+			UserNumer1.Value = Category.UserNumber1
+			UserNumer2.Value = Category.UserNumber2
+			UserNumer3.Value = Category.UserNumber3
+			UserNumer4.Value = Category.UserNumber4
+			UserNumer5.Value = Category.UserNumber5
+			UserNumer6.Value = Category.UserNumber6
+			UserNumer7.Value = Category.UserNumber7
+			UserNumer8.Value = Category.UserNumber8
+			UserNumer9.Value = Category.UserNumber9
+			UserNumer10.Value = Category.UserNumber10
+
+			chkUserFlag1.Checked = Category.UserFlag1
+			chkUserFlag2.Checked = Category.UserFlag2
+			chkUserFlag3.Checked = Category.UserFlag3
+			chkUserFlag4.Checked = Category.UserFlag4
+			chkUserFlag5.Checked = Category.UserFlag5
+			chkUserFlag6.Checked = Category.UserFlag6
+			chkUserFlag7.Checked = Category.UserFlag7
+			chkUserFlag8.Checked = Category.UserFlag8
+			chkUserFlag9.Checked = Category.UserFlag9
+			chkUserFlag10.Checked = Category.UserFlag10
+		Finally
+			GoApplication.LoadingComplete = _loading
+		End Try
+
+		SetStatus(0)
+	End Sub
+
+	''' <summary>
+	''' One row per product of the category, read from the product files: name, price, tax rate,
+	''' quantity, image and excluded. A file that can't be read keeps the row with its id.
+	''' </summary>
+	Private Sub LoadProductList()
+		listProducts.BeginUpdate()
+		listProducts.Items.Clear()
+		For Each _id As String In Category.GetProducts()
+			Dim _item As New ListViewItem(_id)
+			_item.Tag = Category.GetFilePath() & _id & ".xml"
+			Try
+				Dim _doc As New Xml.XmlDocument
+				_doc.Load(_item.Tag.ToString)
+				Dim _root As Xml.XmlElement = _doc.DocumentElement
+				Dim _price As Xml.XmlElement = _root.Item("price")
+				Dim _image As Xml.XmlElement = _root.Item("image")
+				_item.Text = ShopHelper.parseInCurrencySymbols(_root.GetAttribute("name"))
+				_item.SubItems.Add(ShopHelper.Decimalise2Places(_price.InnerText))
+				If _price.GetAttribute("taxname") = "" OrElse _root.Item("tax_exempt").InnerText = "yes" Then
+					_item.SubItems.Add("")
+				Else
+					_item.SubItems.Add(_price.GetAttribute("taxname") & " @ " & _
+						ShopHelper.Decimalise2Places(GoApplication.ShopData.GetTaxRateByName(_price.GetAttribute("taxname")).ToString) & "%")
+				End If
+				_item.SubItems.Add(_root.Item("default_qauntity").InnerText)
+				' Older files name the image in "name" instead of "file".
+				If _image.HasAttribute("file") Then
+					_item.SubItems.Add(_image.GetAttribute("file"))
+				Else
+					_item.SubItems.Add(_image.GetAttribute("name"))
+				End If
+				If _root.GetAttribute("active") = "0" Then
+					_item.SubItems.Add("Yes")
+				Else
+					_item.SubItems.Add("No")
+				End If
+			Catch ex As Exception
+			End Try
+			listProducts.Items.Add(_item)
+		Next
+		listProducts.EndUpdate()
+	End Sub
+
+	''' <summary>
+	''' Shows the picture in viewimage and keeps its path in viewimage.Tag (SetAllTags keeps that
+	''' Tag), from where SaveCategory writes it back. An empty path or an unreadable file shows no
+	''' picture but keeps the path.
+	''' </summary>
+	Friend Sub LoadImage(ByVal _path As String)
+		viewimage.Image = Nothing
+		viewimage.Tag = _path
+		Try
+			If _path <> "" AndAlso System.IO.File.Exists(_path) Then
+				Using _stream As New System.IO.FileStream(_path, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+					Using _picture As System.Drawing.Image = System.Drawing.Image.FromStream(_stream)
+						' A 32-bit copy: the file is not held open, and Mono draws every format.
+						viewimage.Image = New System.Drawing.Bitmap(_picture)
+					End Using
+				End Using
+			End If
+		Catch ex As Exception
+		End Try
+		labelnoimage.Visible = (viewimage.Image Is Nothing)
+	End Sub
+
+	''' <summary>
+	''' SetTag overwrites Tag on every nested control, so the image tag is kept aside and restored
+	''' at the end. The tabs and column headers are not reached through Me.Controls, so their texts
+	''' are set one by one.
+	''' </summary>
+	Public Sub SetAllTags(ByVal name As String)
+		Dim imageTag As Object = viewimage.Tag
+
+		Dim ctrl As Object
+		For Each ctrl In Me.Controls
+			Try
+				SetTag(ctrl, name)
+			Catch ex As Exception
+			End Try
+		Next
+
+		Try
+			WebControl1.SetTag(name)
+			WebControl2.SetTag(name)
+		Catch ex As Exception
+		End Try
+
+		Sf4Reflection.SetText(CategoryMain, "Text", "Fred", "Category")
+		Sf4Reflection.SetText(CategoryIntro, "Text", "Fred", "Category")
+		Sf4Reflection.SetText(CategoryImage, "Text", "Fred", "Category")
+		Sf4Reflection.SetText(CategoryHotSpot1, "Text", "Fred", "Category")
+		Sf4Reflection.SetText(CategoryHotSpot2, "Text", "Fred", "Category")
+		Sf4Reflection.SetText(CategoryUserKeys, "Text", "Fred", "Category")
+		Sf4Reflection.SetText(CategoryPreview, "Text", "Fred", "Category")
+		Sf4Reflection.SetText(ColumnHeader1, "Text", "Fred", "Category", "ColumnHeader1")
+		Sf4Reflection.SetText(ColumnHeader2, "Text", "Fred", "Category", "ColumnHeader2")
+		Sf4Reflection.SetText(ColumnHeader3, "Text", "Fred", "Category", "ColumnHeader3")
+		Sf4Reflection.SetText(ColumnHeader4, "Text", "Fred", "Category", "ColumnHeader4")
+		Sf4Reflection.SetText(ColumnHeader5, "Text", "Fred", "Category", "ColumnHeader5")
+		Sf4Reflection.SetText(ColumnHeader6, "Text", "Fred", "Category", "ColumnHeader6")
+
+		viewimage.Tag = imageTag
+	End Sub
+
+	''' <summary>
+	''' Access is late-bound. An object without Tag or Controls throws, and it is skipped together
+	''' with its children.
+	''' </summary>
+	Private Sub SetTag(ByRef obj As Object, ByVal name As String)
+		Dim child As Object
+		Try
+			obj.tag = name
+			Sf4Reflection.SetText(obj, "Text", "Fred", "Category")
+			For Each child In obj.controls
+				SetTag(child, name)
+			Next
+		Catch ex As Exception
+		End Try
+	End Sub
+
+	Private Sub HTMlUPdate()
+		WebControl1.Control()
+		WebControl2.Control()
+	End Sub
+
+	Public Function ForceSaveCategory(ByVal _closetabs As Boolean) As Boolean
+		Return AskSave(_closetabs)
+	End Function
+
+	''' <summary>
+	''' This returns False only when the user cancels. With no unsaved changes there is no prompt.
+	''' </summary>
+	Public Function AskSave(ByVal _closetabs As Boolean) As Boolean
+
+		HTMlUPdate()
+		Dim _return As Boolean = True
+
+		If GetStatus() = 0 Then
+
+			If _closetabs Then
+				Me.CloseForm()
+			End If
+
+		Else
+
+			Dim result As DialogResult = AskQuestion("Save Category " + Category.GetName + " ?", "Save ?", MessageBoxButtons.YesNoCancel)
+			Select Case result
+
+				Case Windows.Forms.DialogResult.Yes
+					SaveCategory()
+					If _closetabs Then
+						Me.CloseForm()
+					End If
+
+				' No discards the edits by clearing the status without saving.
+				Case Windows.Forms.DialogResult.No
+					SetStatus(0)
+					If _closetabs Then
+						Me.CloseForm()
+					End If
+
+				Case Windows.Forms.DialogResult.Cancel
+					_return = False
+
+			End Select
+
+		End If
+
+		Return _return
+
+	End Function
+
+	''' <summary>
+	''' The reverse of LoadCategory: every control goes back into Category, which is then written
+	''' to its file. The tree is redrawn when the category was excluded or included.
+	''' </summary>
+	Friend Sub SaveCategory()
+		RaiseEvent PreSave()
+		Dim _wasActive As Boolean = Category.GetActive()
+
+		'Main
+		Category.SetMetaTitle(text_metatitle.Text)
+		Category.SetMetadescription(text_metadescription.Text)
+		Category.SetKeywords(textKeywords.Text)
+		Category.SetActive(Not checkExclude.Checked)
+
+		'Intro and description
+		Category.IntroText = textIntro.Text
+		Category.SetDescription(txtDescription.Text)
+
+		'Image
+		If viewimage.Tag Is Nothing Then
+			Category.Image = ""
+		Else
+			Category.Image = viewimage.Tag.ToString
+		End If
+		Category.AltImageText = text_image_alt.Text
+
+		'Hotspots
+		Category.SetHotspot1(WebControl1.GetHtml())
+		Category.SetHotspot2(WebControl2.GetHtml())
+
+		'Layout: the alternative layout has no inc file of its own, so it keeps the stored one
+		If labelStandardLayout.Checked Then
+			Category.AltIncFile = ""
+		ElseIf LabelAltINCFile.Checked Then
+			Category.AltIncFile = textboxAltinc.Text
+		End If
+
+		'User Fields
+		Category.UserString1 = TextBoxUserString1.Text
+		Category.UserString2 = TextBoxUserString2.Text
+		Category.UserString3 = TextBoxUserString3.Text
+		Category.UserString4 = TextBoxUserString4.Text
+		Category.UserString5 = TextBoxUserString5.Text
+		Category.UserString6 = TextBoxUserString6.Text
+		Category.UserString7 = TextBoxUserString7.Text
+		Category.UserString8 = TextBoxUserString8.Text
+		Category.UserString9 = TextBoxUserString9.Text
+		Category.UserString10 = TextBoxUserString10.Text
+
+		Category.UserNumber1 = UserNumer1.Value
+		Category.UserNumber2 = UserNumer2.Value
+		Category.UserNumber3 = UserNumer3.Value
+		Category.UserNumber4 = UserNumer4.Value
+		Category.UserNumber5 = UserNumer5.Value
+		Category.UserNumber6 = UserNumer6.Value
+		Category.UserNumber7 = UserNumer7.Value
+		Category.UserNumber8 = UserNumer8.Value
+		Category.UserNumber9 = UserNumer9.Value
+		Category.UserNumber10 = UserNumer10.Value
+
+		Category.UserFlag1 = chkUserFlag1.Checked
+		Category.UserFlag2 = chkUserFlag2.Checked
+		Category.UserFlag3 = chkUserFlag3.Checked
+		Category.UserFlag4 = chkUserFlag4.Checked
+		Category.UserFlag5 = chkUserFlag5.Checked
+		Category.UserFlag6 = chkUserFlag6.Checked
+		Category.UserFlag7 = chkUserFlag7.Checked
+		Category.UserFlag8 = chkUserFlag8.Checked
+		Category.UserFlag9 = chkUserFlag9.Checked
+		Category.UserFlag10 = chkUserFlag10.Checked
+
+		Category.Save()
+
+		' Save redraws the tree itself only for an exclusion.
+		If _wasActive <> Category.GetActive() Then
+			GoApplication.RepopulateShopTree()
+		End If
+
+		SetStatus(0)
+		RaiseEvent PostSave()
+	End Sub
+
+	Private Sub CloseForm()
+		RaiseEvent PreCloseForm()
+		' The panel is looked up by the category's full file name, the key GoCategories keeps.
+		GoCategories.DestroyPanel(Category.GetFileName(True))
+		GoApplication.Shopform.RefreshAddButtons()
+	End Sub
 End Class
