@@ -368,4 +368,256 @@ Partial Public Class ProductPanel
     End Sub
 
 
+    ''' <summary>
+    ''' Shows the picture in viewimage and keeps its path in viewimage.Tag (SetAllTags keeps that
+    ''' Tag), from where SaveProduct writes it back. An empty path or an unreadable file shows no
+    ''' picture but keeps the path.
+    ''' </summary>
+    Friend Sub LoadImage(ByVal _path As String)
+        viewimage.Image = Nothing
+        viewimage.Tag = _path
+        Try
+            If _path <> "" AndAlso System.IO.File.Exists(_path) Then
+                Using _stream As New System.IO.FileStream(_path, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                    Using _picture As System.Drawing.Image = System.Drawing.Image.FromStream(_stream)
+                        ' A 32-bit copy: the file is not held open, and Mono draws every format.
+                        viewimage.Image = New System.Drawing.Bitmap(_picture)
+                    End Using
+                End Using
+            End If
+        Catch ex As Exception
+        End Try
+        labelnoimage.Visible = (viewimage.Image Is Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Lists every category below the node (the tree's shop items) once, with the node's text and
+    ''' the node's Tag, the category's file path. Products and info pages are not listed.
+    ''' </summary>
+    Friend Sub PopulateSourceCategoryList(ByVal _node As TreeNode)
+        If _node Is Nothing Then Exit Sub
+
+        For Each _child As TreeNode In _node.Nodes
+            If _child.Tag IsNot Nothing Then
+                Dim _file As String = _child.Tag.ToString
+                _file = _file.Remove(0, _file.LastIndexOf("\") + 1)
+
+                If _file.StartsWith("ca") AndAlso _file.EndsWith(".xml") Then
+                    ' A category linked from several parents appears in the tree under each.
+                    Dim _listed As Boolean = False
+                    For Each _item As ListViewItem In list_categories_source.Items
+                        If _item.Tag.ToString.Equals(_child.Tag.ToString) Then _listed = True
+                    Next
+                    If Not _listed Then
+                        Dim _newItem As New ListViewItem(_child.Text)
+                        _newItem.Tag = _child.Tag.ToString
+                        list_categories_source.Items.Add(_newItem)
+                    End If
+
+                    PopulateSourceCategoryList(_child)
+                End If
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' One item per category of the product. The Tag is built as the tree builds its Tags (shop
+    ''' folder, id, ".xml"), because LoadProduct matches the two lists by Tag.
+    ''' </summary>
+    Friend Sub PopulateDestinationCategoryList()
+        For Each _id As String In Product.GetCategories()
+            Dim _file As String = GoApplication.ShopData.GetFilePath() & _id & ".xml"
+            Dim _name As String = _id
+            Try
+                _name = GetXml.GetNameFromXML(_file)
+            Catch ex As Exception
+            End Try
+            Dim _item As New ListViewItem(_name)
+            _item.Tag = _file
+            list_categories_destination.Items.Add(_item)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The reverse of LoadProduct: the option on screen and every control go back into Product, the
+    ''' category list is applied to both sides, and the product file is written. A PreSave handler
+    ''' can veto by setting its flag to False.
+    ''' </summary>
+    Friend Sub SaveProduct()
+
+        Dim _ok As Boolean = True
+        RaiseEvent PreSave(_ok)
+        If Not _ok Then Exit Sub
+
+        SaveOption(_currentOptionIndex)
+
+        Dim _oldName As String = Product.GetName()
+        Dim _wasExcluded As Boolean = Product.GetExclude()
+
+        'Details
+        Product.SetExclude(checkExclude.Checked)
+        Product.AltIncFile = textboxAltinc.Text
+        Product.AltIncCATFile = textboxCATAltinc.Text
+        Product.AltIncCATClass = textboxCATAltClass.Text
+        Product.SetName(textName.Text)
+        Product.SetPrice(up_down_price.GetValue())
+        Product.SetDefaultQauntity(CInt(up_down_default_qauntity.GetValue()))
+        ' The box shows the file id when no shopkeeper id is set; that is kept unset.
+        If textShopkeeperID.Text <> Product.GetShopkeeperID() Then Product.SetShopkeeperID(textShopkeeperID.Text)
+        Product.SetMetatitle(text_metatitle.Text)
+        Product.SetMetadescription(text_metadescription.Text)
+        Product.SetKeywords(textKeywords.Text)
+        Product.SetShortDescription(textShortDesc.Text)
+        Product.SetDescription(textDetailedDesc.Text)
+
+        'Tax: the combo shows "name @ rate%", the product keeps the name
+        Product.SetTaxExempt(check_tax_exclude.Checked)
+        Dim _taxName As String = comboTaxItems.Text
+        If _taxName.IndexOf(" @ ") > -1 Then _taxName = _taxName.Substring(0, _taxName.IndexOf(" @ "))
+        Product.SetTaxRateName(_taxName)
+
+        'Shipping
+        Product.SetShippingApply(check_shipping_apply.Checked)
+        Product.SetShippingPriceAdjustment(up_down_shipping_fixedPrice.GetValue())
+        Product.SetShippingPerWeight(combo_shipping_weights.Text)
+
+        'Image
+        If viewimage.Tag Is Nothing Then
+            Product.SetImage("")
+        Else
+            Product.SetImage(viewimage.Tag.ToString)
+        End If
+        Product.SetImageAltText(text_image_alt.Text)
+
+        'Thumb
+        If radioThumbWidth.Checked Then
+            Product.SetThumbAspect("X")
+        Else
+            Product.SetThumbAspect("Y")
+        End If
+        Product.SetThumbY(up_down_ThumbHeight.GetValue())
+        Product.SetThumbX(up_down_ThumbWidth.GetValue())
+
+        ' Stock
+        Product.SetOutOfStock(Chk_out_of_stock.Checked)
+        Product.SetOutOfStockCaption(txt_out_of_stock.Text)
+
+        'User Fields
+        Product.UserString1 = TextBoxUserString1.Text
+        Product.UserString2 = TextBoxUserString2.Text
+        Product.UserString3 = TextBoxUserString3.Text
+        Product.UserString4 = TextBoxUserString4.Text
+        Product.UserString5 = TextBoxUserString5.Text
+        Product.UserString6 = TextBoxUserString6.Text
+        Product.UserString7 = TextBoxUserString7.Text
+        Product.UserString8 = TextBoxUserString8.Text
+        Product.UserString9 = TextBoxUserString9.Text
+        Product.UserString10 = TextBoxUserString10.Text
+
+        Product.UserNumber1 = UserNumer1.GetValue()
+        Product.UserNumber2 = UserNumer2.GetValue()
+        Product.UserNumber3 = UserNumer3.GetValue()
+        Product.UserNumber4 = UserNumer4.GetValue()
+        Product.UserNumber5 = UserNumer5.GetValue()
+        Product.UserNumber6 = UserNumer6.GetValue()
+        Product.UserNumber7 = UserNumer7.GetValue()
+        Product.UserNumber8 = UserNumer8.GetValue()
+        Product.UserNumber9 = UserNumer9.GetValue()
+        Product.UserNumber10 = UserNumer10.GetValue()
+
+        Product.UserFlag1 = chkUserFlag1.Checked
+        Product.UserFlag2 = chkUserFlag2.Checked
+        Product.UserFlag3 = chkUserFlag3.Checked
+        Product.UserFlag4 = chkUserFlag4.Checked
+        Product.UserFlag5 = chkUserFlag5.Checked
+        Product.UserFlag6 = chkUserFlag6.Checked
+        Product.UserFlag7 = chkUserFlag7.Checked
+        Product.UserFlag8 = chkUserFlag8.Checked
+        Product.UserFlag9 = chkUserFlag9.Checked
+        Product.UserFlag10 = chkUserFlag10.Checked
+
+        '2,3 Images
+        Product.Picture2 = TextImage2.Text
+        Product.AltPicture2 = TextAltImage2.Text
+        Product.Picture3 = TextImage3.Text
+        Product.AltPicture3 = TextAltImage3.Text
+
+        'Related products
+        Product.RelatedProduct1 = RelatedProductKey(combo_related_1, Product.RelatedProduct1)
+        Product.RelatedProduct2 = RelatedProductKey(combo_related_2, Product.RelatedProduct2)
+        Product.RelatedProduct3 = RelatedProductKey(combo_related_3, Product.RelatedProduct3)
+        Product.RelatedProduct4 = RelatedProductKey(combo_related_4, Product.RelatedProduct4)
+        Product.RelatedProduct5 = RelatedProductKey(combo_related_5, Product.RelatedProduct5)
+        Product.RelatedProduct6 = RelatedProductKey(combo_related_6, Product.RelatedProduct6)
+
+        'Hotspots
+        Product.SetHotspot1(WebControl1.GetHtml())
+        Product.SetHotspot2(WebControl2.GetHtml())
+        Product.SetHotspot3(WebControl3.GetHtml())
+
+        'Categories
+        Dim _linksChanged As Boolean = SaveCategoryLinks()
+
+        Product.Save()
+
+        If _linksChanged OrElse _oldName <> Product.GetName() OrElse _wasExcluded <> Product.GetExclude() Then
+            GoApplication.RepopulateShopTree()
+        End If
+
+        RaiseEvent PostSave()
+
+    End Sub
+
+    ''' <summary>
+    ''' The combos show product names; AllProducts maps the chosen name back to the product id (as
+    ''' the combos' SelectedIndexChanged handlers do). With nothing chosen the stored id stays.
+    ''' </summary>
+    Private Function RelatedProductKey(ByVal _combo As Windows.Forms.ComboBox, ByVal _current As String) As String
+        If _combo.SelectedItem Is Nothing Then Return _current
+        Dim _key As Object = GoApplication.AllProducts.ReturnKey(_combo.SelectedItem.ToString())
+        If _key Is Nothing Then Return _current
+        Return _key.ToString
+    End Function
+
+    ''' <summary>
+    ''' The destination list is what the product belongs to. Each category added there gets the
+    ''' product and each one taken away loses it; CategoryData.AddProduct / RemoveProduct change
+    ''' both sides and save the category file. Returns True when a link changed.
+    ''' </summary>
+    Private Function SaveCategoryLinks() As Boolean
+        Dim _productFile As String = Product.GetFileName(True)
+        Dim _changed As Boolean = False
+
+        Dim _wanted As New ArrayList
+        For Each _item As ListViewItem In list_categories_destination.Items
+            _wanted.Add(_item.Tag.ToString)
+        Next
+
+        Dim _current As New ArrayList
+        For Each _id As String In Product.GetCategories()
+            _current.Add(GoApplication.ShopData.GetFilePath() & _id & ".xml")
+        Next
+
+        For Each _categoryFile As String In _wanted
+            If Not _current.Contains(_categoryFile) Then
+                GoCategories.GetCategory(_categoryFile).AddProduct(_productFile, -1, True)
+                _changed = True
+            End If
+        Next
+
+        For Each _categoryFile As String In _current
+            If Not _wanted.Contains(_categoryFile) Then
+                GoCategories.GetCategory(_categoryFile).RemoveProduct(_productFile, True)
+                _changed = True
+            End If
+        Next
+
+        AddedCategories.Clear()
+        RemovedCategories.Clear()
+        newCatAdded = False
+
+        Return _changed
+    End Function
+
+
 End Class
