@@ -80,7 +80,7 @@ Module GoApplication
                 _temp = System.AppDomain.CurrentDomain.BaseDirectory
                 ' Removes the last backslash, which in BaseDirectory is the trailing one, e.g.
                 ' "...\bin\" becomes "...\bin".
-                _temp = _temp.Remove(_temp.LastIndexOf("\"), 1)
+                _temp = _temp.Remove(_temp.LastIndexOf(IO.Path.DirectorySeparatorChar), 1)
                 _startuppath = _temp
             End If
             Return _startuppath
