@@ -175,13 +175,13 @@ Partial Public Class CategoryPanel
 				Dim _root As Xml.XmlElement = _doc.DocumentElement
 				Dim _price As Xml.XmlElement = _root.Item("price")
 				Dim _image As Xml.XmlElement = _root.Item("image")
-				_item.Text = ShopHelper.parseInCurrencySymbols(_root.GetAttribute("name"))
-				_item.SubItems.Add(ShopHelper.Decimalise2Places(_price.InnerText))
+				_item.Text = Classes.ShopHelper.parseInCurrencySymbols(_root.GetAttribute("name"))
+				_item.SubItems.Add(Classes.ShopHelper.Decimalise2Places(_price.InnerText))
 				If _price.GetAttribute("taxname") = "" OrElse _root.Item("tax_exempt").InnerText = "yes" Then
 					_item.SubItems.Add("")
 				Else
 					_item.SubItems.Add(_price.GetAttribute("taxname") & " @ " & _
-						ShopHelper.Decimalise2Places(GoApplication.ShopData.GetTaxRateByName(_price.GetAttribute("taxname")).ToString) & "%")
+						Classes.ShopHelper.Decimalise2Places(GoApplication.ShopData.GetTaxRateByName(_price.GetAttribute("taxname")).ToString) & "%")
 				End If
 				_item.SubItems.Add(_root.Item("default_qauntity").InnerText)
 				' Older files name the image in "name" instead of "file".
