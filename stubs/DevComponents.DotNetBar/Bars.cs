@@ -1,6 +1,6 @@
 // Stand-in for the DevComponents.DotNetBar toolkit (commercial, not served by any registry).
 // Bar: with LayoutType DockContainer it shows a row of tabs (one per visible DockContainerItem,
-// with a close button when CanDockDocument) above the selected item's Control; otherwise it shows
+// each with a close button when TabNavigation is on) above the selected item's Control; otherwise it shows
 // its items as a toolbar. DockSite lays its bars out side by side; DotNetBarManager finds the
 // bars of its dock sites by name.
 using System;
@@ -143,16 +143,6 @@ namespace DevComponents.DotNetBar
             base.OnLayout(levent);
         }
 
-        protected override void OnControlRemoved(ControlEventArgs e)
-        {
-            base.OnControlRemoved(e);
-            foreach (BaseItem item in items)
-            {
-                DockContainerItem dock = item as DockContainerItem;
-                if (dock != null && dock.Control == e.Control) PerformLayout();
-            }
-        }
-
         private void OnItemsChanged(object sender, EventArgs e)
         {
             // A removed dock tab no longer holds its control in the bar.
@@ -218,7 +208,7 @@ namespace DevComponents.DotNetBar
                     DockContainerItem dock = item as DockContainerItem;
                     if (dock == null) continue;
                     AttachControl(dock);
-                    tabStrip.Controls.Add(new DockTabView(this, dock, CanDockDocument));
+                    tabStrip.Controls.Add(new DockTabView(this, dock, TabNavigation));
                 }
                 if (selected == null && pendingSelectedTab >= 0 && pendingSelectedTab < items.Count)
                     selected = items[pendingSelectedTab] as DockContainerItem;
@@ -295,7 +285,7 @@ namespace DevComponents.DotNetBar
             Margin = new Padding(0, 0, 2, 0);
             Padding = new Padding(0);
             tab.Margin = new Padding(0);
-            tab.UseMnemonic = false;
+            tab.UseMnemonic = true;
             tab.TextImageRelation = TextImageRelation.ImageBeforeText;
             tab.Click += delegate { item.PerformClick(); };
             Controls.Add(tab);
@@ -340,7 +330,7 @@ namespace DevComponents.DotNetBar
                 shownSource = item.Image;
                 tab.Image = ItemViews.Fit(item.Image, 16);
             }
-            Size text = TextRenderer.MeasureText(tab.Text.Length == 0 ? " " : tab.Text, tab.Font);
+            Size text = TextRenderer.MeasureText(tab.Text.Length == 0 ? " " : tab.Text.Replace("&", ""), tab.Font);
             tab.Size = new Size(text.Width + (tab.Image != null ? tab.Image.Width + 4 : 0) + 14, 24);
         }
 
