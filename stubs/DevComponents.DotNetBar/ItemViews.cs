@@ -222,6 +222,27 @@ namespace DevComponents.DotNetBar
             if (size.Height < gallery.MinimumSize.Height) size.Height = gallery.MinimumSize.Height;
             panel.Size = size.Width > 0 && size.Height > 0 ? size : new Size(250, 140);
             panel.Visible = gallery.Visible;
+            if (gallery.StretchGallery)
+            {
+                // The gallery takes the whole room of the row that holds it.
+                Size least = panel.Size;
+                EventHandler fit = delegate
+                {
+                    Control host = panel.Parent;
+                    if (host == null || panel.IsDisposed) return;
+                    panel.Size = new Size(Math.Max(least.Width, host.ClientSize.Width - panel.Margin.Horizontal),
+                        Math.Max(least.Height, host.ClientSize.Height - panel.Margin.Vertical));
+                };
+                Control watched = null;
+                panel.ParentChanged += delegate
+                {
+                    if (watched != null) watched.Resize -= fit;
+                    watched = panel.Parent;
+                    if (watched != null) watched.Resize += fit;
+                    fit(panel, EventArgs.Empty);
+                };
+                panel.Disposed += delegate { if (watched != null) watched.Resize -= fit; };
+            }
             return panel;
         }
     }
