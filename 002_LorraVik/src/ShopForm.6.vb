@@ -442,7 +442,7 @@ Partial Public Class ShopForm
                 Dim tmpButton As New DevComponents.DotNetBar.ButtonItem(_themeCandidate.Remove(0, _themeCandidate.LastIndexOf("\") + 1))
                 ' A Bitmap made from a file keeps that file locked for as long as the image
                 ' exists.
-                tmpButton.Image = New Bitmap(_themeCandidate & "\images\screenshot.jpg")
+                tmpButton.Image = New Bitmap((_themeCandidate & "\images\screenshot.jpg").Replace("\"c, IO.Path.DirectorySeparatorChar))
                 ' A 108-pixel image in a 116-pixel button leaves a 4-pixel margin on each side.
                 tmpButton.ImageFixedSize = New Size(108, 108)
                 tmpButton.FixedSize = New Size(116, 116)

@@ -1,0 +1,112 @@
+Imports LorraVik
+Imports LorraVik.Classes
+
+''' <summary>
+''' Opens the main window as My.Application does (its default instance, shown: ShopForm_Load runs and
+''' its expiry check shows the notice), then takes the steps of ShopForm_Load's Else branch, so the
+''' tests start behind the check, as JOBS.md says.
+''' </summary>
+Friend Module ShopFormHarness
+
+    Private persistOriginal As String
+
+    Friend ReadOnly Property StartupFolder() As String
+        Get
+            Return GoApplication.StartupPath
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' A new shop made by ShopData.Create where the program keeps its shops (StartupPath\Shops\name\dat,
+    ''' written with the program's backslashes): returns the path of its sh*.xml.
+    ''' </summary>
+    Friend Function NewShop(ByVal name As String) As String
+        Dim folder As String = StartupFolder & "\Shops\" & name & Guid.NewGuid().ToString("N").Substring(0, 6) & "\dat\"
+        Directory.CreateDirectory(folder)
+        Dim file As String = folder & "shaa001.xml"
+        ShopData.Create(file, name)
+        Return file
+    End Function
+
+    ''' <summary>Puts config\persist.xml back as it shipped, with the first-run help window turned off.</summary>
+    Friend Sub ResetPersist()
+        Dim persist As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "config", "persist.xml")
+        If persistOriginal Is Nothing Then persistOriginal = IO.File.ReadAllText(persist)
+        Dim doc As New XmlDocument
+        doc.LoadXml(persistOriginal)
+        doc.SelectSingleNode("/persist/help").InnerText = "NO"
+        doc.Save(persist)
+    End Sub
+
+    ''' <summary>The main window behind the check, with the shop file loaded (or none for "").</summary>
+    Friend Function OpenShopForm(ByVal shopFile As String) As ShopForm
+        CloseShopForm()
+        ResetPersist()
+        Dim form As ShopForm = Global.LorraVik.My.MyProject.Forms.ShopForm
+        form.Show()
+        Application.DoEvents()
+        Assert.True(form.LabelExpired.Visible)
+
+        ' ShopForm_Load's Else branch, step by step.
+        SF4BaseForm.languageClass = New Global.LorraVik.Language.Language
+        Dim tempPath As String = Path.GetTempPath & "Pelradex4"
+        If Directory.Exists(tempPath) Then Directory.Delete(tempPath, True)
+        Directory.CreateDirectory(tempPath)
+        GoApplication.Shophelper = New ShopHelper
+        form.treeViewMain.ImageList = form.MainImageList
+        form.treeViewMain.SetImageList(form.MainImageList)
+        form.listOptions.LargeImageList = form.MainImageList
+        form.PanelMain.BringToFront()
+        form.LoadShopDataOnce()
+        form.LoadShop(shopFile)
+        If shopFile <> "" Then WaitFor(Function() Not form.timerPopulateShopItems.Enabled)
+        Return form
+    End Function
+
+    Friend Sub CloseShopForm()
+        If Global.LorraVik.My.MyProject.Forms.m_ShopForm IsNot Nothing Then
+            Global.LorraVik.My.MyProject.Forms.ShopForm.Dispose()
+        End If
+        GoApplication.ShopData = Nothing
+    End Sub
+
+    ''' <summary>Pumps the message loop (timers, clicks) until the condition holds; fails after 20 s.</summary>
+    Friend Sub WaitFor(ByVal condition As Func(Of Boolean))
+        Dim until As Date = Now.AddSeconds(20)
+        Do Until condition()
+            If Now > until Then Throw New TimeoutException("condition not met")
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action; the first modal window it opens (a question, a dialog) gets the answer: the
+    ''' optional step runs on that window first, then it closes with the given result.
+    ''' </summary>
+    Friend Sub Answer(ByVal result As DialogResult, ByVal action As Action, Optional ByVal onDialog As Action(Of Form) = Nothing)
+        Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim timer As New Windows.Forms.Timer With {.Interval = 100}
+        Dim answered As Boolean = False
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If Not before.Contains(f) AndAlso f.Modal AndAlso Not answered Then
+                                           answered = True
+                                           timer.Stop()
+                                           If onDialog IsNot Nothing Then onDialog(f)
+                                           f.DialogResult = result
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+        End Try
+        Assert.True(answered, "no modal window opened")
+    End Sub
+
+End Module
