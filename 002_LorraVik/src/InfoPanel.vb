@@ -160,7 +160,7 @@ Public Class InfoPanel
         ' If Info.Save throws, the status stays in adding or editing, so closing still asks about
         ' saving.
         Info.Save()
-        GoApplication.Shopform.EnsureNodeIsVisible(Info.GetNode)
+        Shopform.EnsureNodeIsVisible(Info.GetNode)
 
         SetStatus(0)
     End Sub
@@ -250,7 +250,7 @@ Public Class InfoPanel
     Private Sub CloseForm()
         WebControl1.tidy()
         GoInfo.DestroyPanel(Info.GetFileName(True))
-        GoApplication.Shopform.RefreshAddButtons()
+        Shopform.RefreshAddButtons()
     End Sub
 
     Private Sub InfoPanel_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
