@@ -45,6 +45,9 @@ Public Class ImportWizard
                     .Items(selectedidem - 1).SubItems(i).Text = .Items(selectedidem).SubItems(i).Text
                     .Items(selectedidem).SubItems(i).Text = SwapString
                 Next
+                Dim SwapTag As Object = .Items(selectedidem - 1).Tag
+                .Items(selectedidem - 1).Tag = .Items(selectedidem).Tag
+                .Items(selectedidem).Tag = SwapTag
                 .Items((selectedidem - 1)).Selected = True
                 .Refresh()
                 .Focus()
@@ -60,6 +63,9 @@ Public Class ImportWizard
                     .Items(selectedidem + 1).SubItems(i).Text = .Items(selectedidem).SubItems(i).Text
                     .Items(selectedidem).SubItems(i).Text = SwapString
                 Next
+                Dim SwapTag As Object = .Items(selectedidem + 1).Tag
+                .Items(selectedidem + 1).Tag = .Items(selectedidem).Tag
+                .Items(selectedidem).Tag = SwapTag
                 .Items((selectedidem + 1)).Selected = True
                 .Refresh()
                 .Focus()
@@ -245,7 +251,7 @@ Public Class ImportWizard
         Dim Temp3 As ListViewItem
         For Each Temp In ListViewItemToImport.Items
             If Temp.Checked Then
-                Temp2 = list_option_items.FindItemWithText(Temp.Text)
+                Temp2 = list_option_items.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(x) x.Text = Temp.Text)
                 If Temp2 Is Nothing Then
                     Dim _tempItem As New ListViewItem(Temp.Text)
                     _tempItem.Tag = Temp.Tag
@@ -253,7 +259,7 @@ Public Class ImportWizard
                     list_option_items.Items.Add(_tempItem)
                 End If
             Else
-                Temp3 = list_option_items.FindItemWithText(Temp.Text)
+                Temp3 = list_option_items.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(x) x.Text = Temp.Text)
                 If Temp3 IsNot Nothing Then
                     list_option_items.Items.Remove(Temp3)
                 End If
@@ -333,14 +339,14 @@ Public Class ImportWizard
         While _cw.ReadNextRecord
             ' A non-empty key in column 0 updates that existing product file. A blank key creates
             ' a new product.
-            filekey = _cw.Item(0)
+            filekey = _cw.Item(0).ToLower
             If filekey <> "" Then
                 ' Rows whose key would resolve outside the shop folder are skipped without any
                 ' error.
                 If Not IsKeyInShopFolder(filekey) Then
                     Continue While
                 End If
-                thisProduct = GoProducts.GetProduct(GoApplication.ShopData.GetFilePath & "\" & filekey & ".xml")
+                thisProduct = GoProducts.GetProduct(GoApplication.ShopData.GetFilePath & filekey & ".xml")
             Else
                 ' A new product takes its name from column 1 and its category key from column 2.
                 ' The category key is checked against the shop folder before anything is created.
@@ -349,7 +355,9 @@ Public Class ImportWizard
                 End If
                 Dim _filekeyPath As String = GoApplication.ShopData.GetFilePath()
                 Dim _newFilekey As String = GoApplication.ShopData.GetNextProductKey & ".xml"
-                ProductData.Create(_filekeyPath & _newFilekey, _cw.Item(1), _filekeyPath & _cw.Item(2) & ".xml")
+                ProductData.Create(_filekeyPath & _newFilekey, _cw.Item(1), _filekeyPath & _cw.Item(2).ToLower & ".xml")
+                ' As CreateCategory does: the parent is read again from its file, now listing the new item.
+                GoCategories.DestroyConnection(_filekeyPath & _cw.Item(2).ToLower & ".xml")
                 thisProduct = GoProducts.GetProduct(GoApplication.ShopData.GetFilePath & "\" & _newFilekey)
             End If
             ' Every column of the row is written through reflection, the key column included,
@@ -361,6 +369,8 @@ Public Class ImportWizard
             GoProducts.DestroyConnection(GoApplication.ShopData.GetFilePath & "\" & filekey & ".xml")
         End While
 
+        GoApplication.RepopulateShopTree()
+        Result = True
         Return Result
 
     End Function
@@ -406,12 +416,12 @@ Public Class ImportWizard
             ' Cleared on every record so that an unresolved key never reuses the category from the
             ' previous row.
             thisCategory = Nothing
-            filekey = _cw.Item(0)
+            filekey = _cw.Item(0).ToLower
             If filekey <> "" Then
                 If Not IsKeyInShopFolder(filekey) Then
                     Continue While
                 End If
-                thisCategory = GoCategories.GetCategory(GoApplication.ShopData.GetFilePath & "\" & filekey & ".xml")
+                thisCategory = GoCategories.GetCategory(GoApplication.ShopData.GetFilePath & filekey & ".xml")
             End If
             If thisCategory Is Nothing Then
                 Dim _filekeyPath As String = GoApplication.ShopData.GetFilePath()
@@ -427,13 +437,15 @@ Public Class ImportWizard
                 ' under the shop root node.
                 If _cw.Item(1) = "" Or _cw.Item(1).ToUpper.StartsWith("SH") Then
                     CategoryData.Create(CStr(GoApplication.ShopRootNode.Tag), _filekeyPath & _Filekey, _cw.Item(2))
+                    GoApplication.ShopData.AddCategory(_Filekey.Replace(".xml", ""))
                 Else
                     ' A parent key outside the shop folder skips the whole row, so no category is
                     ' created for it.
                     If Not IsKeyInShopFolder(_cw.Item(1)) Then
                         Continue While
                     End If
-                    CategoryData.Create(_filekeyPath & _cw.Item(1) & ".xml", _filekeyPath & _Filekey, _cw.Item(2))
+                    CategoryData.Create(_filekeyPath & _cw.Item(1).ToLower & ".xml", _filekeyPath & _Filekey, _cw.Item(2))
+                    GoCategories.DestroyConnection(_filekeyPath & _cw.Item(1).ToLower & ".xml")
                 End If
                 thisCategory = GoCategories.GetCategory(GoApplication.ShopData.GetFilePath & "\" & _Filekey)
             End If
@@ -703,27 +715,27 @@ Public Class ImportWizard
     Private Sub AddECS(ByVal _prod As CategoryData, ByVal _functionname As String, ByRef _EPS As String)
         Dim _value As String = ""
         Select Case _functionname
-            Case "GetUniqueID"
+            Case "IEID"
                 _value = _prod.GetUniqueID()
             Case "ParentFile"
                 _value = _prod.ParentFile
-            Case "GetDescription"
+            Case "IEDescription"
                 _value = _prod.GetDescription()
-            Case "GetName"
+            Case "IEName"
                 _value = _prod.GetName()
-            Case "GetMetaTitle"
+            Case "IEMetaTitle"
                 _value = _prod.GetMetaTitle()
-            Case "GetMetadescription"
+            Case "IEMetadescription"
                 _value = _prod.GetMetadescription()
-            Case "GetKeywords"
+            Case "IEKeywords"
                 _value = _prod.GetKeywords()
-            Case "GetHotspot1"
+            Case "IEHotspot1"
                 _value = _prod.GetHotspot1()
-            Case "GetHotspot2"
+            Case "IEHotspot2"
                 _value = _prod.GetHotspot2()
             Case "AltIncFile"
                 _value = _prod.AltIncFile
-            Case "GetActive"
+            Case "IEActive"
                 _value = CStr(_prod.GetActive())
             Case "UserString1"
                 _value = _prod.UserString1
@@ -806,7 +818,7 @@ Public Class ImportWizard
             ' One line is written for each exported item, in the order the values are returned by
             ' the list.
             For Each _datastring In _Export.Values
-                _output.WriteLine(_datastring)
+                _output.WriteLine(_datastring.TrimEnd(","c))
             Next
             _output.Close()
             Return True

@@ -96,6 +96,13 @@ Module Sf4Reflection
         Try
             'returns the property from the Reciever
             CurrentRcvrProp = TypeForAssignmentToReciever.GetProperty(PropertyName)
+            ' The data classes keep their fields in Friend properties and SetX methods (the import wizard's names).
+            If CurrentRcvrProp Is Nothing Then CurrentRcvrProp = TypeForAssignmentToReciever.GetProperty(PropertyName, BindingFlags.Instance Or BindingFlags.NonPublic)
+            If CurrentRcvrProp Is Nothing Then
+                Dim setter As MethodInfo = TypeForAssignmentToReciever.GetMethod(PropertyName, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
+                setter.Invoke(DimensionsReciever, New Object() {Convert.ChangeType(DimensionsPropertyValue, setter.GetParameters()(0).ParameterType)})
+                Exit Sub
+            End If
             'Used to convert the value for the properties from one type to another.
             Dim type_ As Type = CurrentRcvrProp.PropertyType
             ' The value is converted to the property's type, e.g. "42" for an Integer property
