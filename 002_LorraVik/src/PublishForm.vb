@@ -432,7 +432,7 @@ Partial Public Class PublishForm
     Private Sub UploadFiles(ByRef _ftp As LorraVik.FTP.FTPclient, ByVal LocalPath As String, ByVal FTPPath As String)
         Dim fileName As String = ""
         For Each filePath As String In System.IO.Directory.GetFiles(LocalPath)
-            fileName = filePath.Remove(0, filePath.LastIndexOf("\") + 1)
+            fileName = IO.Path.GetFileName(filePath)
             fileName = FTPPath & "/" & fileName
             SendMessage("Uploading", filePath)
             _ftp.Upload(filePath, fileName)
@@ -445,7 +445,7 @@ Partial Public Class PublishForm
     Private Sub UploadDirectory(ByRef _ftp As LorraVik.FTP.FTPclient, ByVal LocalPath As String, ByVal FTPPath As String)
         Dim DirName As String
         Dim ftppath2 As String = ""
-        DirName = LocalPath.Remove(0, LocalPath.LastIndexOf("\") + 1)
+        DirName = IO.Path.GetFileName(LocalPath)
         ftppath2 = FTPPath & "/" & DirName
         SendMessage("Creating", ftppath2)
         _ftp.FtpCreateDirectory(ftppath2)
@@ -460,7 +460,7 @@ Partial Public Class PublishForm
 
         UploadFiles(_ftp, LocalPath, FTPPath)
         For Each path As String In System.IO.Directory.GetDirectories(LocalPath)
-            DirName = path.Remove(0, path.LastIndexOf("\") + 1)
+            DirName = IO.Path.GetFileName(path)
             UploadDirectory(_ftp, path, FTPPath)
             UploadDirectories(_ftp, path, FTPPath & "/" & DirName)
         Next

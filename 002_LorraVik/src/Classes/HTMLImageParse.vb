@@ -120,7 +120,7 @@ Namespace Classes
 
             Do
                 'first find all of the <img tags
-                If result.Substring(indexPosition, 3) = "IMG" Then
+                If result.Substring(indexPosition, 3) = "IMG" AndAlso result.IndexOf("src=" & Chr(34), indexPosition) <> -1 Then
                     'great got one
                     foundImg = result.IndexOf("src=" & Chr(34), indexPosition) + 5
 

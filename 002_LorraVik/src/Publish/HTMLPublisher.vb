@@ -896,7 +896,7 @@ Friend Class HTMLPublisher
                     End If
                     _testFile = _testFile.Remove(0, _testFile.LastIndexOf("\") + 1)
 
-                    If ((_testFile.EndsWith(".gif")) OrElse (_testFile.Equals(".png"))) Then
+                    If ((_testFile.EndsWith(".gif")) OrElse (_testFile.EndsWith(".png"))) Then
                         _testFile = _testFile.Substring(0, _testFile.Length - 3)
                         _testFile += "jpg"
                     End If
@@ -911,7 +911,7 @@ Friend Class HTMLPublisher
                 'update thumbnail image
                 If IO.File.Exists(_thumb) Then
                     Dim catImage As Drawing.Image
-                    catImage = Drawing.Image.FromFile(_thumb)
+                    catImage = Drawing.Image.FromFile(_thumb.Replace("\"c, IO.Path.DirectorySeparatorChar))
                     UpdateString("#SF3.THUMBWIDTH#", catImage.Width.ToString, content, "Category.inc - Product Setion")
                     UpdateString("#SF3.THUMBHEIGHT#", catImage.Height.ToString, content, "Category.inc - Product Setion")
                     catImage.Dispose()
@@ -1080,7 +1080,7 @@ Friend Class HTMLPublisher
                 Dim catImage As Drawing.Image
                 ' Image.FromFile keeps the file locked until Dispose, so each image is disposed
                 ' before it is copied or read again.
-                catImage = Drawing.Image.FromFile(_imagePath)
+                catImage = Drawing.Image.FromFile(_imagePath.Replace("\"c, IO.Path.DirectorySeparatorChar))
                 _imageHeight = catImage.Height
                 _imageWidth = catImage.Width
                 catImage.Dispose()
@@ -1107,20 +1107,20 @@ Friend Class HTMLPublisher
                 ' A .gif name is switched to .jpg because the thumbnail is always saved as JPEG.
                 ' The category list and related-product code make the same switch, so the names
                 ' agree.
-                If thumbpath.EndsWith(".gif") OrElse thumbpath.Equals(".png") Then
+                If thumbpath.EndsWith(".gif") OrElse thumbpath.EndsWith(".png") Then
                     'replace .gif for .jpg
                     thumbpath = thumbpath.Substring(0, thumbpath.Length - 3)
                     thumbpath += "jpg"
                 End If
 
-                If _thumbFile.EndsWith(".gif") OrElse thumbpath.Equals(".png") Then
+                If _thumbFile.EndsWith(".gif") OrElse _thumbFile.EndsWith(".png") Then
                     'replace .gif for .jpg
                     _thumbFile = _thumbFile.Substring(0, _thumbFile.Length - 3)
                     _thumbFile += "jpg"
                 End If
 
                 Dim img As Drawing.Image
-                img = Drawing.Image.FromFile(_thumbfromFile)
+                img = Drawing.Image.FromFile(_thumbfromFile.Replace("\"c, IO.Path.DirectorySeparatorChar))
 
                 Dim Aspect_thumbx As Single = 0.0
                 Dim Aspect_thumby As Single = 0.0
@@ -1669,7 +1669,7 @@ Friend Class HTMLPublisher
             End If
             _testFile = _testFile.Remove(0, _testFile.LastIndexOf("\") + 1)
 
-            If ((_testFile.EndsWith(".gif")) OrElse (_testFile.Equals(".png"))) Then
+            If ((_testFile.EndsWith(".gif")) OrElse (_testFile.EndsWith(".png"))) Then
                 _testFile = _testFile.Substring(0, _testFile.Length - 3)
                 _testFile += "jpg"
             End If
@@ -2837,7 +2837,7 @@ Friend Class HTMLPublisher
                     End If
                 End If
             End If
-            themeImageList.Add(pick)
+            themeImageList.Add(Application.StartupPath & "\themes\" & _currentTheme & "\images\" & IO.Path.GetFileName(x))
         Next
         Return themeImageList
     End Function
@@ -3295,7 +3295,7 @@ Friend Class HTMLPublisher
         ici = GetEncoderInfo("image/jpeg")
 
 
-        image.Save(szFileName, ici, eps)
+        image.Save(szFileName.Replace("\"c, IO.Path.DirectorySeparatorChar), ici, eps)
     End Sub
 
     Private Function GetEncoderInfo(ByVal mimeType As String) As ImageCodecInfo

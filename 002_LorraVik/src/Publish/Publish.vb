@@ -193,7 +193,7 @@ Namespace Publish
                 ' Keeps only the file-name part of the tag, so the key matches the path
                 ' Directory.GetFiles returns.
                 pathvar = pathvar.Remove(0, pathvar.LastIndexOf("\") + 1)
-                pathvar = pathvar.Replace(" ", "_")
+                pathvar = pathvar.Replace(" ", "_").Replace(".info", ".htm")
                 pathvar = shopWebPath + "\" + pathvar
                 publisher.AddRenameItem(pathvar, node.Text)
             Next
@@ -325,10 +325,10 @@ Namespace Publish
                             thumbPath = thumbPath.Substring(0, thumbPath.Length - 3)
                             thumbPath = thumbPath + "jpg"
                         End If
-                        Dim orginalImage As Image = Image.FromFile(imageFile)
+                        Dim orginalImage As Image = Image.FromFile(imageFile.Replace("\"c, IO.Path.DirectorySeparatorChar))
                         ' The thumbnail is always 64 by 64, whatever the source's aspect ratio.
                         Dim thumbnailedImage As Image = orginalImage.GetThumbnailImage(64, 64, New Image.GetThumbnailImageAbort(AddressOf ThumbnailCallback), IntPtr.Zero)
-                        thumbnailedImage.Save(thumbPath, ImageFormat.Jpeg)
+                        thumbnailedImage.Save(thumbPath.Replace("\"c, IO.Path.DirectorySeparatorChar), ImageFormat.Jpeg)
                         If File.Exists(thumbPath) Then
                             File.Copy((thumbPath), (shopWebPath + "\images\thumb") + imgPath, True)
                             ShopHelper.LogEntry("Copying thumb image thumb" + imageFile.Remove(0, imageFile.LastIndexOf("\") + 1))
