@@ -419,4 +419,109 @@ Partial Public Class CategoryPanel
 		GoCategories.DestroyPanel(Category.GetFileName(True))
 		GoApplication.Shopform.RefreshAddButtons()
 	End Sub
+
+	''' <summary>
+	''' The editors' text goes into the HTML areas first; a Save handler can't veto (its delegate
+	''' has no flag, unlike the product panel's).
+	''' </summary>
+	Private Sub ButtonSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSave.Click
+		HTMlUPdate()
+		RaiseEvent Save()
+		SaveCategory()
+		SetStatus(0)
+	End Sub
+
+	Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
+		AskSave(True)
+	End Sub
+
+	''' <summary>
+	''' Publishes this category's node and opens the page the publisher wrote. Any failure,
+	''' including a missing node, is ignored.
+	''' </summary>
+	Private Sub ButtonPublish_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPublish.Click
+		Dim tree As TreeNode = GoApplication.Shopform.GetTreeNodeByXML(Category.GetFileName(True))
+		Try
+			GoApplication.Shopform.PublishTreeNode(tree)
+			Help.ShowHelp(Me, GoApplication.LastPublishedCategory)
+		Catch ex As Exception
+		End Try
+	End Sub
+
+	Private Sub CategoryHotSpot_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CategoryHotSpot1.Click, CategoryHotSpot2.Click
+		Edit()
+	End Sub
+
+	Private Sub SF4_CheckBox_Focus_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles SF4_CheckBox_Focus.GotFocus
+		WebControl1.Control()
+		WebControl2.Control()
+	End Sub
+
+	''' <summary>
+	''' Only the newly checked radio acts. The inc file box is open only for "Alternative INC
+	''' file"; SaveCategory reads the radios.
+	''' </summary>
+	Private Sub Layout_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LabelAltINCFile.CheckedChanged, LabelAlternativeLayout.CheckedChanged, labelStandardLayout.CheckedChanged
+		If Not GoApplication.LoadingComplete OrElse sender.Checked = False Then Exit Sub
+		textboxAltinc.Enabled = LabelAltINCFile.Checked
+		Edit()
+	End Sub
+
+	''' <summary>
+	''' The dialog opens in the folder last used for a picture, which is then remembered. A new
+	''' picture's alt text defaults to its file name when the box is empty.
+	''' </summary>
+	Private Sub buttonImageBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonImageBrowse.Click
+		OFDImage.InitialDirectory = Classes.ShopHelper.GetAttributeFromXML(Application.StartupPath & "\config\persist.xml", "/persist/last_image_path", "path")
+		OFDImage.Filter = "Picture Files|*.jpg; *.png; *.bmp; *.gif|JPG Files (*.jpg)|*.jpg|PNG Files(*.png)|*.png|Bitmap Files (*.bmp)|*.bmp|GIF Files (*.gif)|*.gif"
+		OFDImage.FilterIndex = 1
+		OFDImage.RestoreDirectory = True
+
+		If OFDImage.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+			Classes.GlobalSettingsData.SetLastImagePath(IO.Path.GetDirectoryName(OFDImage.FileName))
+			LoadImage(OFDImage.FileName)
+			If text_image_alt.Text.Equals("") Then
+				text_image_alt.Text = IO.Path.GetFileName(OFDImage.FileName)
+			End If
+			Edit()
+		End If
+	End Sub
+
+	Private Sub buttonImageRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonImageRemove.Click
+		LoadImage("")
+		text_image_alt.Text = ""
+		Edit()
+	End Sub
+
+	' The magnifier: a click switches between the reduced and the full-size picture; hovering
+	' shows it full size until the mouse leaves.
+	Private Sub PictureBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
+		If viewimage.SizeMode = PictureBoxSizeMode.CenterImage Then
+			ShowFullImage()
+		Else
+			ResetImage()
+		End If
+	End Sub
+
+	Private Sub ShowFullImage()
+		viewimage.SizeMode = PictureBoxSizeMode.AutoSize
+		PictureBox1_Resize(Nothing, Nothing)
+	End Sub
+
+	Private Sub ResetImage()
+		viewimage.SizeMode = PictureBoxSizeMode.CenterImage
+		viewimage.Size = New System.Drawing.Size(272, 234)
+		PictureBox1_Resize(Nothing, Nothing)
+	End Sub
+
+	Private Sub PictureBox1_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.MouseHover
+		ShowFullImage()
+	End Sub
+
+	Private Sub PictureBox1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.MouseLeave
+		ResetImage()
+	End Sub
+
+	Private Sub PictureBox1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.Resize
+	End Sub
 End Class

@@ -70,7 +70,7 @@ Module GoInfo
         If FirstInfo Then
             For Each _templInfo As InfoData In _Infos
                 If _templInfo IsNot Nothing Then
-                    GoCategories.SaveCategory(_templInfo.GetFileName)
+                    Saveinfo(_templInfo.GetFileName)
                 End If
             Next
         End If

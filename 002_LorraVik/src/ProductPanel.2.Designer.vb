@@ -2204,6 +2204,7 @@ Partial Class ProductPanel
         '
         'list_categories_destination
         '
+        Me.list_categories_destination.AllowDrop = True
         Me.list_categories_destination.Border.Class = "ListViewBorder"
         Me.list_categories_destination.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.columnCategoryDestination})
         Me.list_categories_destination.FullRowSelect = True
@@ -2269,6 +2270,7 @@ Partial Class ProductPanel
         '
         'list_categories_source
         '
+        Me.list_categories_source.AllowDrop = True
         Me.list_categories_source.Border.Class = "ListViewBorder"
         Me.list_categories_source.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.columnCategorySource})
         Me.list_categories_source.FullRowSelect = True

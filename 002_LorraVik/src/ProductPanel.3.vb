@@ -669,12 +669,6 @@ Partial Public Class ProductPanel
 
         ' Set size of text box
         textDetailedDesc.Size = New Size(352, 64 + anotherHeight)
-        Try
-            ' The description is re-read from the product on every resize. Errors, such as no
-            ' product being set yet, are ignored.
-            textDetailedDesc.Text = Product.GetDescription
-        Catch ex As Exception
-        End Try
 
     End Sub
 

@@ -168,14 +168,14 @@ Partial Public Class ProductPanel
 
         If (OFDImage.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
             ' Saves only the folder. For example, C:\pics\shoe.jpg stores C:\pics.
-            GlobalSettingsData.SetLastImagePath(OFDImage.FileName.Substring(0, OFDImage.FileName.LastIndexOf("\")))
+            GlobalSettingsData.SetLastImagePath(IO.Path.GetDirectoryName(OFDImage.FileName))
 
             Dim temp As String = OFDImage.FileName
             Me.TextImage2.Text = temp
             ' A default alt text is set only when the box is empty, so the user's own text is
             ' kept. For example, C:\pics\shoe.jpg gives "shoe.jpg".
             If (Me.TextAltImage2.Text.Equals("")) Then
-                Me.TextAltImage2.Text = temp.Remove(0, temp.LastIndexOf("\") + 1)
+                Me.TextAltImage2.Text = IO.Path.GetFileName(temp)
             End If
         End If
     End Sub
@@ -187,12 +187,12 @@ Partial Public Class ProductPanel
         OFDImage.RestoreDirectory = True
 
         If (OFDImage.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
-            GlobalSettingsData.SetLastImagePath(OFDImage.FileName.Substring(0, OFDImage.FileName.LastIndexOf("\")))
+            GlobalSettingsData.SetLastImagePath(IO.Path.GetDirectoryName(OFDImage.FileName))
 
             Dim temp As String = OFDImage.FileName
             Me.TextImage3.Text = temp
             If (Me.TextAltImage3.Text.Equals("")) Then
-                Me.TextAltImage3.Text = temp.Remove(0, temp.LastIndexOf("\") + 1)
+                Me.TextAltImage3.Text = IO.Path.GetFileName(temp)
             End If
         End If
     End Sub
@@ -209,6 +209,114 @@ Partial Public Class ProductPanel
     End Sub
 
 #End Region
+#End Region
+
+#Region "Main image"
+
+    ''' <summary>
+    ''' As the pictures 2 and 3, but the main picture is shown (LoadImage keeps its path for
+    ''' SaveProduct).
+    ''' </summary>
+    Private Sub buttonImageBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonImageBrowse.Click
+        OFDImage.InitialDirectory = ShopHelper.GetAttributeFromXML(Application.StartupPath & "\config\persist.xml", "/persist/last_image_path", "path")
+        OFDImage.Filter = "Picture Files|*.jpg; *.png; *.bmp; *.gif|JPG Files (*.jpg)|*.jpg|PNG Files(*.png)|*.png|Bitmap Files (*.bmp)|*.bmp|GIF Files (*.gif)|*.gif"
+        OFDImage.FilterIndex = 1
+        OFDImage.RestoreDirectory = True
+
+        If (OFDImage.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
+            GlobalSettingsData.SetLastImagePath(IO.Path.GetDirectoryName(OFDImage.FileName))
+            LoadImage(OFDImage.FileName)
+            If (Me.text_image_alt.Text.Equals("")) Then
+                Me.text_image_alt.Text = IO.Path.GetFileName(OFDImage.FileName)
+            End If
+            Edit()
+        End If
+    End Sub
+
+    Private Sub buttonImageRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonImageRemove.Click
+        LoadImage("")
+        Me.text_image_alt.Text = ""
+        Edit()
+    End Sub
+
+#End Region
+
+#Region "Categories"
+
+    ' The destination list is what the product belongs to; SaveProduct applies it.
+    Private Sub buttonCategoryAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonCategoryAdd.Click
+        MoveCategories(list_categories_source, list_categories_destination)
+    End Sub
+
+    Private Sub buttonCategoryRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonCategoryRemove.Click
+        MoveCategories(list_categories_destination, list_categories_source)
+    End Sub
+
+    Private Sub buttonCategoryRemoveAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonCategoryRemoveAll.Click
+        For Each _item As ListViewItem In list_categories_destination.Items
+            _item.Selected = True
+        Next
+        MoveCategories(list_categories_destination, list_categories_source)
+    End Sub
+
+    ''' <summary>
+    ''' Moves the selected rows to the other list, with the column narrower when the list scrolls
+    ''' (more than 8 rows), as LoadProduct sets it.
+    ''' </summary>
+    Private Sub MoveCategories(ByVal _from As ListView, ByVal _to As ListView)
+        If _from.SelectedItems.Count = 0 Then Exit Sub
+        For Each _item As ListViewItem In New ArrayList(_from.SelectedItems)
+            _from.Items.Remove(_item)
+            _to.Items.Add(_item)
+        Next
+        columnCategorySource.Width = If(list_categories_source.Items.Count > 8, 219, 236)
+        columnCategoryDestination.Width = If(list_categories_destination.Items.Count > 8, 219, 236)
+        Edit()
+    End Sub
+
+    ''' <summary>
+    ''' A press on a row starts dragging the selected rows to the other list, unless Ctrl is held
+    ''' to add rows to the selection.
+    ''' </summary>
+    Private Sub list_categories_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles list_categories_source.MouseDown, list_categories_destination.MouseDown
+        isSourceCatList = sender Is list_categories_source
+        isDestCatList = sender Is list_categories_destination
+        isCtrlPressed = (Control.ModifierKeys And Windows.Forms.Keys.Control) = Windows.Forms.Keys.Control
+        If Not isCtrlPressed AndAlso e.Button = MouseButtons.Left AndAlso sender.GetItemAt(e.X, e.Y) IsNot Nothing Then
+            sender.DoDragDrop(sender.SelectedItems, DragDropEffects.Move)
+        End If
+    End Sub
+
+    Private Sub list_categories_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles list_categories_source.MouseUp, list_categories_destination.MouseUp
+        isSourceCatList = False
+        isDestCatList = False
+    End Sub
+
+    ' Only rows dragged from the other list may be dropped.
+    Private Sub list_categories_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles list_categories_source.DragEnter, list_categories_destination.DragEnter
+        If (sender Is list_categories_destination AndAlso isSourceCatList) OrElse (sender Is list_categories_source AndAlso isDestCatList) Then
+            e.Effect = DragDropEffects.Move
+        Else
+            e.Effect = DragDropEffects.None
+        End If
+    End Sub
+
+    Private Sub list_categories_destination_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles list_categories_destination.DragDrop
+        If isSourceCatList Then MoveCategories(list_categories_source, list_categories_destination)
+    End Sub
+
+    Private Sub list_categories_source_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles list_categories_source.DragDrop
+        If isDestCatList Then MoveCategories(list_categories_destination, list_categories_source)
+    End Sub
+
+    ' Delete takes the selected categories off the product.
+    Private Sub list_categories_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles list_categories_source.KeyUp, list_categories_destination.KeyUp
+        isCtrlPressed = e.Control
+        If e.KeyCode = Windows.Forms.Keys.Delete AndAlso sender Is list_categories_destination Then
+            MoveCategories(list_categories_destination, list_categories_source)
+        End If
+    End Sub
+
 #End Region
 
 #Region "Data handling"

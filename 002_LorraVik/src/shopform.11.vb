@@ -263,7 +263,11 @@ Partial Public Class ShopForm
     End Sub
     Private Sub Bar2_DockTabClosing(ByVal sender As Object, ByVal e As DevComponents.DotNetBar.DockTabClosingEventArgs) Handles Bar2.DockTabClosing
         e.RemoveDockTab = True
-        Dim oPanel As UserControl = CType(e.DockContainerItem.Control, UserControl)
+        Dim oPanel As UserControl = TryCast(e.DockContainerItem.Control, UserControl)
+        ' An editor asks to save and closes through its own CloseForm, which also drops it from its
+        ' Go* cache; on Cancel it stays open (the tab is only hidden) with its edits.
+        If TypeOf oPanel Is CategoryPanel OrElse TypeOf oPanel Is ProductPanel OrElse TypeOf oPanel Is InfoPanel Then e.RemoveDockTab = CObj(oPanel).AskSave(True)
+        If Not e.RemoveDockTab Then Exit Sub
         ' The container's reference is cleared before Dispose so the closing tab does not keep a
         ' disposed control.
         e.DockContainerItem.Control = Nothing

@@ -90,7 +90,8 @@ namespace PelradexLibrary.Classes
 			foreach (XmlNode node in doc.SelectNodes("/shop/infopages/page"))
 			{
 				XmlElement page = node as XmlElement;
-				if (page != null && page.GetAttribute("id") == id) return page;
+				// Ids are written with spaces (ShopHelper.AddInfoPage) or underscores (the file names).
+				if (page != null && page.GetAttribute("id").Replace(" ", "_") == id) return page;
 			}
 			return null;
 		}

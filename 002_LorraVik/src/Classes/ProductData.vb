@@ -509,8 +509,6 @@ Namespace Classes
         ''' panel that was never set is ignored.
         ''' </summary>
         Friend Sub Dispose()
-            DEF_QAUNTITY = Nothing
-            XML_CURRENT_VERSION = Nothing
             TEMP = Nothing
             myFilename = Nothing
             myPath = Nothing
