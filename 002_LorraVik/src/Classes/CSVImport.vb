@@ -196,8 +196,8 @@ Public Class CSVImport
         ' The folder becomes the driver's Dbq and the file name becomes the table. Example:
         ' "C:\in\shop.csv" gives folder "C:\in" and table "shop.csv". The path must contain a
         ' backslash.
-        Dim fullpath As String = _csvfile.Substring(0, _csvfile.LastIndexOf("\"))
-        Dim fullfile As String = _csvfile.Replace(fullpath, "")
+        Dim fullpath As String = IO.Path.GetDirectoryName(_csvfile)
+        Dim fullfile As String = IO.Path.GetFileName(_csvfile)
 
         If fullfile.StartsWith("\") Then
             fullfile = fullfile.Substring(1, fullfile.Length - 1)
@@ -351,8 +351,8 @@ Public Class CSVImport
         Dim prev_key As Integer
         Dim dt As New DataTable
         Dim iShopKey As Integer
-        Dim fullpath As String = _csvfile.Substring(0, _csvfile.LastIndexOf("\"))
-        Dim fullfile As String = _csvfile.Replace(fullpath, "")
+        Dim fullpath As String = IO.Path.GetDirectoryName(_csvfile)
+        Dim fullfile As String = IO.Path.GetFileName(_csvfile)
 
         If fullfile.StartsWith("\") Then
             fullfile = fullfile.Substring(1, fullfile.Length - 1)

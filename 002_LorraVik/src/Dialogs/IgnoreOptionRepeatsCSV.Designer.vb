@@ -9,6 +9,10 @@ Namespace Dialogs
         Private components As System.ComponentModel.IContainer
         Private checkIgnore As System.Windows.Forms.CheckBox
 
+        Public Sub New()
+            InitializeComponent()
+        End Sub
+
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
             MyBase.Dispose(disposing)
         End Sub
@@ -17,7 +21,31 @@ Namespace Dialogs
             Me.components = New System.ComponentModel.Container()
             Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
             CType(Me.ErrorProvider1, System.ComponentModel.ISupportInitialize).BeginInit()
+            Me.label_message1 = New System.Windows.Forms.Label()
+            Me.checkIgnore = New System.Windows.Forms.CheckBox()
+            Me.buttonOK = New System.Windows.Forms.Button()
             Me.SuspendLayout()
+            '
+            'label_message1
+            '
+            Me.label_message1.Location = New System.Drawing.Point(8, 6)
+            Me.label_message1.Name = "label_message1"
+            Me.label_message1.Size = New System.Drawing.Size(312, 28)
+            '
+            'checkIgnore
+            '
+            Me.checkIgnore.AutoSize = True
+            Me.checkIgnore.Location = New System.Drawing.Point(8, 38)
+            Me.checkIgnore.Name = "checkIgnore"
+            Me.checkIgnore.Text = "Don't show this again"
+            '
+            'buttonOK
+            '
+            Me.buttonOK.Location = New System.Drawing.Point(245, 36)
+            Me.buttonOK.Name = "buttonOK"
+            Me.buttonOK.Size = New System.Drawing.Size(75, 23)
+            Me.buttonOK.Text = "OK"
+            AddHandler Me.buttonOK.Click, AddressOf Me.okButton_Click
             '
             'ErrorProvider1
             '
@@ -26,7 +54,13 @@ Namespace Dialogs
             'IgnoreOptionRepeatsCSV
             '
             Me.ClientSize = New System.Drawing.Size(328, 65)
+            Me.Controls.Add(Me.label_message1)
+            Me.Controls.Add(Me.checkIgnore)
+            Me.Controls.Add(Me.buttonOK)
+            Me.AcceptButton = Me.buttonOK
+            Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
             Me.Name = "IgnoreOptionRepeatsCSV"
+            Me.Text = "Repeated option name"
             CType(Me.ErrorProvider1, System.ComponentModel.ISupportInitialize).EndInit()
             Me.ResumeLayout(False)
 

@@ -128,4 +128,76 @@ Public Class ImportExportTests
         End Try
     End Sub
 
+    ''' <summary>Ribbon Open, then in the shop selector "New from CSV" on the file (the selector opens the new shop).</summary>
+    Private Sub CreateFromCsv(ByVal form As ShopForm, ByVal csv As String, ByVal ParamArray more() As Action(Of Form))
+        Modals(Sub() form.ButtonOpen.PerformClick(),
+               New Action(Of Form)() {Sub(f)
+                    Dim selector As ShopSelector = CType(f, ShopSelector)
+                    selector.OFD.FileName = csv
+                    f.BeginInvoke(New Action(AddressOf selector.ButtonNewFromCSV.PerformClick))
+                End Sub,
+                AddressOf OpenFile}.Concat(more).ToArray())
+    End Sub
+
+    ''' <summary>The file dialog's Open button, on the file name set beforehand.</summary>
+    Private Sub OpenFile(ByVal dialog As Form)
+        CType(dialog.Controls.Cast(Of Control).First(Function(c) TypeOf c Is Button AndAlso c.Text = "Open"), Button).PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub CreateShopFromCsvThroughTheOdbcTextDriver()
+        Dim name As String = "Csv Teas " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim csv As String = Path.Combine(Path.GetTempPath(), name & ".csv")
+        File.WriteAllText(csv, "Name,Id,PID,SDesc,DDesc,MTit,MDesc,MKey,Price,DefQty,Image,Opt1,Opt2" & vbCrLf &
+                          name & ",0,,,""Fine teas, hot"",Tea title,Tea meta,tea;green;,,,,," & vbCrLf &
+                          "Green,1,0,,""Steamed" & vbLf & "or roasted"",,,,,,,," & vbCrLf &
+                          "Gifts,2,0,,,,,,,,,," & vbCrLf &
+                          "Sencha,10,1,,,,,,12.50,2,,""Size,Small,0,Large,2.50""," & vbCrLf &
+                          "Sencha,11,2,,,,,,12.50,1,,," & vbCrLf)
+        Dim form As ShopForm = OpenShopForm(NewShop("Open Shop"))
+        Try
+            CreateFromCsv(form, csv)
+            WaitFor(Function() GoApplication.ShopData.GetName = name AndAlso Not form.timerPopulateShopItems.Enabled)
+            Dim dat As String = GoApplication.ShopData.GetFilePath
+            Dim shop As String = File.ReadAllText(GoApplication.ShopData.GetFileName(True))
+            Assert.Contains("<keywords>tea,green</keywords>", shop)
+            Assert.Contains("<main_description>Fine teas, hot</main_description>", shop)
+            Assert.Contains(GoApplication.ShopData.GetFileName(True), File.ReadAllText(Path.Combine(StartupFolder, "config", "persist.xml")))
+            Assert.Equal("Green:Sencha|Gifts:Sencha", String.Join("|", GoApplication.FindNode("Shop Items").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text & ":" & n.Nodes(0).Text)))
+            Assert.Equal("Steamed" & vbLf & "or roasted", GoCategories.GetCategory(dat & "caaa001.xml").GetDescription())
+            Dim product As String = File.ReadAllText(dat & "praa001.xml")
+            Assert.Contains("<price taxname="""" tax=""0"">12.5</price>", product)
+            Assert.Contains("<category id=""caaa001"" />" & vbLf & "    <category id=""caaa002"" />", product.Replace(vbCrLf, vbLf))
+            Assert.Contains("custom=""1"">" & vbLf & "    <option name=""Small"" price=""0"" />" & vbLf & "    <option name=""Large"" price=""2.50"" />", product.Replace(vbCrLf, vbLf))
+        Finally
+            CloseForm()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OptionCellsTakeSemicolonsAndARepeatedListNameIsDroppedWithANotice()
+        Dim name As String = "Csv Options " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim csv As String = Path.Combine(Path.GetTempPath(), name & ".csv")
+        File.WriteAllText(csv, "Name,Id,PID,SDesc,DDesc,MTit,MDesc,MKey,Price,DefQty,Image,Opt1,Opt2" & vbCrLf &
+                          name & ",0,,,,,,,,,,," & vbCrLf & "Mugs,1,0,,,,,,,,,," & vbCrLf &
+                          "Mug,10,1,,,,,,4,1,,Colour;Red;0;Blue;1.5;,""Colour,Green,0""" & vbCrLf &
+                          "Cup,11,1,,,,,,3,1,,""Colour,Red,0"",Size;Big;0.5" & vbCrLf)
+        Dim form As ShopForm = OpenShopForm(NewShop("Open Shop"))
+        Dim notice As String = ""
+        Try
+            CreateFromCsv(form, csv, Sub(f)
+                                         notice = f.Controls.Find("label_message1", True)(0).Text
+                                         CType(f.Controls.Find("buttonOK", True)(0), Button).PerformClick()
+                                     End Sub)
+            WaitFor(Function() GoApplication.ShopData.GetName = name AndAlso Not form.timerPopulateShopItems.Enabled)
+            Assert.Equal("Repeated option name for product 'Mug'. The second one has been discarded", notice)
+            Dim mug As String = File.ReadAllText(GoApplication.ShopData.GetFilePath & "praa001.xml").Replace(vbCrLf, vbLf)
+            Dim cup As String = File.ReadAllText(GoApplication.ShopData.GetFilePath & "praa002.xml").Replace(vbCrLf, vbLf)
+            Assert.Contains("name=""Colour"" exclude=""0"" custom=""1"">" & vbLf & "    <option name=""Red"" price=""0"" />" & vbLf & "    <option name=""Blue"" price=""1.5"" />" & vbLf & "  </option_set1>" & vbLf & "  <option_set2 name="""" exclude=""0"" custom=""0"" />", mug)
+            Assert.Contains("<option_set2 name=""Size"" exclude=""0"" custom=""1"">" & vbLf & "    <option name=""Big"" price=""0.5"" />", cup)
+        Finally
+            CloseForm()
+        End Try
+    End Sub
+
 End Class
