@@ -894,7 +894,7 @@ Friend Class HTMLPublisher
                     If Not IO.File.Exists(_testFile) Then
                         _testFile = "\noimage.jpg"
                     End If
-                    _testFile = _testFile.Remove(0, _testFile.LastIndexOf("\") + 1)
+                    _testFile = IO.Path.GetFileName(_testFile)
 
                     If ((_testFile.EndsWith(".gif")) OrElse (_testFile.EndsWith(".png"))) Then
                         _testFile = _testFile.Substring(0, _testFile.Length - 3)
@@ -1087,14 +1087,14 @@ Friend Class HTMLPublisher
                 catImage = Nothing
                 _partsImageFile = _imagePath
 
-                _partsImageFile = _partsImageFile.Remove(0, _partsImageFile.LastIndexOf("\") + 1)
+                _partsImageFile = IO.Path.GetFileName(_partsImageFile)
 
                 'Copy main image
                 Dim _fromFile As String = _imagePath
                 Dim _tofile As String = _shopWebPath & "\images\" & _partsImageFile
                 IO.File.Copy(_imagePath, _shopWebPath & "\images\" & _partsImageFile, True)
                 Dim _thumbfromFile As String = _imagePath
-                Dim _thumbFile As String = _thumbfromFile.Remove(0, _thumbfromFile.LastIndexOf("\") + 1)
+                Dim _thumbFile As String = IO.Path.GetFileName(_thumbfromFile)
 
                 'Create thumbs Image Here*********************************************
                 Dim thumbpath As String
@@ -1102,8 +1102,8 @@ Friend Class HTMLPublisher
                 ' then copied to the web images folder, then deleted. The source folder must
                 ' therefore be writable. Example: C:\pics\mug.gif produces C:\pics\thumbmug.jpg,
                 ' then images\thumbmug.jpg.
-                thumbpath = _thumbfromFile.Substring(0, _thumbfromFile.LastIndexOf("\") + 1) & "thumb"
-                thumbpath += _thumbfromFile.Remove(0, _thumbfromFile.LastIndexOf("\") + 1)
+                thumbpath = _thumbfromFile.Substring(0, _thumbfromFile.Length - _thumbFile.Length) & "thumb"
+                thumbpath += _thumbFile
                 ' A .gif name is switched to .jpg because the thumbnail is always saved as JPEG.
                 ' The category list and related-product code make the same switch, so the names
                 ' agree.

@@ -17,24 +17,34 @@ Public Class PublishTests
         GoApplication.Shopform = Nothing
     End Sub
 
-    ''' <summary>A shop with the category "Green Teas" holding "Sencha Fine" at 4.75 with a PNG image.</summary>
+    ''' <summary>
+    ''' A shop with the category "Green Teas" holding "Sencha Fine" at 4.75 with a PNG image picked as a file
+    ''' of this host (as the product editor stores it), and "Genmaicha" at 3.20 with no image.
+    ''' </summary>
     Private Function SmallShop() As String
         Dim file As String = NewShop("Tea Shop")
         Dim dat As String = file.Substring(0, file.LastIndexOf("\") + 1)
         Dim shop As New ShopData(file)
         Dim cat As String = dat & shop.GetNextCategoryKey() & ".xml"
         CategoryData.Create(file, cat, "Green Teas")
-        Dim prod As String = dat & shop.GetNextProductKey() & ".xml"
-        ProductData.Create(prod, "Sencha Fine", cat)
-        Using bmp As New Drawing.Bitmap(40, 20)
-            bmp.Save((dat & "images\sencha.png").Replace("\"c, "/"c), Drawing.Imaging.ImageFormat.Png)
-        End Using
-        Dim p As New ProductData(prod)
-        p.SetPrice(4.75D)
-        p.SetImage(dat & "images\sencha.png")
-        p.Save()
+        Dim ids As New ArrayList
+        For Each name As String In {"Sencha Fine", "Genmaicha"}
+            Dim prod As String = dat & shop.GetNextProductKey() & ".xml"
+            ProductData.Create(prod, name, cat)
+            Dim p As New ProductData(prod)
+            p.SetPrice(If(ids.Count = 0, 4.75D, 3.2D))
+            If ids.Count = 0 Then
+                Dim image As String = (dat & "images\sencha.png").Replace("\"c, "/"c)
+                Using bmp As New Drawing.Bitmap(40, 20)
+                    bmp.Save(image, Drawing.Imaging.ImageFormat.Png)
+                End Using
+                p.SetImage(image)
+            End If
+            p.Save()
+            ids.Add(p.GetID())
+        Next
         Dim c As New CategoryData(cat)
-        c.SetProducts(New ArrayList From {p.GetID()})
+        c.SetProducts(ids)
         c.Save()
         Return file
     End Function
@@ -54,13 +64,16 @@ Public Class PublishTests
             Dim web As String = Publish(form, file)
             Dim category As String = IO.File.ReadAllText(web & "Green_Teas.htm")
             Assert.Contains("<a href=""Sencha_Fine.htm"">Sencha Fine</a>", category)
-            Assert.Contains("$4.75", category)
-            ' The PNG's thumbnail is JPEG data under a .jpg name, as the listing says.
+            Assert.Contains("4.75</td>", category)
+            Assert.Contains("<a href=""Genmaicha.htm"">Genmaicha</a>", category)
+            Assert.Contains("3.20</td>", category)
+            ' The PNG's thumbnail is JPEG data under a .jpg name, as the listing says; no image: the theme's.
             Assert.Contains("images/thumbsencha.jpg", category)
+            Assert.Contains("images/thumbnoimage.jpg", category)
             Assert.Equal(&HD8FF, BitConverter.ToUInt16(IO.File.ReadAllBytes(web & "images\thumbsencha.jpg"), 0))
             Dim product As String = IO.File.ReadAllText(web & "Sencha_Fine.htm")
             Assert.Contains("<h1>Sencha Fine</h1>", product)
-            Assert.Contains("$4.75", product)
+            Assert.Contains("4.75</p>", product)
             Dim css As String = IO.File.ReadAllText(StartupFolder & "\themes\Blue grad fluid theme\sitestyle.css")
             Assert.Equal(css, IO.File.ReadAllText(web & "common\sitestyle.css"))
             Dim index As String = IO.File.ReadAllText(web & "index.html")
@@ -83,7 +96,7 @@ Public Class PublishTests
             ' The editors' Republish: one product page again.
             IO.File.Delete(web & "Sencha_Fine.htm")
             form.PublishTreeNode(ShopHelper.getRefToItemsNode().Nodes(0).Nodes(0))
-            Assert.Contains("$4.75", IO.File.ReadAllText(web & "Sencha_Fine.htm"))
+            Assert.Contains("4.75</p>", IO.File.ReadAllText(web & "Sencha_Fine.htm"))
         Finally
             Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", Nothing)
             CloseShop()
