@@ -82,6 +82,8 @@ Public Class ImportExportTests
             p.SetPrice(12.5D)
             p.SetDescription("Steamed," & vbCrLf & "grassy")
             p.UserString3 = "k3"
+            p.SetShippingPriceAdjustment(1.5D)
+            p.SetShippingPerWeight("2")
             p.Save()
             form.LoadShop(shop)
             WaitFor(Function() Not form.timerPopulateShopItems.Enabled)
@@ -123,6 +125,23 @@ Public Class ImportExportTests
             Assert.StartsWith("""PRAA003"",""Darjeeling"",""caaa001;"",""0"",""1"",", after.Substring(before.Length))
             ' A user number read back from its file is 0.00, the same value.
             Assert.Subset(New HashSet(Of String)(File.ReadAllText(categories).Replace("""0.00""", """0""").Split(ChrW(10))), New HashSet(Of String)(beforeCats.Split(ChrW(10))))
+
+            ' Chosen fields and order: Price unchecked, back to the fields and on again, then Weight moved up.
+            Dim onOrderPage As Integer = 0
+            Wizard(form, "RadExportProduct", products,
+                   Sub(w)
+                       If w.Wizard1.SelectedPage Is w.WizardPage2 Then
+                           For Each item As ListViewItem In w.ListViewItemToImport.Items
+                               item.Checked = {"ID", "Name", "CategoryID", "Price Adjustment", "Weight"}.Contains(item.Text)
+                           Next
+                       ElseIf w.Wizard1.SelectedPage Is w.WizardPage3 Then
+                           onOrderPage += 1
+                           If onOrderPage = 1 Then w.Wizard1.PerformBack() : Return
+                           w.list_option_items.Items(4).Selected = True
+                           w.OptionUp.PerformClick()
+                       End If
+                   End Sub)
+            Assert.StartsWith("""PRAA001"",""Sencha"",""caaa002;"",""2"",""1.5""" & vbLf, File.ReadAllText(products))
         Finally
             CloseForm()
         End Try
@@ -198,6 +217,54 @@ Public Class ImportExportTests
         Finally
             CloseForm()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub CreateDropShopFromASpreadsheet()
+        ' The .xls is written with python3-xlwt: column 13 holds real TRUE/FALSE cells.
+        Dim py As String = Path.GetTempFileName(), xls As String = Path.ChangeExtension(py, ".xls")
+        File.WriteAllText(py, "import sys, xlwt" & vbLf & "b = xlwt.Workbook(); s = b.add_sheet('Sheet1')" & vbLf &
+                          "rows = [['Name', 'Code', 'Short', 'Top', 'Sub', 'Desc', 'Hot', 'Image', 'A', 'B', 'Price', 'C', 'Ship', 'In stock']," &
+                          " ['Mug', '', 'Short mug', 'Kitchen', 'Cups', 'A mug', '<b>hot</b>', '', '', '', 4.5, '', 1.25, True]," &
+                          " ['Plate', '', '', 'Kitchen', 'Plates', '', '', '', '', '', 3, '', 0, False]]" & vbLf &
+                          "[s.write(r, c, v) for r, row in enumerate(rows) for c, v in enumerate(row) if v != '']" & vbLf & "b.save(sys.argv[1])")
+        Process.Start(New ProcessStartInfo("/usr/bin/python3", """" & py & """ """ & xls & """") With {.UseShellExecute = False}).WaitForExit()
+        Dim folder As String = Path.Combine(StartupFolder, "Shops", "DropShop")
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        Dim form As ShopForm = OpenShopForm(NewShop("Open Shop"))
+        Try
+            Modals(Sub() form.ButtonOpen.PerformClick(),
+                   Sub(f)
+                       Dim selector As ShopSelector = CType(f, ShopSelector)
+                       selector.OFD.FileName = xls
+                       f.BeginInvoke(New Action(AddressOf selector.BtnDropShop.PerformClick))
+                   End Sub,
+                   AddressOf OpenFile)
+            WaitFor(Function() GoApplication.ShopData.GetName = "DropShop" AndAlso Not form.timerPopulateShopItems.Enabled)
+            Dim kitchen As TreeNode = GoApplication.FindNode("Kitchen")
+            Assert.Equal("Cups:Mug|Plates:Plate", String.Join("|", kitchen.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text & ":" & n.Nodes(0).Text)))
+            Dim mug As ProductData = GoProducts.GetProduct(CStr(GoApplication.FindNode("Mug").Tag))
+            Assert.Equal({"Short mug", "A mug", "<b>hot</b>", "4.5", "1.25", "False"},
+                         {mug.GetShortDescription(), mug.GetDescription(), mug.GetHotspot1(), CStr(mug.GetPrice()), CStr(mug.GetShippingPriceAdjustment()), CStr(mug.GetOutOfStock())})
+            Assert.True(GoProducts.GetProduct(CStr(GoApplication.FindNode("Plate").Tag)).GetOutOfStock())
+        Finally
+            CloseForm()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CsvReaderTakesTheExportedRowsAsWrittenWithNoRecordAfterTheLastLine()
+        ' As the export writes them: every cell quoted, no comma after the last, a line feed after each row.
+        Dim csv As New PelradexLibrary.Csv.CsvReader(New StringReader("""PRAA001"",""Mug"",""""" & vbLf & """"",""Cup"",""caaa001""" & vbLf), False)
+        Assert.Equal(3, csv.FieldCount)
+        Assert.True(csv.ReadNextRecord())
+        Assert.True(csv.ReadNextRecord())
+        Assert.Equal({"", "Cup", "caaa001"}, {csv.Item(0), csv.Item(1), csv.Item(2)})
+        Assert.False(csv.ReadNextRecord())
+        ' An empty file: no fields, no record (the import then changes nothing).
+        Dim empty As New PelradexLibrary.Csv.CsvReader(New StringReader(""), False)
+        Assert.Equal(0, empty.FieldCount)
+        Assert.False(empty.ReadNextRecord())
     End Sub
 
 End Class
