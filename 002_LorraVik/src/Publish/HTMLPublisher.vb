@@ -1667,7 +1667,7 @@ Friend Class HTMLPublisher
             If Not IO.File.Exists(_testFile) Then
                 _testFile = "\noimage.jpg"
             End If
-            _testFile = _testFile.Remove(0, _testFile.LastIndexOf("\") + 1)
+            _testFile = IO.Path.GetFileName(_testFile)
 
             If ((_testFile.EndsWith(".gif")) OrElse (_testFile.EndsWith(".png"))) Then
                 _testFile = _testFile.Substring(0, _testFile.Length - 3)
@@ -1686,7 +1686,7 @@ Friend Class HTMLPublisher
         'update thumbnail image
         If IO.File.Exists(_thumb) Then
             Dim catImage As Drawing.Image
-            catImage = Drawing.Image.FromFile(_thumb)
+            catImage = Drawing.Image.FromFile(_thumb.Replace("\"c, IO.Path.DirectorySeparatorChar))
 
             UpdateString("#SF3.THUMBWIDTH#", catImage.Width.ToString, RelProdContent, "Related Product - Product Setion")
             UpdateString("#SF3.THUMBHEIGHT#", catImage.Height.ToString, RelProdContent, "Related Product - Product Setion")

@@ -19,7 +19,7 @@ Public Class PublishTests
 
     ''' <summary>
     ''' A shop with the category "Green Teas" holding "Sencha Fine" at 4.75 with a PNG image picked as a file
-    ''' of this host (as the product editor stores it), and "Genmaicha" at 3.20 with no image.
+    ''' of this host (as the product editor stores it), and "Genmaicha" at 3.20 with no image, related to Sencha Fine.
     ''' </summary>
     Private Function SmallShop() As String
         Dim file As String = NewShop("Tea Shop")
@@ -39,6 +39,8 @@ Public Class PublishTests
                     bmp.Save(image, Drawing.Imaging.ImageFormat.Png)
                 End Using
                 p.SetImage(image)
+            Else
+                p.RelatedProduct1 = ids(0) & ".xml"
             End If
             p.Save()
             ids.Add(p.GetID())
@@ -71,6 +73,7 @@ Public Class PublishTests
             Assert.Contains("images/thumbsencha.jpg", category)
             Assert.Contains("images/thumbnoimage.jpg", category)
             Assert.Equal(&HD8FF, BitConverter.ToUInt16(IO.File.ReadAllBytes(web & "images\thumbsencha.jpg"), 0))
+            Assert.Contains("<a href=""Sencha_Fine.htm""><img src=""images/thumbsencha.jpg""", IO.File.ReadAllText(web & "Genmaicha.htm"))
             Dim product As String = IO.File.ReadAllText(web & "Sencha_Fine.htm")
             Assert.Contains("<h1>Sencha Fine</h1>", product)
             Assert.Contains("4.75</p>", product)
@@ -110,6 +113,7 @@ Public Class PublishTests
         Dim port As Integer = FreePort()
         Dim server As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3",
             "-m pyftpdlib -i 127.0.0.1 -p " & port & " -u shopuser -P ""s3cret pw"" -w -d " & root) With {.UseShellExecute = False, .RedirectStandardError = True})
+        server.BeginErrorReadLine() ' its log is read and dropped, so a full pipe never stops it
         Dim file As String = SmallShop()
         Dim form As ShopForm = OpenShop(file)
         Try
