@@ -10,7 +10,7 @@ Public Class ImportExportTests
         For Each f As Form In Application.OpenForms
             seen(f) = 0
         Next
-        Dim n As Integer = 0
+        Dim n As Integer = 0, stuck As Boolean = False
         Dim timer As New Windows.Forms.Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
@@ -22,7 +22,7 @@ Public Class ImportExportTests
                                        Else
                                            ' A step that left its window open fails the test instead of hanging it.
                                            seen(f) += 1
-                                           If seen(f) = 100 Then f.DialogResult = DialogResult.Cancel
+                                           If seen(f) = 100 Then stuck = True : f.DialogResult = DialogResult.Cancel
                                        End If
                                    Next
                                End Sub
@@ -33,6 +33,7 @@ Public Class ImportExportTests
             timer.Dispose()
         End Try
         Assert.Equal(steps.Length, n)
+        Assert.False(stuck, "a window stayed open")
     End Sub
 
     ''' <summary>Ribbon Import / Export: the chooser with the given radio button, then the wizard on the file.</summary>
