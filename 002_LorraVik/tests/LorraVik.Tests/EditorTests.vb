@@ -9,14 +9,17 @@ Imports LorraVik.Classes
 Public Class EditorTests
 
     ' An earlier test's main window stays in GoApplication.Shopform until a tree fill, and LoadShop
-    ' would start that disposed window's timer. Each test starts and ends without it, and without
-    ' editors left in the Go* modules (the program has one window for its whole run).
+    ' would start that disposed window's timer. Each test starts and ends without it, without a
+    ' tree fill pending (its timer would still fire on the closed window), and without editors left
+    ' in the Go* modules (the program has one window for its whole run).
     Private Shared Function OpenShop(ByVal name As String) As ShopForm
         GoApplication.Shopform = Nothing
         Return OpenShopForm(NewShop(name))
     End Function
 
     Private Shared Sub CloseShop()
+        Dim form As ShopForm = Global.LorraVik.My.MyProject.Forms.m_ShopForm
+        If form IsNot Nothing Then form.timerPopulateShopItems.Stop()
         GoProducts.DestroyAll()
         GoCategories.DestroyAll()
         GoInfo.DestroyAll()
@@ -57,6 +60,10 @@ Public Class EditorTests
     Private Shared Sub Raise(ByVal c As Control, ByVal onMethod As String, ByVal e As EventArgs)
         c.GetType().GetMethod(onMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {e})
     End Sub
+
+    Private Shared Function Row(ByVal list As ListView, ByVal text As String) As ListViewItem
+        Return list.Items.Cast(Of ListViewItem).First(Function(i) i.Text = text)
+    End Function
 
     Private Shared Function Xml(ByVal file As String, ByVal xpath As String) As String
         Dim doc As New XmlDocument
@@ -164,6 +171,7 @@ Public Class EditorTests
             p.ButtonSave.PerformClick()
             Assert.Equal("View...", p.LabelStatus.Text)
             Assert.Equal("Green Tea", Xml(prod, "/product/@name"))
+            WaitFor(Function() form.GetTreeNodeByXML(prod).Text = "Green Tea")
             Assert.Equal(4.5D, CDec(Val(Xml(prod, "/product/price"))))
             Dim id As String = Path.GetFileNameWithoutExtension(prod.Replace("\", "/"))
             Assert.NotNull(Xml(cups, "/category/products/product[@id='" & id & "']/@id"))
@@ -197,6 +205,158 @@ Public Class EditorTests
             Assert.Equal("About us", Xml(GoApplication.ShopData.GetFileName(True), "/shop/infopages/page[@id='about']/@metatitle"))
             p.ButtonCancel.PerformClick()
             Assert.DoesNotContain(Tabs(form).Items.Cast(Of Object), Function(i) i.Text = "about.info")
+            ' The tree's meta data dialog for the same page.
+            form.treeViewMain.SelectedNode = form.GetTreeNodeByXML(dat & "about.info")
+            Answer(DialogResult.OK, Sub() GetType(ShopForm).GetMethod("menuEditMeta_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, New Object() {Nothing, Nothing}),
+                   Sub(f) f.Controls.Find("text_keywords", True)(0).Text = "tea, cups")
+            Assert.Equal("tea, cups", Xml(GoApplication.ShopData.GetFileName(True), "/shop/infopages/page[@id='about']/@metakeywords"))
+        Finally
+            CloseShop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClosingAnEditorAsks_YesSavesNoDiscardsCancelKeepsAndItReopens()
+        Dim form As ShopForm = OpenShop("Ask Shop")
+        Try
+            Dim cat As String = NewCategory("Teas")
+            Reload(form)
+            Dim p As CategoryPanel = OpenNode(form, cat)
+            p.txtDescription.Text = "Kept"
+            Answer(DialogResult.Cancel, Sub() p.ButtonCancel.PerformClick())
+            Assert.Same(p, Tabs(form).SelectedDockContainerItem.Control)
+            Assert.Equal("Editing...", p.LabelStatus.Text)
+            Answer(DialogResult.No, Sub() p.ButtonCancel.PerformClick())
+            Assert.DoesNotContain(Tabs(form).Items.Cast(Of Object), Function(i) i.Text = "Teas")
+            Assert.Equal("", New CategoryData(cat).GetDescription())
+            ' Opened again, then closed by the tab's close button.
+            p = OpenNode(form, cat)
+            Assert.Equal("", p.txtDescription.Text)
+            p.txtDescription.Text = "Saved"
+            Dim tab As DevComponents.DotNetBar.DockContainerItem = Tabs(form).SelectedDockContainerItem
+            Answer(DialogResult.Yes, Sub() Tabs(form).CloseDockTab(tab))
+            Assert.True(p.IsDisposed)
+            Assert.Equal("Saved", New CategoryData(cat).GetDescription())
+            Assert.Equal("Saved", CType(OpenNode(form, cat), CategoryPanel).txtDescription.Text)
+        Finally
+            CloseShop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ProductCategories_AddRemoveAllDragDeleteKey_LinkedOnBothSides()
+        Dim form As ShopForm = OpenShop("Link Shop")
+        Try
+            Dim teas As String = NewCategory("Teas")
+            NewCategory("Cups")
+            Dim pots As String = NewCategory("Pots")
+            Dim prod As String = NewProduct("Green", teas)
+            Reload(form)
+            Dim p As ProductPanel = OpenNode(form, prod)
+            p.ProductCategories.PerformClick()
+            Dim src As ListView = p.list_categories_source, dst As ListView = p.list_categories_destination
+            For Each i As ListViewItem In src.Items
+                i.Selected = True
+            Next
+            p.buttonCategoryAdd.PerformClick()
+            Assert.Equal(3, dst.Items.Count)
+            p.buttonCategoryRemoveAll.PerformClick()
+            Assert.Equal(0, dst.Items.Count)
+            ' A press on the source list (beside its rows), then the drop on the other list.
+            src.SelectedItems.Clear()
+            Row(src, "Pots").Selected = True
+            Raise(src, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, src.Height - 5, 0))
+            Dim drag As New DragEventArgs(New DataObject(src.SelectedItems), 0, 0, 0, DragDropEffects.Move, DragDropEffects.None)
+            Raise(dst, "OnDragEnter", drag)
+            Assert.Equal(DragDropEffects.Move, drag.Effect)
+            Raise(dst, "OnDragDrop", drag)
+            Row(src, "Cups").Selected = True
+            p.buttonCategoryAdd.PerformClick()
+            Assert.Equal("Pots|Cups", String.Join("|", dst.Items.Cast(Of ListViewItem).Select(Function(i) i.Text)))
+            dst.SelectedItems.Clear()
+            Row(dst, "Cups").Selected = True
+            Raise(dst, "OnKeyUp", New KeyEventArgs(Windows.Forms.Keys.Delete))
+            Assert.Equal("Pots", String.Join("|", dst.Items.Cast(Of ListViewItem).Select(Function(i) i.Text)))
+            p.ButtonSave.PerformClick()
+            Dim id As String = Path.GetFileNameWithoutExtension(prod.Replace("\", "/"))
+            Assert.Equal(Path.GetFileNameWithoutExtension(pots.Replace("\", "/")), Xml(prod, "/product/categories/category/@id"))
+            Assert.NotNull(Xml(pots, "/category/products/product[@id='" & id & "']/@id"))
+            Assert.Null(Xml(teas, "/category/products/product[@id='" & id & "']/@id"))
+        Finally
+            CloseShop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OptionSlots_ShopListIsReadOnly_CustomListTakesItems()
+        Dim form As ShopForm = OpenShop("Option Shop")
+        Try
+            Dim prod As String = NewProduct("Green", NewCategory("Teas"))
+            Reload(form)
+            GoApplication.ShopData.SetOptionListAdd("Grade")
+            Dim sizes As New PelradexLibrary.Collections.KeyedList
+            sizes.Add("Small", "0")
+            sizes.Add("Large", "1.50")
+            GoApplication.ShopData.SetOptionListItemAdd("Grade", sizes)
+            Dim p As ProductPanel = OpenNode(form, prod)
+            p.ProductOptions.PerformClick()
+            p.combo_option_selection.SelectedItem = "Grade"
+            Assert.Equal("Small|Large", String.Join("|", p.list_option_items.Items.Cast(Of ListViewItem).Select(Function(i) i.Text)))
+            Assert.False(p.buttonOptionItemAdd.Enabled)
+            p.label_option2.Checked = True
+            Answer(DialogResult.Yes, Sub() p.combo_option_selection.SelectedItem = "<Custom>")
+            p.text_option_name.Text = "Colour"
+            Answer(DialogResult.OK, Sub() p.buttonOptionItemAdd.PerformClick(), Sub(f) f.Controls.Find("Myname", True)(0).Text = "Red")
+            p.ButtonSave.PerformClick()
+            Assert.Equal("Grade", Xml(prod, "/product/option_set1/@name"))
+            Assert.Equal("0", Xml(prod, "/product/option_set1/@custom"))
+            Assert.Equal("1", Xml(prod, "/product/option_set2/@custom"))
+            Assert.Equal("Red", Xml(prod, "/product/option_set2/option/@name"))
+        Finally
+            CloseShop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ImageRemove_ClearsPictureAndAltText()
+        Dim form As ShopForm = OpenShop("Image Shop")
+        Try
+            Dim prod As String = NewProduct("Green", NewCategory("Teas"))
+            Reload(form)
+            Dim p As ProductPanel = OpenNode(form, prod)
+            p.ProductImage.PerformClick()
+            Pick(Picture(), Sub() p.buttonImageBrowse.PerformClick())
+            p.ButtonSave.PerformClick()
+            Assert.EndsWith("tea.png", Xml(prod, "/product/image/@file"))
+            p.buttonImageRemove.PerformClick()
+            Assert.Null(p.viewimage.Image)
+            Assert.True(p.labelnoimage.Visible)
+            p.ButtonSave.PerformClick()
+            Assert.Equal("", Xml(prod, "/product/image/@file"))
+            Assert.Equal("", Xml(prod, "/product/image/@alt"))
+        Finally
+            CloseShop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HtmlArea_ImportsAFile_DesignerReturnsItsHtmlOnOkOnly()
+        Dim form As ShopForm = OpenShop("Html Shop")
+        Try
+            Dim cat As String = NewCategory("Teas")
+            Reload(form)
+            Dim p As CategoryPanel = OpenNode(form, cat)
+            p.CategoryHotSpot1.PerformClick()
+            Dim page As String = Path.GetDirectoryName(GoApplication.ShopData.GetFileName(True)) & "/page.htm"
+            File.WriteAllText(page, "<p>Imported</p>")
+            Pick(page, Sub() p.WebControl1.ButtonImportItem.PerformClick())
+            Assert.Equal("<p>Imported</p>", p.WebControl1.GetHtml())
+            Assert.Equal("Editing...", p.LabelStatus.Text)
+            Design("<p>Dropped</p>", DialogResult.Cancel, Sub() p.WebControl1.ButtonHTML.PerformClick())
+            Assert.Equal("<p>Imported</p>", p.WebControl1.GetHtml())
+            Design("<p>Designed</p>", DialogResult.OK, Sub() p.WebControl1.ButtonHTML.PerformClick())
+            p.ButtonSave.PerformClick()
+            Assert.Equal("<p>Designed</p>", Xml(cat, "/category/hot_spot/hotspot1"))
         Finally
             CloseShop()
         End Try
