@@ -116,9 +116,11 @@ Public Class InfoPanel
         SetHtml(Info.GetHtml)
 
         InfoLoadComplete = True
-        LoadingComplete = True
 
+        ' The designer's HTML reaches the text box, whose Edit goes to the selected tab; that is
+        ' still the editor open before this one, so loading is complete only afterwards.
         WebControl1.ButtonHTML_Click(Nothing, Nothing)
+        LoadingComplete = True
         Edit()
     End Sub
 

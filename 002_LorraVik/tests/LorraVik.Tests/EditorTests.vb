@@ -195,21 +195,28 @@ Public Class EditorTests
             Assert.Equal("Editing...", p.lblStatus.Text)
             p.ButtonSave.PerformClick()
             Assert.Equal("<div>Top</div>", File.ReadAllText(dat & "header.info").Trim())
-            ' A missing left page is made from its template.
+            ' A missing left page is made from its template; the saved page stays unchanged.
+            Dim header As InfoPanel = p
             Design("<p>Left</p>", DialogResult.OK, Sub() p = OpenNode(form, dat & "left.info"))
+            Assert.Equal("View...", header.lblStatus.Text)
             p.ButtonSave.PerformClick()
             Assert.Equal("<p>Left</p>", File.ReadAllText(dat & "left.info").Trim())
-            Design("<p>About</p>", DialogResult.OK, Sub() p = OpenNode(form, dat & "about.info"))
-            p.text_metatitle.Text = "About us"
+            ' An info page with a space in its name: its file has "_", its entry in the shop file " ".
+            form.CreateInfoPage(New TreeNode, "Tea Notes")
+            Reload(form)
+            Design("<p>Notes</p>", DialogResult.OK, Sub() p = OpenNode(form, dat & "Tea_Notes.info"))
+            p.text_metatitle.Text = "About tea"
             p.ButtonSave.PerformClick()
-            Assert.Equal("About us", Xml(GoApplication.ShopData.GetFileName(True), "/shop/infopages/page[@id='about']/@metatitle"))
+            Dim page As String = "/shop/infopages/page[@id='Tea Notes']"
+            Assert.Equal("About tea", Xml(GoApplication.ShopData.GetFileName(True), page & "/@metatitle"))
             p.ButtonCancel.PerformClick()
-            Assert.DoesNotContain(Tabs(form).Items.Cast(Of Object), Function(i) i.Text = "about.info")
+            Assert.DoesNotContain(Tabs(form).Items.Cast(Of Object), Function(i) i.Text = "Tea_Notes.info")
             ' The tree's meta data dialog for the same page.
-            form.treeViewMain.SelectedNode = form.GetTreeNodeByXML(dat & "about.info")
+            form.treeViewMain.SelectedNode = form.GetTreeNodeByXML(dat & "Tea_Notes.info")
             Answer(DialogResult.OK, Sub() GetType(ShopForm).GetMethod("menuEditMeta_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, New Object() {Nothing, Nothing}),
                    Sub(f) f.Controls.Find("text_keywords", True)(0).Text = "tea, cups")
-            Assert.Equal("tea, cups", Xml(GoApplication.ShopData.GetFileName(True), "/shop/infopages/page[@id='about']/@metakeywords"))
+            Assert.Equal("tea, cups", Xml(GoApplication.ShopData.GetFileName(True), page & "/@metakeywords"))
+            Assert.Null(Xml(GoApplication.ShopData.GetFileName(True), "/shop/infopages/page[@id='Tea_Notes']/@id"))
         Finally
             CloseShop()
         End Try
