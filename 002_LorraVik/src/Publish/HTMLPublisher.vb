@@ -1233,7 +1233,7 @@ Friend Class HTMLPublisher
                 _2partsImageFile = ""
 
             Else
-                _2partsImageFile = _2partsImageFile.Remove(0, _2partsImageFile.LastIndexOf("\") + 1)
+                _2partsImageFile = IO.Path.GetFileName(_2partsImageFile)
                 AddtoImageUrl("images/" & _2partsImageFile)
                 If IO.File.Exists(productData.Picture2) = True Then
                     IO.File.Copy(productData.Picture2, _shopWebPath & "\images\" & _2partsImageFile, True)
@@ -1281,7 +1281,7 @@ Friend Class HTMLPublisher
                 _3partsImageFile = ""
 
             Else
-                _3partsImageFile = _3partsImageFile.Remove(0, _3partsImageFile.LastIndexOf("\") + 1)
+                _3partsImageFile = IO.Path.GetFileName(_3partsImageFile)
                 AddtoImageUrl("images/" & _3partsImageFile)
                 If IO.File.Exists(productData.Picture3) = True Then
                     IO.File.Copy(productData.Picture3, _shopWebPath & "\images\" & _3partsImageFile, True)

@@ -18,7 +18,7 @@ Public Class PublishTests
     End Sub
 
     ''' <summary>
-    ''' A shop with the category "Green Teas" holding "Sencha Fine" at 4.75 with a PNG image picked as a file
+    ''' A shop with the category "Green Teas" holding "Sencha Fine" at 4.75 with a PNG image (also picture 2) picked as a file
     ''' of this host (as the product editor stores it), and "Genmaicha" at 3.20 with no image, related to Sencha Fine.
     ''' </summary>
     Private Function SmallShop() As String
@@ -39,6 +39,7 @@ Public Class PublishTests
                     bmp.Save(image, Drawing.Imaging.ImageFormat.Png)
                 End Using
                 p.SetImage(image)
+                p.Picture2 = image
             Else
                 p.RelatedProduct1 = ids(0) & ".xml"
             End If
@@ -76,6 +77,7 @@ Public Class PublishTests
             Assert.Contains("<a href=""Sencha_Fine.htm""><img src=""images/thumbsencha.jpg""", IO.File.ReadAllText(web & "Genmaicha.htm"))
             Dim product As String = IO.File.ReadAllText(web & "Sencha_Fine.htm")
             Assert.Contains("<h1>Sencha Fine</h1>", product)
+            Assert.Contains("<p><img src=""images/sencha.png"" width=""40"" height=""20""", product) ' picture 2
             Assert.Contains("4.75</p>", product)
             Dim css As String = IO.File.ReadAllText(StartupFolder & "\themes\Blue grad fluid theme\sitestyle.css")
             Assert.Equal(css, IO.File.ReadAllText(web & "common\sitestyle.css"))
