@@ -65,8 +65,15 @@ Friend Module ShopFormHarness
 
     Friend Sub CloseShopForm()
         If Global.LorraVik.My.MyProject.Forms.m_ShopForm IsNot Nothing Then
+            ' The editor caches are modules: empty them while their window still stands, so the
+            ' next test starts clean.
+            GoApplication.Shopform = Global.LorraVik.My.MyProject.Forms.ShopForm
+            GoProducts.DestroyAll()
+            GoCategories.DestroyAll()
+            GoInfo.DestroyAll()
             Global.LorraVik.My.MyProject.Forms.ShopForm.Dispose()
         End If
+        GoApplication.Shopform = Nothing
         GoApplication.ShopData = Nothing
     End Sub
 
