@@ -8,23 +8,11 @@ Imports LorraVik.Classes
 <Collection("ShopForm")>
 Public Class EditorTests
 
-    ' An earlier test's main window stays in GoApplication.Shopform until a tree fill, and LoadShop
-    ' would start that disposed window's timer. Each test starts and ends without it, without a
-    ' tree fill pending (its timer would still fire on the closed window), and without editors left
-    ' in the Go* modules (the program has one window for its whole run).
-    Private Shared Function OpenShop(ByVal name As String) As ShopForm
-        GoApplication.Shopform = Nothing
-        Return OpenShopForm(NewShop(name))
-    End Function
-
+    ' A tree fill still pending when a test ends would run on the closed window (its timer still fires).
     Private Shared Sub CloseShop()
         Dim form As ShopForm = Global.LorraVik.My.MyProject.Forms.m_ShopForm
         If form IsNot Nothing Then form.timerPopulateShopItems.Stop()
-        GoProducts.DestroyAll()
-        GoCategories.DestroyAll()
-        GoInfo.DestroyAll()
         CloseShopForm()
-        GoApplication.Shopform = Nothing
     End Sub
 
     Private Shared Function NewCategory(ByVal name As String) As String
@@ -121,7 +109,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub J9_CategoryOpensFromTheTreeEditsSavesPublishes()
-        Dim form As ShopForm = OpenShop("Cat Shop")
+        Dim form As ShopForm = OpenShopForm(NewShop("Cat Shop"))
         Try
             Dim cat As String = NewCategory("Teas")
             Reload(form)
@@ -154,7 +142,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub J10_ProductOpensFromTheTreeEditsSavesCloses()
-        Dim form As ShopForm = OpenShop("Prod Shop")
+        Dim form As ShopForm = OpenShopForm(NewShop("Prod Shop"))
         Try
             Dim teas As String = NewCategory("Teas")
             Dim cups As String = NewCategory("Cups")
@@ -186,7 +174,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub J11_LayoutAndInfoPagesOpenThroughTheDesignerAndSave()
-        Dim form As ShopForm = OpenShop("Info Shop")
+        Dim form As ShopForm = OpenShopForm(NewShop("Info Shop"))
         Try
             Dim dat As String = GoApplication.ShopData.GetFilePath
             Dim p As InfoPanel = Nothing
@@ -224,7 +212,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub ClosingAnEditorAsks_YesSavesNoDiscardsCancelKeepsAndItReopens()
-        Dim form As ShopForm = OpenShop("Ask Shop")
+        Dim form As ShopForm = OpenShopForm(NewShop("Ask Shop"))
         Try
             Dim cat As String = NewCategory("Teas")
             Reload(form)
@@ -252,7 +240,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub ProductCategories_AddRemoveAllDragDeleteKey_LinkedOnBothSides()
-        Dim form As ShopForm = OpenShop("Link Shop")
+        Dim form As ShopForm = OpenShopForm(NewShop("Link Shop"))
         Try
             Dim teas As String = NewCategory("Teas")
             NewCategory("Cups")
@@ -296,7 +284,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub OptionSlots_ShopListIsReadOnly_CustomListTakesItems()
-        Dim form As ShopForm = OpenShop("Option Shop")
+        Dim form As ShopForm = OpenShopForm(NewShop("Option Shop"))
         Try
             Dim prod As String = NewProduct("Green", NewCategory("Teas"))
             Reload(form)
@@ -326,7 +314,7 @@ Public Class EditorTests
 
     <Fact>
     Public Sub ImageRemove_ClearsPictureAndAltText()
-        Dim form As ShopForm = OpenShop("Image Shop")
+        Dim form As ShopForm = OpenShopForm(NewShop("Image Shop"))
         Try
             Dim prod As String = NewProduct("Green", NewCategory("Teas"))
             Reload(form)
@@ -347,8 +335,8 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub HtmlArea_ImportsAFile_DesignerReturnsItsHtmlOnOkOnly()
-        Dim form As ShopForm = OpenShop("Html Shop")
+    Public Sub HtmlAreas_TypedOrImported_DesignerReturnsItsHtmlOnOkOnly()
+        Dim form As ShopForm = OpenShopForm(NewShop("Html Shop"))
         Try
             Dim cat As String = NewCategory("Teas")
             Reload(form)
@@ -364,6 +352,13 @@ Public Class EditorTests
             Design("<p>Designed</p>", DialogResult.OK, Sub() p.WebControl1.ButtonHTML.PerformClick())
             p.ButtonSave.PerformClick()
             Assert.Equal("<p>Designed</p>", Xml(cat, "/category/hot_spot/hotspot1"))
+            ' Typed into the box: Save takes the text from it.
+            p.CategoryHotSpot2.PerformClick()
+            p.WebControl2.HTMLTextBox.Focus()
+            p.WebControl2.HTMLTextBox.Text = "<p>Typed</p>"
+            Assert.Equal("Editing...", p.LabelStatus.Text)
+            p.ButtonSave.PerformClick()
+            Assert.Equal("<p>Typed</p>", Xml(cat, "/category/hot_spot/hotspot2"))
         Finally
             CloseShop()
         End Try
