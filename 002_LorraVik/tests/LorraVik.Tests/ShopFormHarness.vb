@@ -68,6 +68,7 @@ Friend Module ShopFormHarness
             ' The editor caches are modules: empty them while their window still stands, so the
             ' next test starts clean.
             GoApplication.Shopform = Global.LorraVik.My.MyProject.Forms.ShopForm
+            GoApplication.Shopform.timerPopulateShopItems.Enabled = False
             GoProducts.DestroyAll()
             GoCategories.DestroyAll()
             GoInfo.DestroyAll()
