@@ -384,6 +384,7 @@ Public Class SF4BaseForm
         ' can also be processed in the meantime.
         Application.DoEvents()
         done = 0
+        validated.Clear()
         ' Only top-level item nodes are listed here. Validatenode recurses into their children.
         For Each node In ShopHelper.getRefToItemsNode.Nodes
             Application.DoEvents()
@@ -457,6 +458,7 @@ Public Class SF4BaseForm
             info.Show()
             info.BringToFront()
 
+            validated.Clear()
             For Each node In ShopHelper.getRefToItemsNode.Nodes
                 Validatenode(node, True)
             Next
@@ -464,7 +466,9 @@ Public Class SF4BaseForm
             info = Nothing
         End If
     End Sub
+    Private validated As New ArrayList ' files checked in this run: a file under two parents is checked (and price fixed) once
     Private Sub Validatenode(ByVal _node As TreeNode, Optional ByVal _pricefix As Boolean = False)
+        If validated.Contains(_node.Tag) Then Exit Sub Else validated.Add(_node.Tag)
 
 
         ' Each node is checked before its children, depth first, with a new checker per node.
@@ -497,10 +501,10 @@ Public Class SF4BaseForm
         ' The name has one-minute resolution. A second backup in the same minute reuses the path.
         Dim backupdate As String = String.Concat( _
                     Now.Year.ToString, _
-                    Now.Month.ToString, _
-                    Now.Day.ToString, _
-                    Now.Hour.ToString, _
-                    Now.Minute.ToString)
+                    Now.Month.ToString("00"), _
+                    Now.Day.ToString("00"), _
+                    Now.Hour.ToString("00"), _
+                    Now.Minute.ToString("00"))
 
         zipPath = GoApplication.StartupPath & "\backup\" & GoApplication.ShopData.GetName & backupdate & ".SF4"
         ' CreateNew throws if the file exists, so an existing archive is opened with Truncate and

@@ -175,7 +175,7 @@ Public Class ShopSelector
         Dim file As XmlDocument
 
         'check if shop is open
-        If Not (GoApplication.Shopform.CurrentShopName.Equals(Me.listViewSelection.SelectedItems.Item(0).Text) = False) Then
+        If GoApplication.Shopform IsNot Nothing AndAlso Not (GoApplication.Shopform.CurrentShopName.Equals(Me.listViewSelection.SelectedItems.Item(0).Text) = False) Then
 
             SFASK.AskQuestion("This shop is currently open, please close it first", "Delete Shop Error")
 
@@ -243,7 +243,7 @@ Public Class ShopSelector
     Private Sub buttonEdit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles buttonEdit.Click
 
         'check if shop is open
-        If Not (GoApplication.Shopform.CurrentShopName.Equals(Me.listViewSelection.SelectedItems.Item(0).Text) = False) Then
+        If GoApplication.Shopform IsNot Nothing AndAlso Not (GoApplication.Shopform.CurrentShopName.Equals(Me.listViewSelection.SelectedItems.Item(0).Text) = False) Then
 
             SFASK.AskQuestion("This shop is currently open, please close it first", "Edit Shop Error")
 
@@ -255,6 +255,7 @@ Public Class ShopSelector
         Dim shopList As PelradexLibrary.Collections.KeyedList
         Dim viewItem As ListViewItem
         Dim editShop As ShopWizard
+        Dim openShop As ShopData = GoApplication.ShopData ' the wizard's ShopData loads replace it
 
         shopList = New PelradexLibrary.Collections.KeyedList
 
@@ -284,6 +285,7 @@ Public Class ShopSelector
             Me.buttonEdit.Enabled = True
 
         End If
+        GoApplication.ShopData = openShop
 
     End Sub
 

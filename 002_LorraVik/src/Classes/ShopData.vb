@@ -1045,7 +1045,7 @@ Namespace Classes
             XmlWriter.WriteEndElement()
             XmlWriter.WriteEndElement()
             'Create a shopoption node
-            XmlWriter.WriteStartElement("ShopOptions")
+            XmlWriter.WriteStartElement("shopoptions")
             XmlWriter.WriteEndElement()
             XmlWriter.WriteStartElement("main_description")
             XmlWriter.WriteEndElement()
