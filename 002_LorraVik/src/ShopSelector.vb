@@ -331,6 +331,7 @@ Public Class ShopSelector
         'create a new shop
         If _FromCSV = False Then
 
+            Dim openShop As ShopData = GoApplication.ShopData ' the wizard's ShopData loads replace it
             Dim newShop As New ShopWizard("", shopList)
             newShop.BringToFront()
 
@@ -344,6 +345,7 @@ Public Class ShopSelector
 
             Else
 
+                GoApplication.ShopData = openShop
                 Exit Sub
 
             End If

@@ -188,6 +188,7 @@ Public Class ShopWizard
     Private Sub Wizard1_FinishButtonClick(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Wizard1.FinishButtonClick
 
         Dim shopPath As String
+        If Not checkShopName() Then e.Cancel = True : Exit Sub
 
         If isNewShop Then
 

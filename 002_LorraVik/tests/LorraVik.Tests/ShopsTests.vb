@@ -142,6 +142,42 @@ Public Class ShopsTests
     End Sub
 
     <Fact>
+    Public Sub WizardFinishRefusesANameAlreadyListed()
+        Dim form As ShopForm = Open(NewShop("Open"))
+        Dim taken As String = Unique("Taken"), name As String = Unique("Mine")
+        Listed(NewShop(taken))
+        Dim file As String = Listed(NewShop(name))
+        Dim finishWith As Func(Of ShopWizard, String) = Function(wiz)
+                                                            wiz.text_shop_name.Text = taken
+                                                            For i As Integer = 1 To 4
+                                                                wiz.Wizard1.PerformNext()
+                                                            Next
+                                                            Answer(DialogResult.OK, Sub() wiz.Wizard1.PerformFinish()) ' "already exists"
+                                                            Return wiz.text_shop_name.Text
+                                                        End Function
+        Try
+            InSelector(form, Sub(sel)
+                                 ' A new shop: the name box is emptied and nothing is built.
+                                 Answer(DialogResult.Cancel, Sub() sel.buttonCreate.PerformClick(),
+                                        Sub(w) Assert.Equal("", finishWith(CType(w, ShopWizard))))
+                                 ' An edited shop gets its own name back, which the next Finish keeps.
+                                 SelectRow(sel.listViewSelection, name)
+                                 Answer(DialogResult.OK, Sub() sel.buttonEdit.PerformClick(),
+                                        Sub(w)
+                                            Assert.Equal(name, finishWith(CType(w, ShopWizard)))
+                                            CType(w, ShopWizard).Wizard1.PerformFinish()
+                                        End Sub)
+                                 Assert.Single(sel.listViewSelection.Items.Cast(Of ListViewItem), Function(i) i.Text = taken)
+                             End Sub)
+            Assert.False(Directory.Exists(StartupFolder & "\Shops\" & taken))
+            Assert.Equal(form.CurrentShopPath, GoApplication.ShopData.GetFilePath) ' still the open shop
+            Assert.Equal(name, Xml(file, "/shop/@name"))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J24_WizardEditsDetailsOfAnotherShopOnly()
         Dim current As String = Unique("Open"), name As String = Unique("Edit")
         Dim form As ShopForm = Open(NewShop(current))
