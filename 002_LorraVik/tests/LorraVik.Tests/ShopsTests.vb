@@ -33,22 +33,9 @@ Public Class ShopsTests
         Return doc.SelectSingleNode("/persist/shops").InnerXml
     End Function
 
-    ''' <summary>
-    ''' The main window behind the check. The harness's previous window is gone, but GoApplication.Shopform
-    ''' still names it (its timer would run again) and its editors stay cached: both are cleared, as
-    ''' TidyShop does when a shop is left and as at program start.
-    ''' </summary>
-    Private Shared Function Open(ByVal file As String) As ShopForm
-        CloseAll()
-        Return OpenShopForm(file)
-    End Function
-
+    ''' <summary>Closes the main window; the shops the test listed leave persist.xml.</summary>
     Private Shared Sub CloseAll()
-        GoProducts.DestroyAll()
-        GoCategories.DestroyAll()
-        GoInfo.DestroyAll()
         CloseShopForm()
-        GoApplication.Shopform = Nothing
         ResetPersist()
     End Sub
 
@@ -88,7 +75,7 @@ Public Class ShopsTests
 
     <Fact>
     Public Sub J22_SelectorListsShopsByNameAndOpensOne()
-        Dim form As ShopForm = Open(NewShop("Open"))
+        Dim form As ShopForm = OpenShopForm(NewShop("Open"))
         Dim a As String = Unique("Alpha"), b As String = Unique("Beta")
         GlobalSettingsData.SetLastLoadedShop(Listed(NewShop(a)))
         Listed(NewShop(b))
@@ -108,7 +95,7 @@ Public Class ShopsTests
 
     <Fact>
     Public Sub J23_WizardBuildsShopRegistersAndOpensIt()
-        Dim form As ShopForm = Open(NewShop("Open"))
+        Dim form As ShopForm = OpenShopForm(NewShop("Open"))
         Dim name As String = Unique("Wiz")
         Dim keys As String = StartupFolder & "\config\keys.xml"
         Dim keysText As String = IO.File.ReadAllText(keys)
@@ -143,7 +130,7 @@ Public Class ShopsTests
 
     <Fact>
     Public Sub WizardFinishRefusesANameAlreadyListed()
-        Dim form As ShopForm = Open(NewShop("Open"))
+        Dim form As ShopForm = OpenShopForm(NewShop("Open"))
         Dim taken As String = Unique("Taken"), name As String = Unique("Mine")
         Listed(NewShop(taken))
         Dim file As String = Listed(NewShop(name))
@@ -180,7 +167,7 @@ Public Class ShopsTests
     <Fact>
     Public Sub J24_WizardEditsDetailsOfAnotherShopOnly()
         Dim current As String = Unique("Open"), name As String = Unique("Edit")
-        Dim form As ShopForm = Open(NewShop(current))
+        Dim form As ShopForm = OpenShopForm(NewShop(current))
         Listed(GoApplication.ShopData.GetFileName(True))
         Dim file As String = Listed(NewShop(name))
         Try
@@ -211,7 +198,7 @@ Public Class ShopsTests
 
     <Fact>
     Public Sub J25_DeleteRemovesFolderAndRegistrationBeforeAShopWasShown()
-        Dim form As ShopForm = Open(NewShop("Open"))
+        Dim form As ShopForm = OpenShopForm(NewShop("Open"))
         Dim name As String = Unique("Gone")
         Dim file As String = Listed(NewShop(name))
         Dim folder As String = Path.GetDirectoryName(Path.GetDirectoryName(file.Replace("\", "/")))
@@ -231,7 +218,7 @@ Public Class ShopsTests
 
     <Fact>
     Public Sub J28_ExpandShopBoxesFollowEachOtherIntoPersist()
-        Dim form As ShopForm = Open(NewShop("Open"))
+        Dim form As ShopForm = OpenShopForm(NewShop("Open"))
         Try
             InSelector(form, Sub(sel)
                                  Dim state As Func(Of String) = Function() sel.checkExpandShop.Checked & "|" & sel.checkExpandShop2.Checked & "|" & Xml(Persist, "/persist/expand_shop/text()")
@@ -255,7 +242,7 @@ Public Class ShopsTests
         CategoryData.Create(file, cat, "Teas")
         ProductData.Create(prod, "Green Tea", cat)
         Directory.CreateDirectory(StartupFolder & "\backup") ' made by the build beside the program
-        Dim form As ShopForm = Open(file)
+        Dim form As ShopForm = OpenShopForm(file)
         Dim kept As String = Path.GetTempPath & Unique("kept") & ".SF4"
         Try
             Answer(DialogResult.Cancel, Sub() form.ButtonArchive.PerformClick(),
@@ -311,7 +298,7 @@ Public Class ShopsTests
             IO.File.WriteAllText(dat & c & ".xml", "<category id=""" & c & """ name=""" & c & """ active=""1"" version=""4.0""><categories /><products><product id=""prold"" /></products></category>")
         Next
         IO.File.WriteAllText(dat & "prold.xml", "<product id=""prold"" name=""Old Tea"" active=""1"" version=""4.0""><price>1999</price><categories /></product>")
-        Dim form As ShopForm = Open(file)
+        Dim form As ShopForm = OpenShopForm(file)
         Try
             form.ButtonValidatetoLatest.PerformClick()
             Assert.Equal("4.4|1999|caold1,caold2|hot_spot", Xml(dat & "prold.xml", "/product/@version") & "|" & Xml(dat & "prold.xml", "/product/price/text()") & "|" &
