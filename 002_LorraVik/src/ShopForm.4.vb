@@ -92,7 +92,7 @@ Partial Public Class ShopForm
                     list_chosen_links_main_form.Items.Add(item)
                 Next
                 Edit()
-                buttonLinkDelete.Enabled = IIf(list_chosen_links_main_form.Items.Count = 0, True, False)
+                buttonLinkDelete.Enabled = IIf(list_chosen_links_main_form.Items.Count = 0, False, True)
         End Select
     End Sub
 

@@ -405,7 +405,13 @@ Partial Public Class ShopForm
     End Sub
 
     Private Sub button_zone_delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_zone_delete.Click
-
+        ' The rows of list_zones stand in the same order as the shop's zones.
+        Dim index As Integer = Me.list_zones.SelectedIndices(0)
+        GoApplication.ShopData.getZoneDetails.RemoveAt(index)
+        Me.list_zones.Items.RemoveAt(index)
+        Me.button_zone_edit.Enabled = False
+        Me.button_zone_delete.Enabled = False
+        Edit()
     End Sub
 
     Private Sub buttonLinkAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonLinkAdd.Click
@@ -735,7 +741,13 @@ Partial Public Class ShopForm
     Private Sub treeViewLinks_DragDrop(ByVal sender As Object, ByVal args As System.Windows.Forms.DragEventArgs)
     End Sub
 
-    Private Sub list_chosen_links_DragEnter(ByVal sender As Object, ByVal args As System.Windows.Forms.DragEventArgs)
+    Private Sub treeviewlinks_ItemDrag(ByVal sender As Object, ByVal args As System.Windows.Forms.ItemDragEventArgs) Handles treeviewlinks.ItemDrag
+        ' A drop on the links list adds the links tree's selected node, so the dragged one is selected.
+        treeviewlinks.SelectedNode = CType(args.Item, TreeNode)
+        treeviewlinks.DoDragDrop(treeviewlinks.SelectedNode.Text, DragDropEffects.Copy)
+    End Sub
+
+    Private Sub list_chosen_links_DragEnter(ByVal sender As Object, ByVal args As System.Windows.Forms.DragEventArgs) Handles list_chosen_links_main_form.DragEnter
         args.Effect = DragDropEffects.Copy
     End Sub
 

@@ -21,7 +21,7 @@ Partial Public Class ShopForm
     ''' <remarks>
     ''' ADD LINK, from treeLinks to list_chosen_links_main_form
     ''' </remarks>
-    Private Sub list_chosen_links_DragDrop(ByVal sender As System.Object, ByVal args As System.Windows.Forms.DragEventArgs)
+    Private Sub list_chosen_links_DragDrop(ByVal sender As System.Object, ByVal args As System.Windows.Forms.DragEventArgs) Handles list_chosen_links_main_form.DragDrop
         ' The 10-link cap is checked before the selection, so a full list refuses every drop with
         ' the same message.
         If list_chosen_links_main_form.Items.Count = 10 Then
@@ -427,7 +427,7 @@ Partial Public Class ShopForm
         'Load language into combobox
         ComboBoxItem1.Items.Clear()
         For Each itm As String In Language.Language.availableLanguages
-            Dim newitem As New DevComponents.DotNetBar.ComboBoxItem(itm, itm)
+            Dim newitem As New DevComponents.Editors.ComboItem With {.Text = itm}
             ComboBoxItem1.Items.Add(newitem)
             ' The entry matching the current language is preselected.
             If itm = Language.Language.currentLanguage Then
@@ -465,7 +465,7 @@ Partial Public Class ShopForm
                     tmpButton.Text = tmpButton.Text.Substring(0, 18) & "..."
                 End If
                 ' The Tag and tooltip both keep the full theme folder path.
-                tmpButton.Tag = _themeCandidate
+                tmpButton.Tag = tmp_ThemeFolder & "\" & IO.Path.GetFileName(_themeCandidate)
                 GalleryContainerThemes.SubItems.Add(tmpButton)
                 AddHandler tmpButton.Click, AddressOf ThemeButtonClick
                 AddHandler tmpButton.MouseDown, AddressOf ThemeButtonMouseDown

@@ -126,7 +126,7 @@ Partial Public Class ShopForm
         Else
             Me.ThreadSet(Me.combo_currency, "Text", "$")
         End If
-        Me.ThreadSet(Me.combo_currency, "SelectedItem", 1)
+        Me.ThreadSet(Me.combo_currency, "SelectedItem", Me.combo_currency.Text)
         Me.ThreadSet(Me.text_metatitle, "Text", GoApplication.ShopData.GetMetaTitle)
         Me.ThreadSet(Me.text_metadescription, "Text", GoApplication.ShopData.GetMetadescription)
         Me.ThreadSet(Me.text_keywords, "Text", GoApplication.ShopData.GetKeywords)
@@ -275,7 +275,7 @@ Partial Public Class ShopForm
              "Full Name    = " & GoApplication.ShopData.GetFullname & "<BR>" & _
              "Company Name = " & GoApplication.ShopData.GetCompanyName & "<BR>" & _
              "Telephone    = " & GoApplication.ShopData.GetTelephone & "<BR>"
-            Me.ThreadSet(Me, "firstLoad", False)
+            Sf4firstLoad = False
         End If
 
         SetOptionControls()
@@ -303,7 +303,7 @@ Partial Public Class ShopForm
     Private Function TidyShop() As Boolean
         ' On first load nothing is open yet, so no save prompt is shown and no editors are
         ' destroyed.
-        If Sf4firstLoad Then Return False
+        If Sf4firstLoad Then Return True
 
         ' True only when no save prompt was cancelled. Only then are the open product, category
         ' and info editors destroyed.
@@ -413,12 +413,14 @@ Partial Public Class ShopForm
         ElseIf ButtonPrevious2.Text.Equals(GoApplication.ShopData.GetName()) Then
             ButtonPrevious2.Tag = ButtonPrevious1.Tag
             ButtonPrevious2.Text = ButtonPrevious1.Text
+            ButtonPrevious1.Tag = GoApplication.ShopData.GetFileName(True)
             ButtonPrevious1.Text = GoApplication.ShopData.GetName()
         ElseIf ButtonPrevious3.Text.Equals(GoApplication.ShopData.GetName()) Then
             ButtonPrevious3.Tag = ButtonPrevious2.Tag
             ButtonPrevious3.Text = ButtonPrevious2.Text
             ButtonPrevious2.Tag = ButtonPrevious1.Tag
             ButtonPrevious2.Text = ButtonPrevious1.Text
+            ButtonPrevious1.Tag = GoApplication.ShopData.GetFileName(True)
             ButtonPrevious1.Text = GoApplication.ShopData.GetName()
         ElseIf ButtonPrevious4.Text.Equals(GoApplication.ShopData.GetName()) Then
             ButtonPrevious4.Tag = ButtonPrevious3.Tag
@@ -427,6 +429,7 @@ Partial Public Class ShopForm
             ButtonPrevious3.Text = ButtonPrevious2.Text
             ButtonPrevious2.Tag = ButtonPrevious1.Tag
             ButtonPrevious2.Text = ButtonPrevious1.Text
+            ButtonPrevious1.Tag = GoApplication.ShopData.GetFileName(True)
             ButtonPrevious1.Text = GoApplication.ShopData.GetName()
         ElseIf ButtonPrevious1.Tag.Equals("") Then
             ButtonPrevious1.Tag = GoApplication.ShopData.GetFileName(True)
@@ -531,7 +534,8 @@ Partial Public Class ShopForm
     End Function
 
     Public Sub EnsureNodeIsVisible(ByVal node As TreeNode)
-        If node Is Nothing Then Exit Sub
+        ' A node of an earlier fill of the tree is no longer in it (Mono would select it all the same).
+        If node Is Nothing OrElse node.TreeView IsNot treeViewMain Then Exit Sub
         With treeViewMain
             .SelectedNode = node
             ' Stops when the node could not be selected in this tree.

@@ -23,6 +23,8 @@ Partial Public Class ShopForm
         SetZoneType(zone.policy)
 
         Me.text_zone_title.Text = zone.getTitle()
+        ' The zone shown is the one its details are saved to, whatever its title box then holds.
+        Me.text_zone_title.Tag = zone
         ' The cost group caption follows the zone title, as in "Europe" giving "Europe costs".
         Me.group_zone_costs.Text = Me.text_zone_title.Text & " costs"
         Me.text_zone_description.Text = zone.getDescription()
@@ -141,7 +143,7 @@ Partial Public Class ShopForm
 
     ''' <summary>
     ''' With no zone row selected, a new zone is built from the title. Otherwise the zone is
-    ''' looked up by the title as typed, not by the selected row.
+    ''' the one LoadZone last showed (kept in the title box's Tag), not the selected row.
     ''' </summary>
     Private Sub saveZoneDetails()
         Dim zone As Classes.ZoneDetails
@@ -149,7 +151,7 @@ Partial Public Class ShopForm
         If list_zones.SelectedIndices.Count = 0 Then
             zone = New Classes.ZoneDetails(Me.text_zone_title.Text)
         Else
-            zone = GoApplication.ShopData.getZoneByName(Me.text_zone_title.Text)
+            zone = Me.text_zone_title.Tag
 
         End If
 

@@ -240,7 +240,7 @@ Partial Public Class ShopForm
                 Exit Sub
             End If
             If (tempnode.Tag.ToString.Equals("new category")) OrElse (tempnode.Tag.ToString.Equals("new product")) OrElse (tempnode.Tag.ToString.Equals("new info")) Then
-                treeViewMain.Nodes.Remove(tempnode)
+                tempnode.Remove()
             End If
             Exit Sub
         End If
@@ -285,7 +285,7 @@ Partial Public Class ShopForm
                     ' rejected name.
                     content = content.Replace("PARSEME", args.Label)
                     SFASK.AskQuestion(content, caption, MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                    treeViewMain.Nodes.Remove(tempnode)
+                    tempnode.Remove()
                     treeViewMain.Nodes.Remove(tempnode)
                     args.CancelEdit = True
                     Exit Sub
@@ -385,7 +385,7 @@ Partial Public Class ShopForm
             Catch ex As Exception
                 For Each _bar In GoApplication.DotNetBar.Bars
                     For Each _item In _bar.items
-                        If _bar.name = GoApplication.CategoryData.GetBarName Then
+                        If _bar.name = myCat.GetBarName Then
                             _bar.visible = True
                             Exit Try
                         End If

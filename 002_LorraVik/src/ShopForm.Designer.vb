@@ -2325,6 +2325,7 @@ Partial Class ShopForm
         '
         'treeViewMain
         '
+        Me.treeViewMain.AllowDrop = True
         Me.treeViewMain.ContextMenuStrip = Me.ContextMenuStrip1
         Me.treeViewMain.Dock = System.Windows.Forms.DockStyle.Fill
         Me.treeViewMain.FullRowSelect = True
@@ -2580,6 +2581,7 @@ Partial Class ShopForm
         '
         Me.up_down_ftpPort.Enabled = False
         Me.up_down_ftpPort.Location = New System.Drawing.Point(14, 186)
+        Me.up_down_ftpPort.Maximum = New Decimal(New Integer() {65535, 0, 0, 0})
         Me.up_down_ftpPort.Name = "up_down_ftpPort"
         Me.up_down_ftpPort.OnPanel = False
         Me.up_down_ftpPort.Size = New System.Drawing.Size(120, 21)

@@ -77,7 +77,7 @@ Partial Public Class ShopForm
         treeViewMain.SelectedNode = treeViewMain.SelectedNode.NextNode
         ' Removing the node also drops its whole subtree. The Delete* routines above change only
         ' data and files, never the tree.
-        treeViewMain.Nodes.Remove(_node)
+        _node.Remove()
 
         GoApplication.LoadingComplete = True
     End Sub

@@ -29,6 +29,7 @@ Class Language
         availableLanguages = ShopHelper.GetXmlArrayList(ShopHelper.PersistFile, "/persist/menu_languages")
         buttons = ShopHelper.GetXmlArrayList(Application.StartupPath & "\config\languages\" & currentLanguage.ToLower & ".xml", "/language/buttons")
         workingXmlDoc = New XmlDocument
+        GoLang.Prepare()
     End Sub
     ' internal function -- retrieves text based upon XPath to the node
     ' a source can be specified if the text wanted is contained within a seperate file
