@@ -54,17 +54,6 @@ Public Class ImportExportTests
                End Sub)
     End Sub
 
-    ''' <summary>
-    ''' CloseShopForm, with the items the window kept open let go first and the closed window no
-    ''' longer the main one (the next RepopulateShopTree would start its timer).
-    ''' </summary>
-    Private Sub CloseForm()
-        GoProducts.DestroyAll()
-        GoCategories.DestroyAll()
-        CloseShopForm()
-        GoApplication.Shopform = Nothing
-    End Sub
-
     <Fact>
     Public Sub ExportThenImportGivesBackTheSameItemsAndNewOnes()
         Dim shop As String = NewShop("Tea Export")
@@ -144,7 +133,7 @@ Public Class ImportExportTests
                    End Sub)
             Assert.StartsWith("""PRAA001"",""Sencha"",""caaa002;"",""2"",""1.5""" & vbLf, File.ReadAllText(products))
         Finally
-            CloseForm()
+            CloseShopForm()
         End Try
     End Sub
 
@@ -190,7 +179,7 @@ Public Class ImportExportTests
             Assert.Contains("<category id=""caaa001"" />" & vbLf & "    <category id=""caaa002"" />", product.Replace(vbCrLf, vbLf))
             Assert.Contains("custom=""1"">" & vbLf & "    <option name=""Small"" price=""0"" />" & vbLf & "    <option name=""Large"" price=""2.50"" />", product.Replace(vbCrLf, vbLf))
         Finally
-            CloseForm()
+            CloseShopForm()
         End Try
     End Sub
 
@@ -216,7 +205,7 @@ Public Class ImportExportTests
             Assert.Contains("name=""Colour"" exclude=""0"" custom=""1"">" & vbLf & "    <option name=""Red"" price=""0"" />" & vbLf & "    <option name=""Blue"" price=""1.5"" />" & vbLf & "  </option_set1>" & vbLf & "  <option_set2 name="""" exclude=""0"" custom=""0"" />", mug)
             Assert.Contains("<option_set2 name=""Size"" exclude=""0"" custom=""1"">" & vbLf & "    <option name=""Big"" price=""0.5"" />", cup)
         Finally
-            CloseForm()
+            CloseShopForm()
         End Try
     End Sub
 
@@ -249,7 +238,7 @@ Public Class ImportExportTests
                          {mug.GetShortDescription(), mug.GetDescription(), mug.GetHotspot1(), CStr(mug.GetPrice()), CStr(mug.GetShippingPriceAdjustment()), CStr(mug.GetOutOfStock())})
             Assert.True(GoProducts.GetProduct(CStr(GoApplication.FindNode("Plate").Tag)).GetOutOfStock())
         Finally
-            CloseForm()
+            CloseShopForm()
         End Try
     End Sub
 
