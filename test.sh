@@ -2,8 +2,9 @@
 # Builds the whole solution and runs the tests under Mono and Xvfb. Prints "N passed, N failed".
 set -uo pipefail
 cd "$(dirname "$0")"
-dotnet build LorraVik.sln -c Release -nologo -v:q -clp:ErrorsOnly || exit 1
 out=002_LorraVik/tests/LorraVik.Tests/bin/Release/net48
+rm -f "$out/config/persist.xml"   # the tests change it: each run starts from the shipped one
+dotnet build LorraVik.sln -c Release -nologo -v:q -clp:ErrorsOnly || exit 1
 # The runner is copied beside the tests, so that Application.StartupPath is the folder that holds
 # the program's config and themes, as it is for LorraVik.exe.
 cp "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/* "$out/"
