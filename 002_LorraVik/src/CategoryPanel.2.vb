@@ -208,20 +208,7 @@ Partial Public Class CategoryPanel
 	''' picture but keeps the path.
 	''' </summary>
 	Friend Sub LoadImage(ByVal _path As String)
-		viewimage.Image = Nothing
-		viewimage.Tag = _path
-		Try
-			If _path <> "" AndAlso System.IO.File.Exists(_path) Then
-				Using _stream As New System.IO.FileStream(_path, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-					Using _picture As System.Drawing.Image = System.Drawing.Image.FromStream(_stream)
-						' A 32-bit copy: the file is not held open, and Mono draws every format.
-						viewimage.Image = New System.Drawing.Bitmap(_picture)
-					End Using
-				End Using
-			End If
-		Catch ex As Exception
-		End Try
-		labelnoimage.Visible = (viewimage.Image Is Nothing)
+		ProductPanel.ShowImage(viewimage, labelnoimage, _path)
 	End Sub
 
 	''' <summary>

@@ -374,20 +374,28 @@ Partial Public Class ProductPanel
     ''' picture but keeps the path.
     ''' </summary>
     Friend Sub LoadImage(ByVal _path As String)
-        viewimage.Image = Nothing
-        viewimage.Tag = _path
+        ShowImage(viewimage, labelnoimage, _path)
+    End Sub
+
+    ''' <summary>
+    ''' The editors' picture box (the category panel's too): shows the file and keeps its path in
+    ''' the box's Tag; the no-image label shows when there is no picture.
+    ''' </summary>
+    Friend Shared Sub ShowImage(ByVal _box As PictureBox, ByVal _noImage As Control, ByVal _path As String)
+        _box.Image = Nothing
+        _box.Tag = _path
         Try
             If _path <> "" AndAlso System.IO.File.Exists(_path) Then
                 Using _stream As New System.IO.FileStream(_path, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                     Using _picture As System.Drawing.Image = System.Drawing.Image.FromStream(_stream)
                         ' A 32-bit copy: the file is not held open, and Mono draws every format.
-                        viewimage.Image = New System.Drawing.Bitmap(_picture)
+                        _box.Image = New System.Drawing.Bitmap(_picture)
                     End Using
                 End Using
             End If
         Catch ex As Exception
         End Try
-        labelnoimage.Visible = (viewimage.Image Is Nothing)
+        _noImage.Visible = (_box.Image Is Nothing)
     End Sub
 
     ''' <summary>
