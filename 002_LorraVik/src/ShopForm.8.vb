@@ -222,10 +222,11 @@ Partial Public Class ShopForm
 
             Me.PanelMain.BringToFront()
 
-            ' Shared shop data is loaded before the last used shop is opened into the tree.
+            ' Shared shop data is loaded before the last used shop is opened into the tree, when the
+            ' selector's "Open shop automatically on load" (persist.xml shop_restore) is on.
             LoadShopDataOnce()
 
-            LoadShop(Classes.GlobalSettingsData.GetLastLoadedShop)
+            LoadShop(IIf(GetXml.GetXmlNodeValue(Classes.ShopHelper.PersistFile, "/persist/shop_restore") = "1", Classes.GlobalSettingsData.GetLastLoadedShop, ""))
             ShowMeOnTheTop()
         End If
     End Sub

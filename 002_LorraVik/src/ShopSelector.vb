@@ -13,6 +13,8 @@ Public Class ShopSelector
     Private Sub ShopSelector_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
         Me.listViewSelection.LargeImageList = Me.LargeImageList
+        Me.DialogResult = Windows.Forms.DialogResult.None
+        Me.UpdateLang()
 
         Me.LoadShops()
 
@@ -99,13 +101,16 @@ Public Class ShopSelector
 
     End Sub
 
-    Private Sub checkRestoreShop_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub checkRestoreShop_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles checkRestoreShop.CheckedChanged
 
         Dim settingsNode As XmlNode
         Dim doc As New XmlDocument
         Dim dialogTitle, dialogMessage As String
 
         doc.Load(Application.StartupPath + "\config\persist.xml")
+        checkRestoreShop2.Checked = sender.checked
+        ' Already so in persist.xml (LoadShops sets the box from it): nothing to save or tell
+        If doc.DocumentElement.SelectSingleNode("/persist/shop_restore").InnerText.Equals(IIf(sender.checked, "1", "0")) Then Return
 
         dialogTitle = ""
         dialogMessage = SF4BaseForm.languageClass.GetControlText("/language/show_once_dialogs/auto_shop_load/message2", "shop_selector", "")
@@ -174,6 +179,7 @@ Public Class ShopSelector
         Dim shopFolder As String
         Dim file As XmlDocument
 
+        If Me.listViewSelection.SelectedItems.Count = 0 Then Return
         'check if shop is open
         If GoApplication.Shopform IsNot Nothing AndAlso Not (GoApplication.Shopform.CurrentShopName.Equals(Me.listViewSelection.SelectedItems.Item(0).Text) = False) Then
 
@@ -242,6 +248,7 @@ Public Class ShopSelector
 
     Private Sub buttonEdit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles buttonEdit.Click
 
+        If Me.listViewSelection.SelectedItems.Count = 0 Then Return
         'check if shop is open
         If GoApplication.Shopform IsNot Nothing AndAlso Not (GoApplication.Shopform.CurrentShopName.Equals(Me.listViewSelection.SelectedItems.Item(0).Text) = False) Then
 
@@ -507,7 +514,7 @@ Public Class ShopSelector
 
     End Sub
 
-    Private Sub listViewSelection_MouseDown(ByVal sender As Object, ByVal args As MouseEventArgs)
+    Private Sub listViewSelection_MouseDown(ByVal sender As Object, ByVal args As MouseEventArgs) Handles listViewSelection.MouseDown
 
         Dim item As ListViewItem = Nothing
 
@@ -783,7 +790,7 @@ Public Class ShopSelector
     End Sub
 
     Private Sub checkRestoreShop2_CheckedChanged(ByVal sender As Object, ByVal e As DevComponents.DotNetBar.CheckBoxChangeEventArgs) Handles checkRestoreShop2.CheckedChanged
-
+        checkRestoreShop.Checked = sender.checked
 
     End Sub
 

@@ -137,9 +137,10 @@ Public Class ShopWizard
         If _fileName.Equals("") = True Then
             'New Shop
             shopFilename = System.IO.Path.GetTempPath & "Pelradex4\newShop.xml"
-            ' The staging file is deleted so Create starts from a fresh file. Finish moves it from
-            ' this same temp path, so the two paths must stay identical.
+            ' The staging file and the images a cancelled wizard left are deleted so Create starts
+            ' fresh. Finish moves them from this same temp path, so the two paths must stay identical.
             If System.IO.File.Exists(shopFilename) = True Then System.IO.File.Delete(shopFilename)
+            If System.IO.Directory.Exists(System.IO.Path.GetTempPath & "Pelradex4\images") Then System.IO.Directory.Delete(System.IO.Path.GetTempPath & "Pelradex4\images", True)
             Classes.ShopData.Create(shopFilename, "")
         Else
             'This is a previously used shop so load it up

@@ -90,7 +90,7 @@ Friend Module ShopFormHarness
 
     ''' <summary>
     ''' Runs the action; the first modal window it opens (a question, a dialog) gets the answer: the
-    ''' optional step runs on that window first, then it closes with the given result.
+    ''' optional step runs on that window first, then, unless the step closed it, it closes with the given result.
     ''' </summary>
     Friend Sub Answer(ByVal result As DialogResult, ByVal action As Action, Optional ByVal onDialog As Action(Of Form) = Nothing)
         Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form))
@@ -102,7 +102,7 @@ Friend Module ShopFormHarness
                                            answered = True
                                            timer.Stop()
                                            If onDialog IsNot Nothing Then onDialog(f)
-                                           f.DialogResult = result
+                                           If f.Visible Then f.DialogResult = result
                                            Exit For
                                        End If
                                    Next

@@ -54,6 +54,11 @@ Public Class ShopsTests
         Return String.Join("|", list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
     End Function
 
+    ''' <summary>Raises a control's event as Windows Forms does, through its protected On... method.</summary>
+    Private Shared Sub Raise(ByVal c As Control, ByVal onMethod As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(onMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {e})
+    End Sub
+
     Private Shared Function Ctl(Of T As Control)(ByVal owner As Control, ByVal name As String) As T
         Return CType(owner.Controls.Find(name, True)(0), T)
     End Function
@@ -82,11 +87,18 @@ Public Class ShopsTests
         Try
             InSelector(form, Sub(sel)
                                  Assert.EndsWith("|" & a & "|" & b, "|" & Names(sel.listViewSelection))
+                                 Assert.Equal("Shops|Open|Close|Expand shop on open", sel.Text & "|" & sel.buttonOpen.Text & "|" & sel.buttonClose.Text & "|" & sel.checkExpandShop2.Text)
                                  Assert.Equal(a, sel.listViewSelection.SelectedItems(0).Text)
                                  SelectRow(sel.listViewSelection, b)
                                  sel.buttonOpen.PerformClick()
                              End Sub, DialogResult.OK)
             WaitFor(Function() Not form.timerPopulateShopItems.Enabled)
+            Assert.EndsWith(" - " & b, form.Text)
+            ' Close opens no shop, though the selector's last showing ended with Open.
+            InSelector(form, Sub(sel)
+                                 SelectRow(sel.listViewSelection, a)
+                                 sel.buttonClose.PerformClick()
+                             End Sub)
             Assert.EndsWith(" - " & b, form.Text)
         Finally
             CloseAll()
@@ -101,18 +113,22 @@ Public Class ShopsTests
         Dim keysText As String = IO.File.ReadAllText(keys)
         IO.File.WriteAllText(keys, "<keys><shop_key>shaz998</shop_key></keys>") ' number and letters wrap
         Try
-            InSelector(form, Sub(sel) Answer(DialogResult.OK, Sub() sel.buttonCreate.PerformClick(),
-                                   Sub(w)
-                                       Dim wiz As ShopWizard = CType(w, ShopWizard)
-                                       wiz.Wizard1.PerformNext()
-                                       wiz.text_shop_name.Text = name
-                                       wiz.Wizard1.PerformNext()
-                                       wiz.text_full_name.Text = "Ann Lee"
-                                       wiz.Wizard1.PerformNext()
-                                       wiz.text_city.Text = "Oslo"
-                                       wiz.Wizard1.PerformNext()
-                                       wiz.Wizard1.PerformFinish()
-                                   End Sub), DialogResult.OK)
+            InSelector(form, Sub(sel)
+                                 Answer(DialogResult.Cancel, Sub() sel.buttonCreate.PerformClick()) ' a wizard given up first
+                                 Answer(DialogResult.OK, Sub() sel.buttonCreate.PerformClick(),
+                                        Sub(w)
+                                            Dim wiz As ShopWizard = CType(w, ShopWizard)
+                                            Assert.Equal("Email", wiz.label_email.Text)
+                                            wiz.Wizard1.PerformNext()
+                                            wiz.text_shop_name.Text = name
+                                            wiz.Wizard1.PerformNext()
+                                            wiz.text_full_name.Text = "Ann Lee"
+                                            wiz.Wizard1.PerformNext()
+                                            wiz.text_city.Text = "Oslo"
+                                            wiz.Wizard1.PerformNext()
+                                            wiz.Wizard1.PerformFinish()
+                                        End Sub)
+                             End Sub, DialogResult.OK)
             WaitFor(Function() Not form.timerPopulateShopItems.Enabled)
             Dim file As String = StartupFolder & "\Shops\" & name & "\dat\shaz998.xml"
             Assert.Contains("<shop>" & file & "</shop>", PersistShops())
@@ -172,6 +188,8 @@ Public Class ShopsTests
         Dim file As String = Listed(NewShop(name))
         Try
             InSelector(form, Sub(sel)
+                                 SelectRow(sel.listViewSelection, "")
+                                 sel.ButtonEdit2.PerformClick() ' nothing selected: nothing to edit
                                  SelectRow(sel.listViewSelection, current)
                                  Answer(DialogResult.OK, Sub() sel.buttonEdit.PerformClick()) ' "currently open"
                                  SelectRow(sel.listViewSelection, name)
@@ -205,7 +223,15 @@ Public Class ShopsTests
         GoApplication.Shopform = Nothing ' as before the first tree fill sets it (ShopForm.7.vb:381)
         Try
             InSelector(form, Sub(sel)
-                                 SelectRow(sel.listViewSelection, name)
+                                 Dim list As ListView = sel.listViewSelection
+                                 SelectRow(list, "")
+                                 sel.buttonDelete2.PerformClick() ' nothing selected: nothing to delete
+                                 ' A press where no row is turns Open, Edit and Delete off; a press on a row selects it and turns them on.
+                                 Raise(list, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, list.ClientSize.Width - 2, list.ClientSize.Height - 2, 0))
+                                 Assert.Equal("False|False|False", sel.buttonOpen.Enabled & "|" & sel.buttonEdit.Enabled & "|" & sel.buttonDelete.Enabled)
+                                 Dim row As Drawing.Rectangle = list.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = name).Bounds
+                                 Raise(list, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, row.X + row.Width \ 2, row.Y + row.Height \ 2, 0))
+                                 Assert.Equal("True|True|True|" & name, sel.buttonOpen.Enabled & "|" & sel.buttonEdit.Enabled & "|" & sel.buttonDelete.Enabled & "|" & list.SelectedItems(0).Text)
                                  Answer(DialogResult.Yes, Sub() sel.buttonDelete.PerformClick())
                                  Assert.DoesNotContain(name, Names(sel.listViewSelection))
                              End Sub)
@@ -217,7 +243,7 @@ Public Class ShopsTests
     End Sub
 
     <Fact>
-    Public Sub J28_ExpandShopBoxesFollowEachOtherIntoPersist()
+    Public Sub J28_ExpandAndRestoreShopBoxesFollowEachOtherIntoPersist()
         Dim form As ShopForm = OpenShopForm(NewShop("Open"))
         Try
             InSelector(form, Sub(sel)
@@ -227,6 +253,14 @@ Public Class ShopsTests
                                  Assert.Equal("False|False|0", state())
                                  sel.checkExpandShop.PerformClick()
                                  Assert.Equal("True|True|1", state())
+                                 ' "Open shop automatically on load" likewise, each change told in the show-once note.
+                                 Dim restore As Func(Of String) = Function() sel.checkRestoreShop.Checked & "|" & sel.checkRestoreShop2.Checked & "|" & Xml(Persist, "/persist/shop_restore/text()")
+                                 Dim note As String = ""
+                                 Assert.Equal("True|True|1", restore())
+                                 Answer(DialogResult.OK, Sub() sel.checkRestoreShop2.PerformClick(), Sub(d) note = Ctl(Of Label)(d, "label_message1").Text)
+                                 Assert.Equal("False|False|0|The program will start without opening a shop.", restore() & "|" & note)
+                                 Answer(DialogResult.OK, Sub() sel.checkRestoreShop.PerformClick(), Sub(d) note = Ctl(Of Label)(d, "label_message1").Text)
+                                 Assert.Equal("True|True|1|The last shop you worked on will open when the program starts.", restore() & "|" & note)
                              End Sub)
         Finally
             CloseAll()
