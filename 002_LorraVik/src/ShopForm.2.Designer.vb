@@ -55,6 +55,22 @@ Partial Class ShopForm
     Friend WithEvents ButtonRefresh As LorraVik.Controls.SF4_Button
     Friend WithEvents TreeMenu As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents DeleteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewCategoryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewInfoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HeaderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FooterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExpandToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExpandAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewProductToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TreeNewCategoryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RenameCategoryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RenameProductToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RenameInfoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditMetaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddLinkToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteLinksToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TreeExpandToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TreeExpandAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents text_keywords As LorraVik.Controls.SF4_TextBox
 

@@ -233,7 +233,7 @@ Partial Public Class ShopForm
         SaveShop(GoApplication.ShopData.GetFileName(True))
     End Sub
 
-    Private Sub menuNewCategory_Click(ByVal sender As System.Object, ByVal args As System.EventArgs)
+    Private Sub menuNewCategory_Click(ByVal sender As System.Object, ByVal args As System.EventArgs) Handles NewCategoryToolStripMenuItem.Click, TreeNewCategoryToolStripMenuItem.Click
         ' Creates a new category node
         Dim tmpNewNode = New TreeNode(default_new_category_text, 2, 3)
         Dim tmpNewCat As String = treeViewMain.SelectedNode.Tag.ToString
@@ -257,7 +257,7 @@ Partial Public Class ShopForm
         End If
     End Sub
 
-    Private Sub menuNewProduct_Click(ByVal sender As System.Object, ByVal args As System.EventArgs)
+    Private Sub menuNewProduct_Click(ByVal sender As System.Object, ByVal args As System.EventArgs) Handles NewProductToolStripMenuItem.Click
         ' Creates a new product node
         Dim tmpNewNode = New TreeNode(default_new_product_text, 4, 5)
         treeViewMain.SelectedNode.Expand()
@@ -267,7 +267,7 @@ Partial Public Class ShopForm
         tmpNewNode.BeginEdit()
     End Sub
 
-    Private Sub menuNewInfo_Click(ByVal sender As System.Object, ByVal args As System.EventArgs)
+    Private Sub menuNewInfo_Click(ByVal sender As System.Object, ByVal args As System.EventArgs) Handles NewInfoToolStripMenuItem.Click
         'creates a new info page node
         Dim tmpNewNode = New TreeNode(default_new_info_page_text, 7, 8)
         treeViewMain.SelectedNode.Expand()
@@ -295,30 +295,32 @@ Partial Public Class ShopForm
 
     End Sub
 
-    Private Sub menuHeader_Click(ByVal sender As System.Object, ByVal args As System.EventArgs)
+    Private Sub menuHeader_Click(ByVal sender As System.Object, ByVal args As System.EventArgs) Handles HeaderToolStripMenuItem.Click
         InfoPageLoadHelper()
     End Sub
 
-    Private Sub menuFooter_Click(ByVal sender As System.Object, ByVal args As System.EventArgs)
+    Private Sub menuFooter_Click(ByVal sender As System.Object, ByVal args As System.EventArgs) Handles FooterToolStripMenuItem.Click
         InfoPageLoadHelper()
     End Sub
 
     Private Sub InfoPageLoadHelper()
+        ' Opens the selected layout page as a double click does.
+        treeViewMain_DoubleClick(Nothing, Nothing)
     End Sub
 
-    Private Sub menuRenameCategory_Click(ByVal sender As System.Object, ByVal args As System.EventArgs)
+    Private Sub menuRenameCategory_Click(ByVal sender As System.Object, ByVal args As System.EventArgs) Handles RenameCategoryToolStripMenuItem.Click
         treeViewMain.SelectedNode.BeginEdit()
     End Sub
 
-    Private Sub menuRenameInfo_Click(ByVal sender As System.Object, ByVal args As System.EventArgs)
+    Private Sub menuRenameInfo_Click(ByVal sender As System.Object, ByVal args As System.EventArgs) Handles RenameInfoToolStripMenuItem.Click
         treeViewMain.SelectedNode.BeginEdit()
     End Sub
 
-    Private Sub menuRenameProduct_Click(ByVal sender As System.Object, ByVal args As System.EventArgs)
+    Private Sub menuRenameProduct_Click(ByVal sender As System.Object, ByVal args As System.EventArgs) Handles RenameProductToolStripMenuItem.Click
         treeViewMain.SelectedNode.BeginEdit()
     End Sub
 
-    Private Sub menuEditMeta_Click(ByVal sender As System.Object, ByVal args As System.EventArgs)
+    Private Sub menuEditMeta_Click(ByVal sender As System.Object, ByVal args As System.EventArgs) Handles EditMetaToolStripMenuItem.Click
         ' The info page is looked up by its node text, and the first three entries of the result
         ' are passed to the dialog in order.
         Dim infopageInfo() As String = GetXml.GetMetaForInfopage(GoApplication.ShopData.GetFileName(True), treeViewMain.SelectedNode.Text)
@@ -328,17 +330,18 @@ Partial Public Class ShopForm
         End If
     End Sub
 
-    Private Sub menuAddLink(ByVal sender As System.Object, ByVal args As System.EventArgs)
-        ' The drop handler reads only the tree selection and never its arguments, so Nothing is
-        ' passed for both.
+    Private Sub menuAddLink(ByVal sender As System.Object, ByVal args As System.EventArgs) Handles AddLinkToolStripMenuItem.Click
+        ' The drop handler reads only the links tree's selection and never its arguments, so the
+        ' node of the tree's selected item is selected there and Nothing is passed for both.
+        treeviewlinks.SelectedNode = ShopHelper.SearchForNode(treeviewlinks.Nodes(0), treeViewMain.SelectedNode.Tag)
         list_chosen_links_DragDrop(Nothing, Nothing)
     End Sub
 
-    Private Sub menuItemDelete(ByVal sender As System.Object, ByVal args As System.EventArgs)
+    Private Sub menuItemDelete(ByVal sender As System.Object, ByVal args As System.EventArgs) Handles DeleteLinksToolStripMenuItem.Click
         buttonLinkDelete_Click(Nothing, Nothing)
     End Sub
 
-    Private Sub menuExpandNode_Click(ByVal sender As System.Object, ByVal args As System.EventArgs)
+    Private Sub menuExpandNode_Click(ByVal sender As System.Object, ByVal args As System.EventArgs) Handles ExpandToolStripMenuItem.Click, TreeExpandToolStripMenuItem.Click
         If treeViewMain.SelectedNode.IsExpanded Then
             treeViewMain.SelectedNode.Collapse()
         Else
@@ -346,7 +349,7 @@ Partial Public Class ShopForm
         End If
     End Sub
 
-    Private Sub menuExpandAllNode_Click(ByVal sender As System.Object, ByVal args As System.EventArgs)
+    Private Sub menuExpandAllNode_Click(ByVal sender As System.Object, ByVal args As System.EventArgs) Handles ExpandAllToolStripMenuItem.Click, TreeExpandAllToolStripMenuItem.Click
         ' Expand-all runs only on a collapsed node. On an expanded node this collapses that node
         ' alone, and its children keep their own state.
         If treeViewMain.SelectedNode.IsExpanded Then
@@ -555,6 +558,8 @@ Partial Public Class ShopForm
         Sf4Reflection.SetText(columnOptionValue, "Text", "Fred", "Shop", "columnOptionValue")
 
         Sf4Reflection.SetText(labelItem8, "Text", "Fred", "Shop")
+        ' The tree's menus (and the controls again).
+        SetAllTags("")
 
         SetTag(ItemContainer3, "")
         SetTag(ItemContainer5, "")

@@ -15,6 +15,16 @@ Partial Public Class ShopForm
         Next
         Sf4Reflection.SetText(DockTree, "Text", "Fred", "Shop")
         Sf4Reflection.SetText(DockPublish2, "Text", "Fred", "Shop")
+        For Each item As ToolStripItem In ContextMenuStrip1.Items.Cast(Of ToolStripItem).Concat(TreeMenu.Items.Cast(Of ToolStripItem))
+            Sf4Reflection.SetText(item, "Text", "Fred", "Shop")
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A language chosen in the ribbon: SF4BaseForm.ComboBoxItem1_Click has loaded its files, and the captions follow.
+    ''' </summary>
+    Private Sub ComboBoxItem1_LanguageChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxItem1.Click
+        SetAllTags("")
     End Sub
 
     ''' <summary>

@@ -401,6 +401,25 @@ Partial Public Class ShopForm
 
             'default
             ExcludeToolStripMenuItem.Visible = False
+            ' The other items show on the nodes their handlers serve.
+            Dim isCategory As Boolean = _tag.StartsWith("ca") And _tag.EndsWith(".xml")
+            Dim isProduct As Boolean = _tag.StartsWith("pr") And _tag.EndsWith(".xml")
+            Dim isInfoPage As Boolean = node.Parent Is Classes.ShopHelper.getRefToInfoNode
+            NewCategoryToolStripMenuItem.Visible = _tag.StartsWith("sh") And _tag.EndsWith(".xml")
+            NewInfoToolStripMenuItem.Visible = node Is Classes.ShopHelper.getRefToInfoNode
+            HeaderToolStripMenuItem.Visible = node.Text.Equals("Header")
+            FooterToolStripMenuItem.Visible = node.Text.Equals("Footer")
+            NewProductToolStripMenuItem.Visible = isCategory
+            TreeNewCategoryToolStripMenuItem.Visible = isCategory
+            RenameCategoryToolStripMenuItem.Visible = isCategory
+            RenameProductToolStripMenuItem.Visible = isProduct
+            RenameInfoToolStripMenuItem.Visible = isInfoPage
+            EditMetaToolStripMenuItem.Visible = isInfoPage
+            AddLinkToolStripMenuItem.Visible = isCategory Or isProduct Or isInfoPage
+            DeleteLinksToolStripMenuItem.Visible = isCategory Or isProduct Or isInfoPage
+            For Each item As ToolStripMenuItem In {ExpandToolStripMenuItem, ExpandAllToolStripMenuItem, TreeExpandToolStripMenuItem, TreeExpandAllToolStripMenuItem}
+                item.Visible = node.Nodes.Count > 0
+            Next
 
             If _tag.StartsWith("pr") And _tag.EndsWith(".xml") Then
                 ExcludeToolStripMenuItem.Visible = True

@@ -94,6 +94,22 @@ Partial Class ShopForm
         Me.TreeMenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.ExcludeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DeleteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.NewCategoryToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.NewInfoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HeaderToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FooterToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExpandToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExpandAllToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.NewProductToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TreeNewCategoryToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RenameCategoryToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RenameProductToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RenameInfoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EditMetaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AddLinkToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DeleteLinksToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TreeExpandToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TreeExpandAllToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PanelDockContainer1 = New DevComponents.DotNetBar.PanelDockContainer()
         Me.timerPopulateShopItems = New System.Windows.Forms.Timer(Me.components)
         Me.Folderimagepath = New System.Windows.Forms.FolderBrowserDialog()
@@ -1291,12 +1307,13 @@ Partial Class ShopForm
         '
         'ContextMenuStrip1
         '
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewCategoryToolStripMenuItem, Me.NewInfoToolStripMenuItem, Me.HeaderToolStripMenuItem, Me.FooterToolStripMenuItem, Me.ExpandToolStripMenuItem, Me.ExpandAllToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(61, 4)
         '
         'TreeMenu
         '
-        Me.TreeMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExcludeToolStripMenuItem, Me.DeleteToolStripMenuItem})
+        Me.TreeMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewProductToolStripMenuItem, Me.TreeNewCategoryToolStripMenuItem, Me.RenameCategoryToolStripMenuItem, Me.RenameProductToolStripMenuItem, Me.RenameInfoToolStripMenuItem, Me.EditMetaToolStripMenuItem, Me.AddLinkToolStripMenuItem, Me.DeleteLinksToolStripMenuItem, Me.TreeExpandToolStripMenuItem, Me.TreeExpandAllToolStripMenuItem, Me.ExcludeToolStripMenuItem, Me.DeleteToolStripMenuItem})
         Me.TreeMenu.Name = "TreeMenu"
         Me.TreeMenu.Size = New System.Drawing.Size(112, 48)
         '
@@ -1314,6 +1331,86 @@ Partial Class ShopForm
         Me.DeleteToolStripMenuItem.Name = "DeleteToolStripMenuItem"
         Me.DeleteToolStripMenuItem.Size = New System.Drawing.Size(111, 22)
         Me.DeleteToolStripMenuItem.Text = "Delete"
+        '
+        'NewCategoryToolStripMenuItem
+        '
+        Me.NewCategoryToolStripMenuItem.Name = "NewCategoryToolStripMenuItem"
+        Me.NewCategoryToolStripMenuItem.Text = "#Create Category#"
+        '
+        'NewInfoToolStripMenuItem
+        '
+        Me.NewInfoToolStripMenuItem.Name = "NewInfoToolStripMenuItem"
+        Me.NewInfoToolStripMenuItem.Text = "#Create Info Page#"
+        '
+        'HeaderToolStripMenuItem
+        '
+        Me.HeaderToolStripMenuItem.Name = "HeaderToolStripMenuItem"
+        Me.HeaderToolStripMenuItem.Text = "#Edit Header#"
+        '
+        'FooterToolStripMenuItem
+        '
+        Me.FooterToolStripMenuItem.Name = "FooterToolStripMenuItem"
+        Me.FooterToolStripMenuItem.Text = "#Edit Footer#"
+        '
+        'ExpandToolStripMenuItem
+        '
+        Me.ExpandToolStripMenuItem.Name = "ExpandToolStripMenuItem"
+        Me.ExpandToolStripMenuItem.Text = "#Expand/Collapse#"
+        '
+        'ExpandAllToolStripMenuItem
+        '
+        Me.ExpandAllToolStripMenuItem.Name = "ExpandAllToolStripMenuItem"
+        Me.ExpandAllToolStripMenuItem.Text = "#Expand All#"
+        '
+        'NewProductToolStripMenuItem
+        '
+        Me.NewProductToolStripMenuItem.Name = "NewProductToolStripMenuItem"
+        Me.NewProductToolStripMenuItem.Text = "#Create Product#"
+        '
+        'TreeNewCategoryToolStripMenuItem
+        '
+        Me.TreeNewCategoryToolStripMenuItem.Name = "TreeNewCategoryToolStripMenuItem"
+        Me.TreeNewCategoryToolStripMenuItem.Text = "#Create Category#"
+        '
+        'RenameCategoryToolStripMenuItem
+        '
+        Me.RenameCategoryToolStripMenuItem.Name = "RenameCategoryToolStripMenuItem"
+        Me.RenameCategoryToolStripMenuItem.Text = "#Rename#"
+        '
+        'RenameProductToolStripMenuItem
+        '
+        Me.RenameProductToolStripMenuItem.Name = "RenameProductToolStripMenuItem"
+        Me.RenameProductToolStripMenuItem.Text = "#Rename#"
+        '
+        'RenameInfoToolStripMenuItem
+        '
+        Me.RenameInfoToolStripMenuItem.Name = "RenameInfoToolStripMenuItem"
+        Me.RenameInfoToolStripMenuItem.Text = "#Rename#"
+        '
+        'EditMetaToolStripMenuItem
+        '
+        Me.EditMetaToolStripMenuItem.Name = "EditMetaToolStripMenuItem"
+        Me.EditMetaToolStripMenuItem.Text = "#Meta Data#"
+        '
+        'AddLinkToolStripMenuItem
+        '
+        Me.AddLinkToolStripMenuItem.Name = "AddLinkToolStripMenuItem"
+        Me.AddLinkToolStripMenuItem.Text = "#Add Link#"
+        '
+        'DeleteLinksToolStripMenuItem
+        '
+        Me.DeleteLinksToolStripMenuItem.Name = "DeleteLinksToolStripMenuItem"
+        Me.DeleteLinksToolStripMenuItem.Text = "#Delete Links#"
+        '
+        'TreeExpandToolStripMenuItem
+        '
+        Me.TreeExpandToolStripMenuItem.Name = "TreeExpandToolStripMenuItem"
+        Me.TreeExpandToolStripMenuItem.Text = "#Expand/Collapse#"
+        '
+        'TreeExpandAllToolStripMenuItem
+        '
+        Me.TreeExpandAllToolStripMenuItem.Name = "TreeExpandAllToolStripMenuItem"
+        Me.TreeExpandAllToolStripMenuItem.Text = "#Expand All#"
         '
         'PanelDockContainer1
         '

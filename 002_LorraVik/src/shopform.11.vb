@@ -409,11 +409,12 @@ Partial Public Class ShopForm
         ' the TreeView 
         If targetNode Is Nothing Then
             DestTree.Nodes.Add(draggednode)
+        ElseIf _targettext.StartsWith("ca") Then
+            ' A node dropped on a category goes into it, as its file did.
+            targetNode.Nodes.Add(draggednode)
         Else
             ' draggednode becomes a sibling of the targetNode.
             Dim index As Integer = targetNode.Index + 1
-            ' The dropped node is always inserted as a sibling after the target, even when the
-            ' target is a category.
             targetNode.Parent.Nodes.Insert(index, draggednode)
         End If
 

@@ -44,6 +44,13 @@ namespace DevComponents.DotNetBar
     {
         private StringAlignment textLineAlignment = StringAlignment.Center;
 
+        /// <summary>Text-markup shows as text: tags out, br and p tags as line breaks; plain text as it is.</summary>
+        public override string Text
+        {
+            get { return base.Text; }
+            set { base.Text = value != null && value.Contains("<") ? ItemViews.DisplayText(value, true) : value; }
+        }
+
         public int PaddingLeft
         {
             get { return Padding.Left; }

@@ -27,12 +27,13 @@ namespace DevComponents.DotNetBar
             get { return tips ?? (tips = new ToolTip()); }
         }
 
-        /// <summary>The item's text without markup tags and line breaks.</summary>
-        internal static string DisplayText(string text)
+        /// <summary>The item's text without markup tags and line breaks (with lineBreaks: br and p tags as line breaks).</summary>
+        internal static string DisplayText(string text, bool lineBreaks = false)
         {
             if (string.IsNullOrEmpty(text)) return "";
-            string s = Regex.Replace(text, "<[^>]*>", "");
-            return s.Replace("\r", " ").Replace("\n", " ").Trim();
+            string s = text.Replace("\r", " ").Replace("\n", " ");
+            if (lineBreaks) s = Regex.Replace(s, "<(br|p)\\b[^>]*>", "\n", RegexOptions.IgnoreCase);
+            return Regex.Replace(Regex.Replace(s, "<[^>]*>", ""), " *\n *", "\n").Trim();
         }
 
         /// <summary>The image itself when it fits in max x max, else a copy scaled down to fit.</summary>

@@ -57,17 +57,12 @@ namespace PelradexLibrary.Classes
 			return new string[] { page.GetAttribute("metatitle"), page.GetAttribute("metadescription"), page.GetAttribute("metakeywords") };
 		}
 
-		/// <summary>Stores title, description and keywords (in that order) for the info page and saves the shop file.</summary>
+		/// <summary>Stores title, description and keywords (in that order) for an info page the shop file lists (not a layout page) and saves the shop file.</summary>
 		public static void SetMetaForInfopage(string[] meta, string shopFile, string pageId)
 		{
 			XmlDocument doc = Load(shopFile);
 			XmlElement page = FindPage(doc, pageId);
-			if (page == null)
-			{
-				page = doc.CreateElement("page");
-				page.SetAttribute("id", pageId.Replace(" ", "_"));
-				doc.SelectSingleNode("/shop/infopages").AppendChild(page);
-			}
+			if (page == null) return;
 			page.SetAttribute("metatitle", meta[0]);
 			page.SetAttribute("metadescription", meta[1]);
 			page.SetAttribute("metakeywords", meta[2]);

@@ -23,6 +23,8 @@ Namespace Dialogs
         End Sub
 
         Friend Sub InitializeComponent2()
+            Me.Text = LorraVik.SF4BaseForm.languageClass.GetXmlNodeText("/language", "newzone", "form_name")
+            Me.label_zone_name.Text = LorraVik.SF4BaseForm.languageClass.GetXmlNodeText("/language/label_zone_name", "newzone", "")
         End Sub
 
         ''' <summary>

@@ -37,6 +37,11 @@ Namespace Dialogs
         End Sub
 
         Friend Sub InitializeComponent2()
+            Me.Text = SF4BaseForm.languageClass.GetXmlNodeText("/language/option_add", "shop", "form_name")
+            Me.label_name.Text = SF4BaseForm.languageClass.GetXmlNodeText("/language/option_add/label_name", "shop", "")
+            Me.label_adjustment.Text = SF4BaseForm.languageClass.GetXmlNodeText("/language/option_add/label_adjustment", "shop", "")
+            Me.buttonOk.text = SF4BaseForm.languageClass.GetXmlNodeText("/language/option_add/button_add", "shop", "")
+            Me.buttonCancel.text = SF4BaseForm.languageClass.GetXmlNodeText("/language/option_add/button_cancel", "shop", "")
         End Sub
 
         Public Property numericonly() As Boolean

@@ -40,6 +40,13 @@ Public Class EditorTests
         Return Tabs(form).SelectedDockContainerItem.Control
     End Function
 
+    ''' <summary>A right click on the item's node in the tree (which picks the node's menu).</summary>
+    Private Shared Sub RightClick(ByVal form As ShopForm, ByVal file As String)
+        Dim node As TreeNode = form.GetTreeNodeByXML(file)
+        node.EnsureVisible()
+        Raise(form.treeViewMain, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, node.Bounds.X + 2, node.Bounds.Y + 2, 0))
+    End Sub
+
     Private Shared Function Tabs(ByVal form As ShopForm) As DevComponents.DotNetBar.Bar
         Return form.DotNetBarManager1.Bars("Bar2")
     End Function
@@ -178,8 +185,10 @@ Public Class EditorTests
         Try
             Dim dat As String = GoApplication.ShopData.GetFilePath
             Dim p As InfoPanel = Nothing
-            ' Opening a page shows the visual designer; its OK gives the page its HTML.
-            Design("<div>Top</div>", DialogResult.OK, Sub() p = OpenNode(form, dat & "header.info"))
+            ' Opening a page (here from the header's menu) shows the visual designer; its OK gives the page its HTML.
+            RightClick(form, dat & "header.info")
+            Design("<div>Top</div>", DialogResult.OK, Sub() form.HeaderToolStripMenuItem.PerformClick())
+            p = Tabs(form).SelectedDockContainerItem.Control
             Assert.Equal("Editing...", p.lblStatus.Text)
             p.ButtonSave.PerformClick()
             Assert.Equal("<div>Top</div>", File.ReadAllText(dat & "header.info").Trim())
@@ -189,6 +198,8 @@ Public Class EditorTests
             Assert.Equal("View...", header.lblStatus.Text)
             p.ButtonSave.PerformClick()
             Assert.Equal("<p>Left</p>", File.ReadAllText(dat & "left.info").Trim())
+            ' Layout pages keep their meta data out of the shop file's info pages.
+            Assert.Null(Xml(GoApplication.ShopData.GetFileName(True), "/shop/infopages/page[@id='header' or @id='left']"))
             ' An info page with a space in its name: its file has "_", its entry in the shop file " ".
             form.CreateInfoPage(New TreeNode, "Tea Notes")
             Reload(form)
@@ -199,9 +210,9 @@ Public Class EditorTests
             Assert.Equal("About tea", Xml(GoApplication.ShopData.GetFileName(True), page & "/@metatitle"))
             p.ButtonCancel.PerformClick()
             Assert.DoesNotContain(Tabs(form).Items.Cast(Of Object), Function(i) i.Text = "Tea_Notes.info")
-            ' The tree's meta data dialog for the same page.
-            form.treeViewMain.SelectedNode = form.GetTreeNodeByXML(dat & "Tea_Notes.info")
-            Answer(DialogResult.OK, Sub() GetType(ShopForm).GetMethod("menuEditMeta_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, New Object() {Nothing, Nothing}),
+            ' The tree's meta data dialog for the same page, from its menu.
+            RightClick(form, dat & "Tea_Notes.info")
+            Answer(DialogResult.OK, Sub() form.EditMetaToolStripMenuItem.PerformClick(),
                    Sub(f) f.Controls.Find("text_keywords", True)(0).Text = "tea, cups")
             Assert.Equal("tea, cups", Xml(GoApplication.ShopData.GetFileName(True), page & "/@metakeywords"))
             Assert.Null(Xml(GoApplication.ShopData.GetFileName(True), "/shop/infopages/page[@id='Tea_Notes']/@id"))

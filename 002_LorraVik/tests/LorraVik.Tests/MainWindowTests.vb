@@ -75,6 +75,11 @@ Public Class MainWindowTests
         Return String.Join(",", list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "=" & i.SubItems(1).Text))
     End Function
 
+    ''' <summary>The captions of the items the tree's right-click menu shows.</summary>
+    Private Shared Function Shown(ByVal f As ShopForm) As String
+        Return String.Join(",", f.treeViewMain.ContextMenuStrip.Items.Cast(Of ToolStripItem).Where(Function(i) i.Available).Select(Function(i) i.Text))
+    End Function
+
     Private Shared Function Find(ByVal nodes As TreeNodeCollection, ByVal text As String) As TreeNode
         For Each n As TreeNode In nodes
             If n.Text = text Then Return n
@@ -211,6 +216,7 @@ Public Class MainWindowTests
             Dim n As Integer = f.list_zones.Items.Count
             Answer(DialogResult.OK, Sub() f.button_zone_add.PerformClick(),
                    Sub(d)
+                       Assert.Equal("New zone: Zone name", d.Text & ": " & Ctl(Of Label)(d, "label_zone_name").Text)
                        KeyIn(Ctl(Of TextBox)(d, "myname"), "Europe", Key.Enter)
                        Assert.Equal(DialogResult.OK, d.DialogResult)
                    End Sub)
@@ -276,6 +282,7 @@ Public Class MainWindowTests
             For Each item As String In {"Large", "Small"}
                 Answer(DialogResult.OK, Sub() f.buttonOptionItemAdd.PerformClick(),
                        Sub(d)
+                           Assert.Equal("Option item: Option name, Adjustment, &Add, &Cancel", d.Text & ": " & String.Join(", ", {"label_name", "label_adjustment", "buttonOk", "buttonCancel"}.Select(Function(n) Ctl(Of Control)(d, n).Text)))
                            Ctl(Of NumericUpDown)(d, "rate").Value = 1.5D
                            KeyIn(Ctl(Of TextBox)(d, "Myname"), item, Key.E)
                        End Sub)
@@ -343,14 +350,18 @@ Public Class MainWindowTests
         Dim file As String = TeaShop(cat, prod)
         Dim f As ShopForm = OpenShopForm(file)
         Try
-            ClickNode(f, ShopHelper.getRefToItemsNode)
-            f.buttonAddCategory.PerformClick()
+            ' New items from the tree's menus, each shown on the nodes it serves, captions from shop.lan.
+            ClickNode(f, f.treeViewMain.Nodes(0), MouseButtons.Right)
+            Assert.Equal("Create Category,Expand/Collapse,Expand All", Shown(f))
+            f.NewCategoryToolStripMenuItem.PerformClick()
             TypeLabel(f, "Herbs")
-            ClickNode(f, Find(f.treeViewMain.Nodes, "Herbs"))
-            f.buttonAddProduct.PerformClick()
+            ClickNode(f, Find(f.treeViewMain.Nodes, "Herbs"), MouseButtons.Right)
+            Assert.Equal("Create Product,Create Category,Rename,Add Link,Delete Links,Delete", Shown(f))
+            f.NewProductToolStripMenuItem.PerformClick()
             TypeLabel(f, "Mint")
-            ClickNode(f, ShopHelper.getRefToInfoNode)
-            f.buttonAddInfo.PerformClick()
+            ClickNode(f, ShopHelper.getRefToInfoNode, MouseButtons.Right)
+            Assert.Equal("Create Info Page,Expand/Collapse,Expand All", Shown(f))
+            f.NewInfoToolStripMenuItem.PerformClick()
             TypeLabel(f, "About Tea")
             ClickNode(f, ShopHelper.getRefToItemsNode)
             f.buttonAddCategory.PerformClick()
@@ -363,7 +374,9 @@ Public Class MainWindowTests
             Assert.Equal("2 2", f.labelNumCatsValue.Text & " " & f.labelNumProdsValue.Text)
             Assert.True(IO.File.Exists(Path.GetDirectoryName(file.Replace("\", "/")) & "/About_Tea.info"))
             For Each rename As String() In {({"Herbs", "Herbal"}), ({"Mint", "Peppermint"}), ({"About Tea", "Tea Facts"})}
-                ClickNode(f, Find(f.treeViewMain.Nodes, rename(0)))
+                ClickNode(f, Find(f.treeViewMain.Nodes, rename(0)), MouseButtons.Right)
+                f.TreeMenu.Items.Cast(Of ToolStripItem).Single(Function(i) i.Available AndAlso i.Text = "Rename").PerformClick()
+                Assert.True(f.treeViewMain.SelectedNode.IsEditing)
                 TypeLabel(f, rename(1))
             Next
             Dim herbal As TreeNode = Find(f.treeViewMain.Nodes, "Herbal")
@@ -395,6 +408,10 @@ Public Class MainWindowTests
             ClickNode(f, Find(f.treeViewMain.Nodes, "Green Tea"), MouseButtons.Right)
             f.ExcludeToolStripMenuItem.PerformClick()
             Assert.True(New ProductData(green).GetExclude)
+            ' Its menu's links items: the product becomes a link; the delete-links dialog opens.
+            f.AddLinkToolStripMenuItem.PerformClick()
+            Assert.Equal("Green Tea=Green_Tea.htm", Texts(f.list_chosen_links_main_form).Split(","c).Last())
+            Answer(DialogResult.Cancel, Sub() f.DeleteLinksToolStripMenuItem.PerformClick())
             ' Drag the product onto Herbs.
             Dim node As TreeNode = Find(f.treeViewMain.Nodes, "Green Tea")
             Dim target As TreeNode = Find(f.treeViewMain.Nodes, "Herbs")
@@ -406,6 +423,16 @@ Public Class MainWindowTests
             WaitFor(Function() Not f.timerPopulateShopItems.Enabled)
             Assert.Equal(1, New CategoryData(herbs).GetProducts.Count)
             Assert.Equal(0, New CategoryData(teas).GetProducts.Count)
+            Assert.Same(target, Find(f.treeViewMain.Nodes, "Green Tea").Parent)
+            ' Expand/Collapse from the category's menu, Expand All from the shop's.
+            ClickNode(f, target, MouseButtons.Right)
+            Dim expanded As Boolean = target.IsExpanded
+            f.TreeExpandToolStripMenuItem.PerformClick()
+            Assert.NotEqual(expanded, target.IsExpanded)
+            f.treeViewMain.CollapseAll()
+            ClickNode(f, f.treeViewMain.Nodes(0), MouseButtons.Right)
+            f.ExpandAllToolStripMenuItem.PerformClick()
+            Assert.True(target.IsExpanded)
             ' Delete Teas from its menu.
             ClickNode(f, Find(f.treeViewMain.Nodes, "Teas"), MouseButtons.Right)
             Answer(DialogResult.No, Sub() f.DeleteToolStripMenuItem.PerformClick())
@@ -417,7 +444,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J17_LanguageComboSwitchesTheCaptionsOfWhatOpensNext()
+    Public Sub J17_LanguageComboSwitchesTheWindowsCaptionsAndThoseOfWhatOpensNext()
         Dim file As String = TeaShop()
         Dim langs As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "config", "languages")
         Dim other As String = Path.Combine(langs, "Testish")
@@ -429,6 +456,7 @@ Public Class MainWindowTests
             IO.File.Copy(xml, Path.Combine(langs, "testish" & Path.GetFileName(xml).Substring(7)), True)
         Next
         IO.File.WriteAllText(Path.Combine(other, "category.lan"), "[Category]" & vbLf & "CategoryMain=&Haupt" & vbLf)
+        IO.File.WriteAllText(Path.Combine(other, "shop.lan"), "[Shop]" & vbLf & "labelNumProducts=Produkte" & vbLf & "NewProductToolStripMenuItem=Neues Produkt" & vbLf)
         Dim f As ShopForm = OpenShopForm(file)
         Try
             ' As LoadShopDataOnce lists each language that persist.xml names.
@@ -437,6 +465,8 @@ Public Class MainWindowTests
             f.ComboBoxItem1.SelectedItem = item
             f.ComboBoxItem1.PerformClick()
             Assert.Equal("Testish", ShopHelper.GetAttributeFromXML(ShopHelper.PersistFile, "/persist/menu_languages", "current"))
+            ' The main window's captions and menus follow at once.
+            Assert.Equal("Produkte|Neues Produkt", f.labelNumProducts.Text & "|" & f.NewProductToolStripMenuItem.Text)
             ClickNode(f, Find(f.treeViewMain.Nodes, "Teas"))
             Raise(f.treeViewMain, "OnDoubleClick", EventArgs.Empty)
             Assert.Equal("&Haupt", CType(f.DotNetBarManager1.Bars("Bar2").SelectedDockContainerItem.Control, CategoryPanel).CategoryMain.Text)

@@ -12,6 +12,8 @@ Public Class StartTests
             Assert.NotNull(form.Icon)
             Assert.True(form.RibbonControl1.Items.Count > 0)
             Assert.True(form.Bar2.Items.Count > 0)
+            ' The expiry notice's text-markup shows as text.
+            Assert.Equal("This Version Has now Expired" & vbLf & "Please Download the latest Version" & vbLf & "Download Latest Version", form.LabelExpired.Text)
         End Using
         Using splash As New SF4Splash
             Assert.NotNull(Global.LorraVik.My.Resources.Resources.splash_v2a)
