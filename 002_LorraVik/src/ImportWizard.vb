@@ -221,14 +221,14 @@ Public Class ImportWizard
     End Sub
 
     ''' <summary>
-    ''' Maps CSV column _index to the entry at that position in ListViewItemToImport, which follows
-    ''' Setup order, not the user's ordering. A "Get" prefix becomes "Set", so "GetName" gives
+    ''' Maps CSV column _index to the entry at that position in list_option_items: the chosen fields
+    ''' in the chosen order, as the export writes them. A "Get" prefix becomes "Set", so "GetName" gives
     ''' "SetName". Tags without that prefix, such as "UserString1", are returned unchanged. An index
     ''' past the last field throws.
     ''' </summary>
     Public Function GetAttributeName(ByVal _index As Integer) As String
         Dim _attribute As String
-        _attribute = ListViewItemToImport.Items(_index).Tag.ToString
+        _attribute = list_option_items.Items(_index).Tag.ToString
         If _attribute.StartsWith("Get") Then
             _attribute = "Set" & _attribute.Substring(3)
         End If
@@ -348,16 +348,16 @@ Public Class ImportWizard
                 End If
                 thisProduct = GoProducts.GetProduct(GoApplication.ShopData.GetFilePath & filekey & ".xml")
             Else
-                ' A new product takes its name from column 1 and its category key from column 2.
+                ' A new product takes its name from column 1 and its category key from column 2 ("caaa001;").
                 ' The category key is checked against the shop folder before anything is created.
-                If Not IsKeyInShopFolder(_cw.Item(2)) Then
+                If Not IsKeyInShopFolder(_cw.Item(2).Split(";"c)(0)) Then
                     Continue While
                 End If
                 Dim _filekeyPath As String = GoApplication.ShopData.GetFilePath()
                 Dim _newFilekey As String = GoApplication.ShopData.GetNextProductKey & ".xml"
-                ProductData.Create(_filekeyPath & _newFilekey, _cw.Item(1), _filekeyPath & _cw.Item(2).ToLower & ".xml")
+                ProductData.Create(_filekeyPath & _newFilekey, _cw.Item(1), _filekeyPath & _cw.Item(2).Split(";"c)(0).ToLower & ".xml")
                 ' As CreateCategory does: the parent is read again from its file, now listing the new item.
-                GoCategories.DestroyConnection(_filekeyPath & _cw.Item(2).ToLower & ".xml")
+                GoCategories.DestroyConnection(_filekeyPath & _cw.Item(2).Split(";"c)(0).ToLower & ".xml")
                 thisProduct = GoProducts.GetProduct(GoApplication.ShopData.GetFilePath & "\" & _newFilekey)
             End If
             ' Every column of the row is written through reflection, the key column included,

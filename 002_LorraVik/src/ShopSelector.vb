@@ -854,7 +854,7 @@ Public Class ShopSelector
         Dim dats As List(Of ZipEntry) = zip.Entries
         Dim dt As ZipEntry
         Dim start As Integer
-        If dats Is Nothing Then Exit Sub
+        If dats Is Nothing Then dats = New List(Of ZipEntry)
         fn = ""
         Dim nameups As String = ""
         Dim dfn As Boolean = False

@@ -580,7 +580,7 @@ Public Class CSVImport
 
                 ' A price of 0 is left unset. A value that won't parse is reported with the row
                 ' Id, and the import goes on without a price.
-                If Not DBNULLS(record(8)) = 0 Then
+                If Not DBNULLS(record(8)) = "0" Then
                     Try
                         product.SetPrice(Decimal.Parse(DBNULLS(record(8))))
                     Catch exf As Exception
@@ -591,7 +591,7 @@ Public Class CSVImport
 
                 ' A quantity of 0 is left unset. A value that won't parse as an integer is
                 ' reported and skipped.
-                If Not DBNULLS(record(9)) = 0 Then
+                If Not DBNULLS(record(9)) = "0" Then
                     Try
                         product.SetDefaultQauntity(Integer.Parse(DBNULLS(record(9))))
                     Catch efg As Exception

@@ -2,7 +2,7 @@ Namespace FTP
     ''' <summary>
     ''' An FTP client for one server and login. Every call is its own request through
     ''' System.Net.FtpWebRequest. Remote paths are written like "/www/index.htm" and are read from the
-    ''' folder the login starts in. The host may carry a port, as in "ftp.example.com:2121".
+    ''' folder the login starts in. The port is the open shop's (the FTP tab's Port box).
     ''' ListDirectoryDetail and Upload throw when the server refuses; the other calls return False.
     ''' Either way ErrorMessage keeps the text of the last failure.
     ''' </summary>
@@ -125,7 +125,7 @@ Namespace FTP
                 uriPath &= "/" & Uri.EscapeDataString(part)
             Next
             If uriPath = "" Then uriPath = "/"
-            Dim request As Net.FtpWebRequest = CType(Net.WebRequest.Create(New Uri("ftp://" & _hostname & uriPath)), Net.FtpWebRequest)
+            Dim request As Net.FtpWebRequest = CType(Net.WebRequest.Create(New Uri("ftp://" & _hostname & ":" & GoApplication.ShopData.GetFTPPort & uriPath)), Net.FtpWebRequest)
             request.Method = _method
             request.Credentials = New Net.NetworkCredential(_username, _password)
             request.UsePassive = _passive

@@ -2456,7 +2456,7 @@ Friend Class HTMLPublisher
             strLine &= ".htm"">"
             strLine &= catDoc.DocumentElement.Attributes.GetNamedItem("name").Value
             strLine &= "</a>"
-            myWriter.WriteLine(vbTab & vbTab & vbTab & "<A HREF=""" & xmlNode.Attributes.GetNamedItem("id").Value & ".htm" & """>" & catDoc.DocumentElement.Attributes.GetNamedItem("name").Value & "</a>")
+            myWriter.WriteLine(vbTab & vbTab & vbTab & "<A HREF=""" & GetRealName(xmlNode.Attributes.GetNamedItem("id").Value & ".xml") & """>" & catDoc.DocumentElement.Attributes.GetNamedItem("name").Value & "</a>")
         Next
 
         myWriter.WriteLine(vbTab & "</div></td>")
@@ -2694,7 +2694,7 @@ Friend Class HTMLPublisher
         Dim shippingmaxPrice As String = "0"
         Dim shippingminthr As String = "0"
         Dim shippingminPrice As String = "0"
-        Dim shippingPercent As String = ""
+        Dim shippingPercent As String = "0"
         'create dummy Option
 
         shippingPolicy = "none"

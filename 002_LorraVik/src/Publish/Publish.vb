@@ -450,6 +450,8 @@ Namespace Publish
             shopWebPath = shopWebPath.Substring(0, shopWebPath.LastIndexOf("\"))
             shopWebPath = shopWebPath.Substring(0, shopWebPath.LastIndexOf("\") + 1)
             shopWebPath += "web"
+            Directory.CreateDirectory(shopWebPath + "\common")
+            Directory.CreateDirectory(shopWebPath + "\images")
 
             Me.ProcessTreeNode(_inNode)
 

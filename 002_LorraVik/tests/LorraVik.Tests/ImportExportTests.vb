@@ -4,38 +4,6 @@ Imports LorraVik.Classes
 <Collection("ShopForm")>
 Public Class ImportExportTests
 
-    ''' <summary>Runs the action; each modal window it opens, in turn, gets the next step (which closes it).</summary>
-    Private Sub Modals(ByVal action As Action, ByVal ParamArray steps() As Action(Of Form))
-        Dim seen As New Dictionary(Of Form, Integer)
-        For Each f As Form In Application.OpenForms
-            seen(f) = 0
-        Next
-        Dim n As Integer = 0, stuck As Boolean = False
-        Dim timer As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If Not f.Modal Then Continue For
-                                       If Not seen.ContainsKey(f) Then
-                                           seen(f) = 0
-                                           n += 1
-                                           If n <= steps.Length Then steps(n - 1)(f) Else f.DialogResult = DialogResult.Cancel
-                                       Else
-                                           ' A step that left its window open fails the test instead of hanging it.
-                                           seen(f) += 1
-                                           If seen(f) = 100 Then stuck = True : f.DialogResult = DialogResult.Cancel
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Dispose()
-        End Try
-        Assert.Equal(steps.Length, n)
-        Assert.False(stuck, "a window stayed open")
-    End Sub
-
     ''' <summary>Ribbon Import / Export: the chooser with the given radio button, then the wizard on the file.</summary>
     Private Sub Wizard(ByVal form As ShopForm, ByVal radio As String, ByVal file As String, Optional ByVal fields As Action(Of ImportWizard) = Nothing)
         Modals(Sub() form.ButtonOptions.PerformClick(),
@@ -101,7 +69,7 @@ Public Class ImportExportTests
             GoCategories.GetCategory(green).Save()
             File.AppendAllText(categories, """"",""CAAA001"",""Oolong""" & String.Concat(Enumerable.Repeat(",""""", 38)) & vbLf &
                                            """"",""SHAA001"",""Herbs""" & String.Concat(Enumerable.Repeat(",""""", 38)) & vbLf)
-            File.AppendAllText(products, """"",""Darjeeling"",""CAAA001""" & String.Concat(Enumerable.Repeat(",""""", 55)) & vbLf)
+            File.AppendAllText(products, """"",""Darjeeling"",""caaa001;""" & String.Concat(Enumerable.Repeat(",""""", 55)) & vbLf)
             Wizard(form, "RadImportCategories", categories)
             Wizard(form, "RadImportProduct", products)
             WaitFor(Function() Not form.timerPopulateShopItems.Enabled)
@@ -118,7 +86,7 @@ Public Class ImportExportTests
 
             ' Chosen fields and order: Price unchecked, back to the fields and on again, then Weight moved up.
             Dim onOrderPage As Integer = 0
-            Wizard(form, "RadExportProduct", products,
+            Dim chosen As Action(Of ImportWizard) =
                    Sub(w)
                        If w.Wizard1.SelectedPage Is w.WizardPage2 Then
                            For Each item As ListViewItem In w.ListViewItemToImport.Items
@@ -130,8 +98,17 @@ Public Class ImportExportTests
                            w.list_option_items.Items(4).Selected = True
                            w.OptionUp.PerformClick()
                        End If
-                   End Sub)
+                   End Sub
+            Wizard(form, "RadExportProduct", products, chosen)
             Assert.StartsWith("""PRAA001"",""Sencha"",""caaa002;"",""2"",""1.5""" & vbLf, File.ReadAllText(products))
+            ' The same choice on import reads each column back into its field.
+            p = GoProducts.GetProduct(sencha)
+            p.SetShippingPriceAdjustment(0D)
+            p.SetShippingPerWeight("0")
+            p.Save()
+            Wizard(form, "RadImportProduct", products, chosen)
+            p = GoProducts.GetProduct(sencha)
+            Assert.Equal("2|1.5|12.5|1", p.GetShippingPerWeight() & "|" & p.GetShippingPriceAdjustment() & "|" & p.GetPrice() & "|" & p.GetDefaultQauntity())
         Finally
             CloseShopForm()
         End Try
@@ -162,12 +139,15 @@ Public Class ImportExportTests
                           "Green,1,0,,""Steamed" & vbLf & "or roasted"",,,,,,,," & vbCrLf &
                           "Gifts,2,0,,,,,,,,,," & vbCrLf &
                           "Sencha,10,1,,,,,,12.50,2,,""Size,Small,0,Large,2.50""," & vbCrLf &
+                          "Matcha,12,1,,,,,,n/a,,,," & vbCrLf &
                           "Sencha,11,2,,,,,,12.50,1,,," & vbCrLf)
         Dim form As ShopForm = OpenShopForm(NewShop("Open Shop"))
         Try
-            CreateFromCsv(form, csv)
+            ' Matcha's Price "n/a" and empty DefQty are each reported (two notices), and the import goes on.
+            CreateFromCsv(form, csv, Sub(f) f.DialogResult = DialogResult.OK, Sub(f) f.DialogResult = DialogResult.OK)
             WaitFor(Function() GoApplication.ShopData.GetName = name AndAlso Not form.timerPopulateShopItems.Enabled)
             Dim dat As String = GoApplication.ShopData.GetFilePath
+            Assert.Equal("Sencha|Matcha", String.Join("|", GoApplication.FindNode("Green").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text)))
             Dim shop As String = File.ReadAllText(GoApplication.ShopData.GetFileName(True))
             Assert.Contains("<keywords>tea,green</keywords>", shop)
             Assert.Contains("<main_description>Fine teas, hot</main_description>", shop)

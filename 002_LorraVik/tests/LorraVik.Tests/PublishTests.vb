@@ -64,6 +64,9 @@ Public Class PublishTests
         Dim file As String = SmallShop()
         Dim form As ShopForm = OpenShop(file)
         Try
+            ' An editor's Publish before the first full publish makes the web folders it writes to.
+            Modals(Sub() form.PublishTreeNode(ShopHelper.getRefToItemsNode().Nodes(0)))
+            Assert.True(IO.File.Exists(file.Substring(0, file.LastIndexOf("\dat\")) & "\web\Green_Teas.htm"))
             Dim web As String = Publish(form, file)
             Dim category As String = IO.File.ReadAllText(web & "Green_Teas.htm")
             Assert.Contains("<a href=""Sencha_Fine.htm"">Sencha Fine</a>", category)
@@ -89,6 +92,8 @@ Public Class PublishTests
                 Assert.True(IO.File.Exists(web & name), name)
             Next
             Assert.Contains("Sencha Fine^", IO.File.ReadAllText(web & "products.js"))
+            Assert.Contains("new zone(""Please Select"",""0"",0,"" "",0,0,0,0,0,0,0,""none"")", IO.File.ReadAllText(web & "products.js"))
+            Assert.Contains("<A HREF=""Green_Teas.htm"">Green Teas</a>", IO.File.ReadAllText(web & "categorylist.htm"))
             Assert.Contains(form.list_log.Items.Cast(Of ListViewItem), Function(i) i.Text.EndsWith("Publish ending"))
 
             ' Preview hands web\index.html to Mono's help viewer (MONO_HELP_VIEWER); "touch" as the viewer shows which file.
@@ -122,7 +127,8 @@ Public Class PublishTests
             WaitFor(Function() Listening(port))
             Publish(form, file)
             form.DockFTP.PerformClick()
-            form.textBoxFTPHostname.Text = "127.0.0.1:" & port
+            form.textBoxFTPHostname.Text = "127.0.0.1"
+            form.up_down_ftpPort.Value = port
             form.textBoxFTPUsername.Text = "shopuser"
             form.textboxFTPPwd.Text = "s3cret pw"
             form.textboxFTPChangePath.Text = "shop"
@@ -158,7 +164,7 @@ Public Class PublishTests
             Assert.NotEqual("s3cret pw", stored)
             Assert.Equal("s3cret pw", GoEncrypton.DecryptPassword(stored))
             Dim again As New ShopData(file)
-            Assert.Equal("127.0.0.1:" & port, again.GetFTPHostname())
+            Assert.Equal("127.0.0.1|" & port, again.GetFTPHostname() & "|" & again.GetFTPPort())
             Assert.Equal("s3cret pw", again.GetFTPPwd())
             Assert.Equal("shop", again.GetFTPPath())
             Assert.True(again.GetFTPPassive())

@@ -117,4 +117,36 @@ Friend Module ShopFormHarness
         Assert.True(answered, "no modal window opened")
     End Sub
 
+    ''' <summary>Runs the action; each modal window it opens, in turn, gets the next step (which closes it).</summary>
+    Friend Sub Modals(ByVal action As Action, ByVal ParamArray steps() As Action(Of Form))
+        Dim seen As New Dictionary(Of Form, Integer)
+        For Each f As Form In Application.OpenForms
+            seen(f) = 0
+        Next
+        Dim n As Integer = 0, stuck As Boolean = False
+        Dim timer As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If Not f.Modal Then Continue For
+                                       If Not seen.ContainsKey(f) Then
+                                           seen(f) = 0
+                                           n += 1
+                                           If n <= steps.Length Then steps(n - 1)(f) Else f.DialogResult = DialogResult.Cancel
+                                       Else
+                                           ' A step that left its window open fails the test instead of hanging it.
+                                           seen(f) += 1
+                                           If seen(f) = 100 Then stuck = True : f.DialogResult = DialogResult.Cancel
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Dispose()
+        End Try
+        Assert.Equal(steps.Length, n)
+        Assert.False(stuck, "a window stayed open")
+    End Sub
+
 End Module

@@ -276,6 +276,16 @@ Public Class ShopsTests
             InSelector(form, Sub(sel)
                                  Answer(DialogResult.OK, Sub() sel.ButtonFromArchive.PerformClick(), Sub(d) PickFile(d, kept))
                                  Assert.EndsWith("|" & sd.GetName, "|" & Names(sel.listViewSelection))
+                                 ' A file that is no archive: the code's own notice, and the "Extracting" window closes.
+                                 IO.File.WriteAllText(kept, "no zip")
+                                 Dim notice As String = ""
+                                 Modals(Sub() sel.ButtonFromArchive.PerformClick(), Sub(d) PickFile(d, kept),
+                                        Sub(m)
+                                            notice = m.Text
+                                            m.DialogResult = DialogResult.OK
+                                        End Sub)
+                                 Assert.Equal("Error", notice)
+                                 Assert.DoesNotContain(Application.OpenForms.OfType(Of Global.LorraVik.Dialogs.InfoForm), Function(i) i.Text = "Extracting")
                              End Sub)
             Assert.Equal("Green Tea", Xml(prod, "/product/@name"))
             Assert.Contains("<shop>" & file & "</shop>", PersistShops())
