@@ -64,7 +64,7 @@ Partial Public Class ShopForm
         ' dialog alongside the chosen positions.
         Dim c_items As New KeyedList
         For itt As Integer = 0 To list_chosen_links_main_form.Items.Count - 1
-            c_items.Add(list_chosen_links_main_form.Items(itt).Text, list_chosen_links_main_form.Items(itt).SubItems(1))
+            c_items.Add(list_chosen_links_main_form.Items(itt).Text, list_chosen_links_main_form.Items(itt).SubItems(1).Text)
         Next
 
         Dim delete_items As New ArrayList

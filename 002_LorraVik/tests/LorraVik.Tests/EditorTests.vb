@@ -122,6 +122,7 @@ Public Class EditorTests
             Reload(form)
             Dim p As CategoryPanel = OpenNode(form, cat)
             Assert.Equal("Teas", Tabs(form).SelectedDockContainerItem.Text)
+            Assert.Equal("", Placeholders(p))
             p.txtDescription.Text = "Fine teas"
             p.text_metatitle.Text = "Tea title"
             p.CategoryMain.PerformClick()
@@ -157,6 +158,7 @@ Public Class EditorTests
             Reload(form)
             Dim p As ProductPanel = OpenNode(form, prod)
             Assert.Equal("Green", Tabs(form).SelectedDockContainerItem.Text)
+            Assert.Equal("", Placeholders(p))
             p.textName.Text = "Green Tea"
             p.up_down_price.Value = 4.5D
             p.ProductCategories.PerformClick()

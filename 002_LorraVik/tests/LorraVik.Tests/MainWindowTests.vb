@@ -334,6 +334,10 @@ Public Class MainWindowTests
             Assert.True(twice.CancelEdit)
             f.list_chosen_links_main_form.SelectedItems.Clear()
             f.list_chosen_links_main_form.Items(2).Selected = True
+            Dim before As String = Texts(f.list_chosen_links_main_form)
+            Answer(DialogResult.OK, Sub() f.buttonLinkDelete.PerformClick(), Sub(d) Ctl(Of Button)(d, "buttonApply").PerformClick())
+            Assert.Equal(before, Texts(f.list_chosen_links_main_form))
+            f.list_chosen_links_main_form.Items(2).Selected = True
             Answer(DialogResult.OK, Sub() f.buttonLinkDelete.PerformClick(), Sub(d) Ctl(Of Button)(d, "buttonDeleteSelected").PerformClick())
             Assert.True(f.buttonLinkDelete.Enabled)
             f.ButtonSave.PerformClick()

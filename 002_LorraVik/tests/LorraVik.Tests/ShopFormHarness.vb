@@ -149,4 +149,14 @@ Friend Module ShopFormHarness
         Assert.False(stuck, "a window stayed open")
     End Sub
 
+
+    ''' <summary>The names of the controls under root whose caption still is a "#...#" placeholder.</summary>
+    Friend Function Placeholders(ByVal root As Control) As String
+        Dim names As New List(Of String)
+        For Each c As Control In root.Controls
+            If c.Text.StartsWith("#") Then names.Add(c.Name)
+            names.Add(Placeholders(c))
+        Next
+        Return String.Join(" ", names.Where(Function(n) n <> ""))
+    End Function
 End Module

@@ -119,6 +119,7 @@ Public Class ShopsTests
                                         Sub(w)
                                             Dim wiz As ShopWizard = CType(w, ShopWizard)
                                             Assert.Equal("Email", wiz.label_email.Text)
+                                            Assert.Equal("", Placeholders(wiz))
                                             wiz.Wizard1.PerformNext()
                                             wiz.text_shop_name.Text = name
                                             wiz.Wizard1.PerformNext()
