@@ -269,6 +269,19 @@ namespace PelradexLibrary
 			myParentsName = "";
 			TreeNode parentNode = null;
 			foundNode = null;
+			foreach(TreeNode thisShop in this.Nodes)
+			{
+				if ((string)thisShop.Tag == _parentFileName ||
+					(string)thisShop.Tag == _parentFileName+".xml" ||
+					(string)thisShop.Tag == _parentFileName+".info")
+				{
+					foundNode = thisShop;
+				}
+				else if (foundNode == null)
+				{
+					searchNode(thisShop.Nodes, _parentFileName);
+				}
+			}
 			if (parentNode == null)
 			{
 				parentNode = foundNode;
