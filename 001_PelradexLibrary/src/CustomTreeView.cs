@@ -297,7 +297,7 @@ namespace PelradexLibrary
 			}
 		}
 		
-		internal void upadteNode(string _parentFileName, string _childFileName, string _oldName, string _newName)
+		internal void updateNode(string _parentFileName, string _childFileName, string _oldName, string _newName)
 		{
 			myParentsName = "";
 			foundNode = null;
