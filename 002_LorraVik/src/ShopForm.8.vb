@@ -683,7 +683,7 @@ Partial Public Class ShopForm
         Dim _backupnodes() As TreeNode
         Dim _nodes() As TreeNode
         Dim i As Integer
-        Dim newPos As String
+        Dim parentFile As String
         Dim parent As TreeNode = selectednode.Parent
         Dim iPos As Integer = 0
         Dim nCat As Integer = 0
@@ -740,16 +740,16 @@ Partial Public Class ShopForm
         treeViewMain.SelectedNode = _nodes(nPos)
         treeViewMain.Select()
 
-        newPos = treeViewMain.SelectedNode.Parent.Tag.ToString
+        parentFile = treeViewMain.SelectedNode.Parent.Tag.ToString
 
         newcategories = New ArrayList()
         ' A parent with an empty Tag means nothing is saved; the reorder then only shows in
         ' the tree.
-        If newPos <> "" Then
-            newPos = newPos.Remove(0, newPos.LastIndexOf("\") + 1)
+        If parentFile <> "" Then
+            parentFile = parentFile.Remove(0, parentFile.LastIndexOf("\") + 1)
 
             ' save the new tree
-            If newPos.StartsWith("sh") Then
+            If parentFile.StartsWith("sh") Then
                 ' A shop parent stores its top-level category order. Only "ca" children count,
                 ' saved without ".xml", so "C:\shop\ca3.xml" becomes "ca3".
                 cats = GoApplication.ShopData.GetCategories

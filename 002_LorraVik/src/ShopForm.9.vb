@@ -418,29 +418,29 @@ Partial Public Class ShopForm
         _pathAndFileName = _pathAndFileName.Replace("\\", "\")
         ' Same flow as LoadCategory, using the product cache and the product's bar name.
         Dim Available As Boolean = GoProducts.IsAvailable(_pathAndFileName)
-        Dim _barCat As DevComponents.DotNetBar.DockContainerItem = Nothing
+        Dim _barProduct As DevComponents.DotNetBar.DockContainerItem = Nothing
         If Not Available Then
-            _barCat = NewProductPanel(_pathAndFileName)
-            ShowproductPanel(_barCat)
+            _barProduct = NewProductPanel(_pathAndFileName)
+            ShowproductPanel(_barProduct)
         Else
-            Dim myCat As ProductData = GoProducts.GetProduct(_pathAndFileName)
+            Dim myProduct As ProductData = GoProducts.GetProduct(_pathAndFileName)
             Try
-                _barCat = DotNetBarManager1.Bars.Item("Bar2").Items(myCat.GetBarName)
-                ShowproductPanel(_barCat)
+                _barProduct = DotNetBarManager1.Bars.Item("Bar2").Items(myProduct.GetBarName)
+                ShowproductPanel(_barProduct)
             Catch ex As Exception
                 For Each _bar In GoApplication.DotNetBar.Bars
                     For Each _item In _bar.items
-                        If _bar.name = myCat.GetBarName.ToString Then
+                        If _bar.name = myProduct.GetBarName.ToString Then
                             _bar.visible = True
                             Exit Try
                         End If
                     Next
                 Next
-                _barCat = NewProductPanel(_pathAndFileName)
-                ShowproductPanel(_barCat)
+                _barProduct = NewProductPanel(_pathAndFileName)
+                ShowproductPanel(_barProduct)
             End Try
         End If
-        GoApplication.NewestPanel(_pathAndFileName, _barCat)
+        GoApplication.NewestPanel(_pathAndFileName, _barProduct)
         GoApplication.LoadingComplete = True
     End Sub
 
@@ -450,29 +450,29 @@ Partial Public Class ShopForm
         ' Same flow as LoadCategory, but info items are keyed by the info page's file name instead
         ' of a bar name.
         Dim Available As Boolean = GoInfo.IsAvailable(_pathAndFileName)
-        Dim _barCat As DevComponents.DotNetBar.DockContainerItem = Nothing
+        Dim _barInfo As DevComponents.DotNetBar.DockContainerItem = Nothing
         If Not Available Then
-            _barCat = NewInfoPanel(_pathAndFileName)
-            ShowInfoPanel(_barCat)
+            _barInfo = NewInfoPanel(_pathAndFileName)
+            ShowInfoPanel(_barInfo)
         Else
-            Dim myCat As InfoData = GoInfo.GetInfo(_pathAndFileName)
+            Dim myInfo As InfoData = GoInfo.GetInfo(_pathAndFileName)
             Try
-                _barCat = DotNetBarManager1.Bars.Item("Bar2").Items(myCat.GetFileName(False))
-                ShowInfoPanel(_barCat)
+                _barInfo = DotNetBarManager1.Bars.Item("Bar2").Items(myInfo.GetFileName(False))
+                ShowInfoPanel(_barInfo)
             Catch ex As Exception
                 For Each _bar In GoApplication.DotNetBar.Bars
                     For Each _item In _bar.items
-                        If _bar.name = myCat.GetFileName(False) Then
+                        If _bar.name = myInfo.GetFileName(False) Then
                             _bar.visible = True
                             Exit Try
                         End If
                     Next
                 Next
-                _barCat = NewInfoPanel(_pathAndFileName)
-                ShowCategoryPanel(_barCat)
+                _barInfo = NewInfoPanel(_pathAndFileName)
+                ShowCategoryPanel(_barInfo)
             End Try
         End If
-        GoApplication.NewestPanel(_pathAndFileName, _barCat)
+        GoApplication.NewestPanel(_pathAndFileName, _barInfo)
         GoApplication.LoadingComplete = True
     End Sub
 
