@@ -653,17 +653,17 @@ Partial Public Class ShopForm
     ''' </summary>
     Private Sub MoveUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CatUp.Click
         If CatUp.Tag = "ca" Then
-            CatUp_Click(sender, e)
+            MoveCategoryUp(sender, e)
         Else
-            ProdUp_Click(sender, e)
+            MoveProductUp(sender, e)
         End If
     End Sub
 
     Private Sub Movedown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CatDown.Click
         If CatUp.Tag = "ca" Then
-            CatDown_Click(sender, e)
+            MoveCategoryDown(sender, e)
         Else
-            ProdDown_Click(sender, e)
+            MoveProductDown(sender, e)
         End If
     End Sub
 
@@ -672,7 +672,7 @@ Partial Public Class ShopForm
     ''' order. The node must have a parent, and every sibling must have a Tag, since each Tag is
     ''' read with ToString.
     ''' </summary>
-    Private Sub CatUp_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MoveCategoryUp(ByVal sender As Object, ByVal e As System.EventArgs)
         'get current position of node
         'get parent of this node
         Dim selectednode As TreeNode = treeViewMain.SelectedNode

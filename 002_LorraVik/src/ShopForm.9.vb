@@ -6,7 +6,7 @@ Imports SF4ThemeManager
 Partial Public Class ShopForm
     Inherits SF4BaseForm
 
-    Private Sub CatDown_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MoveCategoryDown(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim node As TreeNode = treeViewMain.SelectedNode
         Dim currentIndex As Integer = node.Index
         Dim currentParent As TreeNode = node.Parent
@@ -87,7 +87,7 @@ Partial Public Class ShopForm
         End If
     End Sub
 
-    Private Sub ProdUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MoveProductUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim node As TreeNode = treeViewMain.SelectedNode
         Dim currentIndex As Integer = node.Index
         Dim currentParent As TreeNode = node.Parent
@@ -152,7 +152,7 @@ Partial Public Class ShopForm
         End If
     End Sub
 
-    Private Sub ProdDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MoveProductDown(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim node As TreeNode = treeViewMain.SelectedNode
         Dim currentIndex As Integer = node.Index
         Dim currentParent As TreeNode = node.Parent
