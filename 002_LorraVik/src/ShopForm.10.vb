@@ -64,7 +64,7 @@ Partial Public Class ShopForm
 
     Friend Function NewInfoPanel(ByVal _XMLFILE As String) As DockContainerItem
 
-        Dim Neue As New DockContainerItem
+        Dim NewPanel As New DockContainerItem
         Dim infodata As InfoData
         Dim temp As String
         Dim InfoPanel As InfoPanel
@@ -75,46 +75,46 @@ Partial Public Class ShopForm
         temp = temp.Remove(0, temp.LastIndexOf("\") + 1)
 
         InfoPanel = New InfoPanel
-        Sf4Reflection.DuplicateDimensionsData(DockCategory, Neue)
+        Sf4Reflection.DuplicateDimensionsData(DockCategory, NewPanel)
 
         ' The fixed navigation pages get the navigation icon, and every other info page gets the
         ' info page icon.
         Select Case temp.ToLower
             Case "header.info"
-                Neue.Image = My.Resources.navpages
+                NewPanel.Image = My.Resources.navpages
 
             Case "footer.info"
-                Neue.Image = My.Resources.navpages
+                NewPanel.Image = My.Resources.navpages
 
             Case "left.info"
-                Neue.Image = My.Resources.navpages
+                NewPanel.Image = My.Resources.navpages
 
             Case "right.info"
-                Neue.Image = My.Resources.navpages
+                NewPanel.Image = My.Resources.navpages
 
             Case "search.info"
-                Neue.Image = My.Resources.navpages
+                NewPanel.Image = My.Resources.navpages
 
             Case "checkout.info"
-                Neue.Image = My.Resources.navpages
+                NewPanel.Image = My.Resources.navpages
 
             Case "_cart.info"
-                Neue.Image = My.Resources.navpages
+                NewPanel.Image = My.Resources.navpages
 
             Case Else
 
-                Neue.Image = My.Resources.info_page
+                NewPanel.Image = My.Resources.info_page
 
         End Select
 
-        Neue.Visible = True
-        DotNetBarManager1.Bars("Bar2").Items.Add(Neue)
+        NewPanel.Visible = True
+        DotNetBarManager1.Bars("Bar2").Items.Add(NewPanel)
 
         infodata = GoInfo.GetInfo(_XMLFILE, InfoPanel)
 
-        Neue.Text = GoInfo.Currentinfo.GetFileName(False)
-        Neue.Tag = GoInfo.Currentinfo.GetFileName(False)
-        Neue.Name = GoInfo.Currentinfo.GetFileName(False)
+        NewPanel.Text = GoInfo.Currentinfo.GetFileName(False)
+        NewPanel.Tag = GoInfo.Currentinfo.GetFileName(False)
+        NewPanel.Name = GoInfo.Currentinfo.GetFileName(False)
 
         InfoPanel.Info = infodata
         ' The caller must set GoApplication.CurrentTreeNode to this page's node before calling.
@@ -130,9 +130,9 @@ Partial Public Class ShopForm
 
         InfoPanel.SetAllTags(GoInfo.Currentinfo.GetName)
         InfoPanel.Dock = DockStyle.Fill
-        Neue.Control = InfoPanel
+        NewPanel.Control = InfoPanel
 
-        Return Neue
+        Return NewPanel
 
     End Function
 
@@ -362,9 +362,9 @@ Partial Public Class ShopForm
     Private Sub buttonAddProduct_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonAddProduct.Click
 
         ' A node must be selected and its Tag must be set, or this line throws.
-        Dim objecttyp As String = treeViewMain.SelectedNode.Tag.ToString
+        Dim tagFile As String = treeViewMain.SelectedNode.Tag.ToString
 
-        If objecttyp <> "" Then
+        If tagFile <> "" Then
 
             buttonAddProduct.Enabled = False
             buttonAddCategory.Enabled = False
@@ -372,9 +372,9 @@ Partial Public Class ShopForm
 
             ' Only the file name after the last backslash is tested. "C:\s\dat\cat12.xml" gives
             ' "cat12.xml", and a tag with no backslash is kept whole, because -1 + 1 = 0.
-            objecttyp = objecttyp.Remove(0, (objecttyp.LastIndexOf("\")) + 1)
+            tagFile = tagFile.Remove(0, (tagFile.LastIndexOf("\")) + 1)
 
-            If objecttyp.StartsWith("ca") Then
+            If tagFile.StartsWith("ca") Then
 
                 menuNewProduct_Click(Nothing, Nothing)
 
@@ -387,19 +387,19 @@ Partial Public Class ShopForm
 
     Private Sub buttonAddCategory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonAddCategory.Click
 
-        Dim objecttyp As String = treeViewMain.SelectedNode.Tag.ToString
+        Dim tagFile As String = treeViewMain.SelectedNode.Tag.ToString
 
-        If objecttyp <> "" Then
+        If tagFile <> "" Then
 
             buttonAddProduct.Enabled = False
             buttonAddCategory.Enabled = False
             buttonAddInfo.Enabled = False
 
-            objecttyp = objecttyp.Remove(0, (objecttyp.LastIndexOf("\")) + 1)
+            tagFile = tagFile.Remove(0, (tagFile.LastIndexOf("\")) + 1)
 
             ' A category can go under the shop node ("sh") or under another category ("ca"). A
             ' product can go only under a category.
-            If objecttyp.StartsWith("sh") OrElse objecttyp.StartsWith("ca") Then
+            If tagFile.StartsWith("sh") OrElse tagFile.StartsWith("ca") Then
 
                 menuNewCategory_Click(Nothing, Nothing)
 
@@ -548,16 +548,16 @@ Partial Public Class ShopForm
         End Try
 
         ' Preview is enabled only if index.html exists, whether or not this run succeeded.
-        EnabledPreview()
+        RefreshPreviewButton()
 
     End Sub
 #End Region
 
     Private Sub DockPublish2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DockPublish2.Click
-        EnabledPreview()
+        RefreshPreviewButton()
     End Sub
 
-    Private Sub EnabledPreview()
+    Private Sub RefreshPreviewButton()
         If isPublishedFileAvailable() Then
             ButtonPreview.Enabled = True
 
@@ -636,7 +636,7 @@ Partial Public Class ShopForm
             SFASK.AskQuestion(ex.Message & ControlChars.CrLf & ControlChars.CrLf & ex.StackTrace & ControlChars.CrLf & ControlChars.CrLf & ex.ToString)
         End Try
 
-        EnabledPreview()
+        RefreshPreviewButton()
 
     End Sub
 
@@ -731,7 +731,7 @@ Partial Public Class ShopForm
     End Sub
 
 
-    Private Sub buttonFTPApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonUpload.Click
+    Private Sub ButtonUpload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonUpload.Click
 
         GetXml.SetXmlNodeValue(GoApplication.ShopData.GetFileName(True), textBoxFTPHostname.Text, "/shop/ftp/hostname")
         GetXml.SetXmlNodeValue(GoApplication.ShopData.GetFileName(True), textBoxFTPUsername.Text, "/shop/ftp/user")
