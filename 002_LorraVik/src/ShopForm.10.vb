@@ -228,7 +228,6 @@ Partial Public Class ShopForm
 
     Public Sub ShopForm_OpenDocument(ByRef llok As Boolean) Handles Me.OpenDocument
 
-        Dim diares As DialogResult
         ' A shop is loaded only when the selector closes with OK.
         If shopselector.ShowDialog = Windows.Forms.DialogResult.OK Then
 
@@ -645,16 +644,12 @@ Partial Public Class ShopForm
     ''' match is made.
     ''' </summary>
     Public Function GetTreeNodeByXML(ByVal _XMLFile) As TreeNode
-        Dim inNode As TreeNode = ShopHelper.SearchForNode(GoApplication.ShopRootNode, _XMLFile)
-
-        Return inNode
+        Return ShopHelper.SearchForNode(GoApplication.ShopRootNode, _XMLFile)
 
     End Function
 
     Public Function GetTreeNodeByName(ByVal _Name) As TreeNode
-        Dim inNode As TreeNode = ShopHelper.SearchForNode(GoApplication.ShopRootNode, _Name)
-
-        Return inNode
+        Return ShopHelper.SearchForNode(GoApplication.ShopRootNode, _Name)
 
     End Function
 
@@ -783,7 +778,7 @@ Partial Public Class ShopForm
         Dim imageTagData As String = Sender.tag
 
         ' Only the part of the tag after the last backslash is stored as the theme.
-        imageTagData = imageTagData.Remove(0, Convert.ToInt32(imageTagData.LastIndexOf("\")) + 1)
+        imageTagData = imageTagData.Remove(0, imageTagData.LastIndexOf("\") + 1)
 
         GoApplication.ShopData.SetTheme(imageTagData)
 
