@@ -8,7 +8,7 @@ Partial Public Class ShopForm
     Inherits SF4BaseForm
 
     Private Sub DeleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
-        Dim _cat_deleted As Boolean
+        Dim _isLoaded As Boolean
         Dim _id As String = treeViewMain.SelectedNode.Tag.ToString()
         Dim _type As String
         Dim _node As TreeNode = treeViewMain.SelectedNode
@@ -28,9 +28,9 @@ Partial Public Class ShopForm
             '//remove path
             _node_Tag = _node_Tag.Remove(0, _node_Tag.LastIndexOf("\") + 1)
             If _node_Tag.StartsWith("ca") And _node_Tag.EndsWith(".xml") Then
-                _cat_deleted = GoCategories.IsAvailable(_id)
+                _isLoaded = GoCategories.IsAvailable(_id)
                 _type = "CAT"
-                If _cat_deleted = True Then
+                If _isLoaded = True Then
                     If GoCategories.GetPanel(_id) IsNot Nothing Then
                         If GoCategories.GetPanel(_id).AskSave(True) Then
                             GoCategories.DestroyPanel(_id)
@@ -44,9 +44,9 @@ Partial Public Class ShopForm
             End If
 
             If _node_Tag.StartsWith("pr") And _node_Tag.EndsWith(".xml") Then
-                _cat_deleted = GoProducts.IsAvailable(_id)
+                _isLoaded = GoProducts.IsAvailable(_id)
                 _type = "PRO"
-                If _cat_deleted = True Then
+                If _isLoaded = True Then
                     If GoProducts.GetPanel(_id) IsNot Nothing Then
                         If GoProducts.GetPanel(_id).AskSave(True) Then
                             GoProducts.DestroyPanel(_id)
@@ -59,10 +59,10 @@ Partial Public Class ShopForm
             End If
 
             If _node_Tag.EndsWith(".info") Then
-                _cat_deleted = GoInfo.IsAvailable(_id)
+                _isLoaded = GoInfo.IsAvailable(_id)
                 _type = "INF"
 
-                If _cat_deleted = True Then
+                If _isLoaded = True Then
                     If GoInfo.GetPanel(_id) IsNot Nothing Then
                         GoInfo.DestroyPanel(_id)
                     End If
@@ -111,7 +111,7 @@ Partial Public Class ShopForm
         Dim _cat As CategoryData = GoCategories.GetCategory(_filename)
 
         If _node.Parent IsNot Nothing Then
-            Dim _cat_deleted As Boolean
+            Dim _isLoaded As Boolean
             Dim _type As String
             Dim _node_parent As TreeNode = _node.Parent
             If _cat IsNot Nothing Then
@@ -124,8 +124,8 @@ Partial Public Class ShopForm
                         Dim _filename_child As String = _type.Replace("\\", "\")
                         _type = _type.Remove(0, _type.LastIndexOf("\") + 1)
                         If _type.StartsWith("ca") Then
-                            _cat_deleted = GoCategories.IsAvailable(_filename_child)
-                            If _cat_deleted = True Then
+                            _isLoaded = GoCategories.IsAvailable(_filename_child)
+                            If _isLoaded = True Then
                                 ' Panels are destroyed without a save prompt. For direct children
                                 ' the prompt was already given in IsDependantInEditMode.
                                 GoCategories.DestroyPanel(_filename_child)
@@ -134,8 +134,8 @@ Partial Public Class ShopForm
 
                         End If
                         If _type.StartsWith("pr") Then
-                            _cat_deleted = GoProducts.IsAvailable(_filename_child)
-                            If _cat_deleted = True Then
+                            _isLoaded = GoProducts.IsAvailable(_filename_child)
+                            If _isLoaded = True Then
                                 GoProducts.DestroyPanel(_filename_child)
                             End If
                             DeleteProduct(_filename_child, child)
@@ -150,8 +150,8 @@ Partial Public Class ShopForm
                     If _text.StartsWith("sh") Then
                         GoApplication.ShopData.RemoveCategory(_filename, True)
                     Else
-                        _cat_deleted = GoCategories.IsAvailable(_node_parent.Tag)
-                        If _cat_deleted = True Then
+                        _isLoaded = GoCategories.IsAvailable(_node_parent.Tag)
+                        If _isLoaded = True Then
                             Dim _cat_parent As CategoryData = GoCategories.GetCategory(_node_parent.Tag)
                             _cat_parent.RemoveCategory(_filename, True)
 
@@ -188,7 +188,7 @@ Partial Public Class ShopForm
         'assumed that clicked on directory
         Dim _parentnode As TreeNode = treeViewMain.SelectedNode
 
-        Dim _pnln_ As String = ""
+        Dim _childFile As String = ""
         Dim _id As String = treeViewMain.SelectedNode.Tag.ToString()
         Dim _available As Boolean
         Dim _panel As CategoryPanel
@@ -197,8 +197,8 @@ Partial Public Class ShopForm
         _id = _id.Replace("\\", "\")
         For Each child As TreeNode In _parentnode.Nodes
             If child.Tag IsNot Nothing Then
-                _pnln_ = child.Tag.Remove(0, child.Tag.LastIndexOf("\") + 1)
-                If _pnln_.StartsWith("ca") Then
+                _childFile = child.Tag.Remove(0, child.Tag.LastIndexOf("\") + 1)
+                If _childFile.StartsWith("ca") Then
                     _available = GoCategories.IsAvailable(child.Tag)
                     If _available.Equals(True) Then
                         _panel = GoCategories.GetPanel(child.Tag)
@@ -209,7 +209,7 @@ Partial Public Class ShopForm
                         End If
                     End If
                 End If
-                If _pnln_.StartsWith("pr") Then
+                If _childFile.StartsWith("pr") Then
                     _available = GoProducts.IsAvailable(child.Tag)
                     If _available.Equals(True) Then
                         _prod_panel = GoProducts.GetPanel(child.Tag)
@@ -334,7 +334,7 @@ Partial Public Class ShopForm
     Private Sub text_name_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles text_name.KeyPress
         If e.KeyChar = "." Then e.Handled = True
     End Sub
-    Public Sub TreeView1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles treeViewMain.DragDrop
+    Public Sub treeViewMain_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles treeViewMain.DragDrop
         If e.Data.GetDataPresent("System.Windows.Forms.TreeNode", True) = False Then
             'if not valid drag source, ignore.
             Return
@@ -423,7 +423,7 @@ Partial Public Class ShopForm
 
 
     End Sub
-    Public Sub TreeView1_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles treeViewMain.DragOver
+    Public Sub treeViewMain_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles treeViewMain.DragOver
         If e.Data.GetDataPresent("System.Windows.Forms.TreeNode", True) = False Then
             'if not valid source, ignore
             Return
@@ -478,7 +478,7 @@ Partial Public Class ShopForm
 
         End If
     End Sub
-    Public Sub TreeView1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles treeViewMain.DragEnter
+    Public Sub treeViewMain_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles treeViewMain.DragEnter
 
         ' Check for a valid format
         If e.Data.GetDataPresent("System.Windows.Forms.TreeNode", True) Then
@@ -495,7 +495,7 @@ Partial Public Class ShopForm
         End If
 
     End Sub
-    Public Sub TreeView1_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles treeViewMain.ItemDrag
+    Public Sub treeViewMain_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles treeViewMain.ItemDrag
         ' Both effects are allowed here; DragOver and DragEnter choose between them from the Ctrl
         ' key.
         DoDragDrop(CType(e.Item, TreeNode), DragDropEffects.Move Or DragDropEffects.Copy)
