@@ -10,7 +10,6 @@ Partial Public Class ShopForm
     Private Sub DeleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
         Dim _isLoaded As Boolean
         Dim _id As String = treeViewMain.SelectedNode.Tag.ToString()
-        Dim _type As String
         Dim _node As TreeNode = treeViewMain.SelectedNode
         GoApplication.LoadingComplete = False
 
@@ -29,7 +28,6 @@ Partial Public Class ShopForm
             _node_Tag = _node_Tag.Remove(0, _node_Tag.LastIndexOf("\") + 1)
             If _node_Tag.StartsWith("ca") And _node_Tag.EndsWith(".xml") Then
                 _isLoaded = GoCategories.IsAvailable(_id)
-                _type = "CAT"
                 If _isLoaded = True Then
                     If GoCategories.GetPanel(_id) IsNot Nothing Then
                         If GoCategories.GetPanel(_id).AskSave(True) Then
@@ -45,7 +43,6 @@ Partial Public Class ShopForm
 
             If _node_Tag.StartsWith("pr") And _node_Tag.EndsWith(".xml") Then
                 _isLoaded = GoProducts.IsAvailable(_id)
-                _type = "PRO"
                 If _isLoaded = True Then
                     If GoProducts.GetPanel(_id) IsNot Nothing Then
                         If GoProducts.GetPanel(_id).AskSave(True) Then
@@ -60,7 +57,6 @@ Partial Public Class ShopForm
 
             If _node_Tag.EndsWith(".info") Then
                 _isLoaded = GoInfo.IsAvailable(_id)
-                _type = "INF"
 
                 If _isLoaded = True Then
                     If GoInfo.GetPanel(_id) IsNot Nothing Then
@@ -189,12 +185,9 @@ Partial Public Class ShopForm
         Dim _parentnode As TreeNode = treeViewMain.SelectedNode
 
         Dim _childFile As String = ""
-        Dim _id As String = treeViewMain.SelectedNode.Tag.ToString()
         Dim _available As Boolean
         Dim _panel As CategoryPanel
         Dim _prod_panel As ProductPanel
-        '//remove backslashes
-        _id = _id.Replace("\\", "\")
         For Each child As TreeNode In _parentnode.Nodes
             If child.Tag IsNot Nothing Then
                 _childFile = child.Tag.Remove(0, child.Tag.LastIndexOf("\") + 1)
