@@ -173,12 +173,12 @@ Partial Public Class ShopForm
     ''' <summary>
     ''' Create a new info page
     ''' </summary>
-    Private Sub CreateNewInfo(ByVal _newProduct As TreeNode, ByVal _newName As String)
+    Private Sub CreateNewInfo(ByVal _newInfoPage As TreeNode, ByVal _newName As String)
         Dim tmp_path As String = GoApplication.ShopData.GetFilePath
         Dim tmp_name As String = GoApplication.ShopData.GetNextInfoKey & ".xml"
 
-        newInfoData.Create(tmp_path & tmp_name, _newName, _newProduct.Parent.Tag.ToString)
-        _newProduct.Tag = tmp_path & tmp_name
+        newInfoData.Create(tmp_path & tmp_name, _newName, _newInfoPage.Parent.Tag.ToString)
+        _newInfoPage.Tag = tmp_path & tmp_name
         SaveShop(GoApplication.ShopData.GetFileName(True))
     End Sub
 
@@ -280,7 +280,7 @@ Partial Public Class ShopForm
     ''' <summary>
     ''' Creates a new category file for the given node
     ''' </summary>
-    Private Sub DeleteCategory1(ByVal _newCategory As TreeNode, ByVal _nameToDelte As String)
+    Private Sub CreateCategoryFile(ByVal _newCategory As TreeNode, ByVal _newName As String)
         ' Gets the full file path to the new category file
         Dim tmp_path As String = GoApplication.ShopData.GetFilePath
 
@@ -288,7 +288,7 @@ Partial Public Class ShopForm
         Dim tmp_name As String = GoApplication.ShopData.GetNextCategoryKey & ".xml"
 
         ' Create the new category file and write out the xml file
-        CategoryData.Create(_newCategory.Parent.Tag.ToString, tmp_path & tmp_name, _nameToDelte)
+        CategoryData.Create(_newCategory.Parent.Tag.ToString, tmp_path & tmp_name, _newName)
 
         ' Set the new categories tag to the file path of the new category file
         _newCategory.Tag = tmp_path & tmp_name
@@ -398,8 +398,8 @@ Partial Public Class ShopForm
     'executes on separate thread
     Private Sub _backgroundEditor_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _backgroundEditor.DoWork
         ' This runs on the worker thread, so Go must not touch form controls.
-        Dim args As FCKExtract = CType(e.Argument, FCKExtract)
-        args.Go()
+        Dim extractor As FCKExtract = CType(e.Argument, FCKExtract)
+        extractor.Go()
     End Sub
 
     'executes on main thread when background task finished
