@@ -74,13 +74,6 @@ Partial Public Class ShopForm
 
 
         For Each itm As ListViewItem In list_chosen_links_main_form.Items
-            Dim filepathstring As String
-            If itm.Tag Is Nothing Then
-                filepathstring = ""
-            Else
-                filepathstring = itm.Tag.ToString()
-            End If
-
             ' Duplicates are judged by display text only. Two items with different targets but the
             ' same title are still refused.
             If tmp_link_listviewitem.Text.Equals(itm.Text) Then
@@ -124,13 +117,6 @@ Partial Public Class ShopForm
             tmp_link_listviewitem.Tag = g.HrefLink
 
             For Each itm As ListViewItem In list_chosen_links_main_form.Items
-                Dim filepathstring As String
-                If itm.Tag Is Nothing Then
-                    filepathstring = ""
-                Else
-                    filepathstring = itm.Tag.ToString()
-                End If
-
                 If tmp_link_listviewitem.Text.Equals(itm.Text) Then
                     Dim tmp_title, tmp_text As String
                     tmp_title = languageClass.GetXmlNodeText("/language/repeated_info_page", "errors", "caption")
@@ -368,7 +354,7 @@ Partial Public Class ShopForm
             Dim tmp_TaxName As String = list_tax.SelectedItems.Item(0).Text
             ' The rate comes from the second column of the selected tax row. Nothing happens when
             ' no row is selected.
-            Dim tmp_Tax As String = ShopHelper.Decimalise2Places(list_tax.SelectedItems.Item(0).SubItems(1).Text.ToString)
+            Dim tmp_Tax As String = ShopHelper.Decimalise2Places(list_tax.SelectedItems.Item(0).SubItems(1).Text)
 
             'set as default
             GoApplication.ShopData.SetDefaultTaxName(tmp_TaxName)
