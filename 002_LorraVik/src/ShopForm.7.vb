@@ -246,15 +246,15 @@ Partial Public Class ShopForm
 
         Me.list_chosen_links_main_form.Items.Clear()
 
-        Dim itemse As ListViewItem.ListViewSubItem
+        Dim linkSubItem As ListViewItem.ListViewSubItem
 
         ' An error while reading links is swallowed. Links added before it stay listed.
         Try
             For Each entry As DictionaryEntry In GoApplication.ShopData.GetLinks()
                 listItem = New ListViewItem(entry.Key.ToString)
                 listItem.Tag = entry.Value
-                itemse = New ListViewItem.ListViewSubItem(listItem, listItem.Tag.ToString)
-                listItem.SubItems.Add(itemse)
+                linkSubItem = New ListViewItem.ListViewSubItem(listItem, listItem.Tag.ToString)
+                listItem.SubItems.Add(linkSubItem)
                 ' The "home" link shows index.html, while its Tag keeps the stored value.
                 If listItem.Text.Equals("home") Then
                     listItem.SubItems(1).Text = "index.html"
