@@ -176,8 +176,7 @@ Partial Public Class ShopForm
     ''' When TidyShop returns False the form stays open.
     ''' </summary>
     Private Sub ShopForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim result As Boolean = TidyShop()
-        If Not result Then e.Cancel = True
+        If Not TidyShop() Then e.Cancel = True
     End Sub
 
     Private Sub ShopForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -677,7 +676,6 @@ Partial Public Class ShopForm
         'get parent of this node
         Dim selectednode As TreeNode = treeViewMain.SelectedNode
         Dim nPos As Integer = selectednode.Index
-        Dim cats As ArrayList
         Dim newcategories As System.Collections.ArrayList
 
         Dim _backupnodes() As TreeNode
@@ -752,8 +750,6 @@ Partial Public Class ShopForm
             If parentFile.StartsWith("sh") Then
                 ' A shop parent stores its top-level category order. Only "ca" children count,
                 ' saved without ".xml", so "C:\shop\ca3.xml" becomes "ca3".
-                cats = GoApplication.ShopData.GetCategories
-
                 Dim _n As TreeNode
                 For Each _n In parent.Nodes
                     bTag = _n.Tag.ToString
@@ -769,8 +765,6 @@ Partial Public Class ShopForm
                 ' Any other parent is read as a category file from its full Tag path, and its
                 ' subcategory order is written back to it.
                 Dim cat As Classes.CategoryData = New Classes.CategoryData(CStr(parent.Tag))
-                cats = cat.GetCategories
-
                 Dim _n As TreeNode
                 For Each _n In parent.Nodes
                     bTag = _n.Tag.ToString
