@@ -14,7 +14,6 @@ Partial Public Class ShopForm
     ''' </summary>
     Private Sub ExcludeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcludeToolStripMenuItem.Click
         Dim path As String = treeViewMain.SelectedNode.Tag.ToString
-        Dim TopNode As TreeNode = treeViewMain.SelectedNode
         GoApplication.LoadingComplete = False
         ' Only the path passed to GoProducts has doubled backslashes collapsed. tempPath below
         ' reads the raw Tag.

@@ -111,8 +111,6 @@ Partial Public Class ShopForm
         Dim tax_add_form As New TaxAdd()
         If tax_add_form.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim new_row As New ListViewItem(tax_add_form.getName)
-            Dim new_rate As String = ShopHelper.Decimalise2Places(tax_add_form.getRate) & "%"
-            new_rate = tax_add_form.getRate
             new_row.SubItems.Add(ShopHelper.Decimalise2Places(tax_add_form.getRate) & "%")
             list_tax.Items.Add(new_row)
             Edit()

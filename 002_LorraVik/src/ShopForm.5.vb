@@ -15,13 +15,8 @@ Partial Public Class ShopForm
         ' row skips only that row.
         For i As Integer = 0 To Me.list_tax.SelectedItems.Count - 1
 
-            Dim taxname As String = Me.list_tax.SelectedItems(i).Text
-            Dim taxrate As String = Me.list_tax.SelectedItems(i).SubItems(1).Text
             form_tax_add.setDetails(Me.list_tax.SelectedItems(i).Text, Me.list_tax.SelectedItems(i).SubItems(1).Text)
             If form_tax_add.ShowDialog() = Windows.Forms.DialogResult.OK Then
-
-                Dim name As String = form_tax_add.getName()
-                Dim rate As String = form_tax_add.getRate()
 
                 Me.list_tax.SelectedItems(i).Text = form_tax_add.getName()
                 ' The list shows the rate as formatted by Decimalise2Places with a "%" suffix.
@@ -181,7 +176,6 @@ Partial Public Class ShopForm
         If Me.listOptions.SelectedIndices.Count > 0 Then
             Dim form_option_edit As New Dialogs.OptionNewName
             Dim lv As ListViewItem = Me.listOptions.SelectedItems(0)
-            Dim oldOption As String = lv.Text
             form_option_edit.setValues(lv.Text)
             Dim val As DialogResult = form_option_edit.ShowDialog()
 
@@ -315,7 +309,6 @@ Partial Public Class ShopForm
             Exit Sub
         End If
 
-        Dim tb As New TextBox
         Dim newZone As New Dialogs.NewZone
 
         Dim val As DialogResult = newZone.ShowDialog
