@@ -11,7 +11,6 @@ Partial Public Class ShopForm
         Dim currentIndex As Integer = node.Index
         Dim currentParent As TreeNode = node.Parent
         Dim TotalNodes As Integer = 0
-        Dim TotalNonCategoryNodes As Integer = 0
         Dim TotalCategoryNodes As Integer = 0
         For Each childNode As TreeNode In node.Parent.Nodes
             Dim tempName As String = childNode.Tag.ToString
@@ -20,9 +19,6 @@ Partial Public Class ShopForm
             TotalNodes += 1
             If tempName.StartsWith("ca") Then
                 TotalCategoryNodes += 1
-
-            Else
-                TotalNonCategoryNodes += 1
             End If
         Next
         ' The last category cannot move down, because the next slot belongs to the first product.
@@ -55,11 +51,9 @@ Partial Public Class ShopForm
         ' means the shop's category list is saved; otherwise the parent category's file is saved.
         Dim tag As String = treeViewMain.SelectedNode.Parent.Tag.ToString
         Dim b As ArrayList = New ArrayList()
-        Dim a As ArrayList
         If tag <> "" Then
             tag = tag.Remove(0, tag.LastIndexOf("\") + 1)
             If tag.StartsWith("sh") Then
-                a = GoApplication.ShopData.GetCategories()
                 For Each n As TreeNode In currentParent.Nodes
                     Dim s As String = n.Tag.ToString
                     s = s.Remove(0, s.LastIndexOf("\") + 1)
@@ -73,7 +67,6 @@ Partial Public Class ShopForm
                 GoApplication.ShopData.Save(True)
             Else
                 Dim cd As CategoryData = New CategoryData(CType(currentParent.Tag, String))
-                a = cd.GetCategories()
                 For Each n As TreeNode In currentParent.Nodes
                     Dim s As String = n.Tag.ToString
                     s = s.Remove(0, s.LastIndexOf("\") + 1)
@@ -92,7 +85,6 @@ Partial Public Class ShopForm
         Dim currentIndex As Integer = node.Index
         Dim currentParent As TreeNode = node.Parent
         Dim TotalNodes As Integer = 0
-        Dim TotalNonCategoryNodes As Integer = 0
         Dim TotalCategoryNodes As Integer = 0
         For Each childNode As TreeNode In node.Parent.Nodes
             Dim tempName As String = childNode.Tag.ToString
@@ -100,9 +92,6 @@ Partial Public Class ShopForm
             TotalNodes += 1
             If tempName.StartsWith("ca") Then
                 TotalCategoryNodes += 1
-
-            Else
-                TotalNonCategoryNodes += 1
             End If
         Next
         ' The first product sits at the index equal to the category count. For example, with 3
@@ -137,7 +126,6 @@ Partial Public Class ShopForm
         If tag <> "" Then
             tag = tag.Remove(0, tag.LastIndexOf("\") + 1)
             Dim cd As CategoryData = New CategoryData(CType(currentParent.Tag, String))
-            Dim a As ArrayList = cd.GetProducts
             For Each n As TreeNode In currentParent.Nodes
                 Dim s As String = n.Tag.ToString
                 s = s.Remove(0, s.LastIndexOf("\") + 1)
@@ -157,7 +145,6 @@ Partial Public Class ShopForm
         Dim currentIndex As Integer = node.Index
         Dim currentParent As TreeNode = node.Parent
         Dim TotalNodes As Integer = 0
-        Dim TotalNonCategoryNodes As Integer = 0
         Dim TotalCategoryNodes As Integer = 0
         For Each childNode As TreeNode In node.Parent.Nodes
             Dim tempName As String = childNode.Tag.ToString
@@ -165,9 +152,6 @@ Partial Public Class ShopForm
             TotalNodes += 1
             If tempName.StartsWith("ca") Then
                 TotalCategoryNodes += 1
-
-            Else
-                TotalNonCategoryNodes += 1
             End If
         Next
         ' The last child has nothing below it to swap with.
@@ -200,7 +184,6 @@ Partial Public Class ShopForm
             tag = tag.Remove(0, tag.LastIndexOf("\") + 1)
 
             Dim cd As CategoryData = New CategoryData(CType(currentParent.Tag, String))
-            Dim a As ArrayList = cd.GetProducts
             For Each n As TreeNode In currentParent.Nodes
                 Dim s As String = n.Tag.ToString
                 s = s.Remove(0, s.LastIndexOf("\") + 1)
