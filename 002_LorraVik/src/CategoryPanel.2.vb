@@ -266,7 +266,7 @@ Partial Public Class CategoryPanel
 		End Try
 	End Sub
 
-	Private Sub HTMlUPdate()
+	Private Sub UpdateHtml()
 		WebControl1.Control()
 		WebControl2.Control()
 	End Sub
@@ -280,7 +280,7 @@ Partial Public Class CategoryPanel
 	''' </summary>
 	Public Function AskSave(ByVal _closetabs As Boolean) As Boolean
 
-		HTMlUPdate()
+		UpdateHtml()
 		Dim _return As Boolean = True
 
 		If GetStatus() = 0 Then
@@ -412,7 +412,7 @@ Partial Public Class CategoryPanel
 	''' has no flag, unlike the product panel's).
 	''' </summary>
 	Private Sub ButtonSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSave.Click
-		HTMlUPdate()
+		UpdateHtml()
 		RaiseEvent Save()
 		SaveCategory()
 		SetStatus(0)

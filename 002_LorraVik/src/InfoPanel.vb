@@ -201,7 +201,7 @@ Public Class InfoPanel
     ''' False stops the save and keeps the current status.
     ''' </summary>
     Private Sub ButtonSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonSave.Click
-        HTMlUPdate()
+        UpdateHtml()
         Dim ll As Boolean = True
         RaiseEvent Save(ll)
         If ll Then SaveInfo()
@@ -215,7 +215,7 @@ Public Class InfoPanel
         AskSave(True)
     End Sub
 
-    Private Sub HTMlUPdate()
+    Private Sub UpdateHtml()
         WebControl1.Control()
     End Sub
 
@@ -227,7 +227,7 @@ Public Class InfoPanel
 
         AskSave = True
 
-        HTMlUPdate()
+        UpdateHtml()
 
         Select Case GetStatus()
             Case 0
@@ -347,7 +347,7 @@ Public Class InfoPanel
 
     ''' <summary>
     ''' This checkbox sits at x -129, outside the visible area. Focusing it runs the same update as
-    ''' HTMlUPdate.
+    ''' UpdateHtml.
     ''' </summary>
     Private Sub SF4_CheckBox_Focus_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SF4_CheckBox_Focus.GotFocus
         WebControl1.Control()

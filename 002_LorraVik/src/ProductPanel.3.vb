@@ -425,7 +425,7 @@ Partial Public Class ProductPanel
 
 #Region "Page heading Button Events"
 
-    Private Sub HTMlUPdate()
+    Private Sub UpdateHtml()
         WebControl1.Control()
         WebControl2.Control()
         WebControl3.Control()
@@ -444,7 +444,7 @@ Partial Public Class ProductPanel
         SaveOption(_currentOptionIndex)
 
         ' update html
-        HTMlUPdate()
+        UpdateHtml()
 
         ' Save handlers can set the flag to False to veto the save. Nothing is then saved and the
         ' status stays unchanged.
@@ -475,7 +475,7 @@ Partial Public Class ProductPanel
     ''' </summary>
     Public Function AskSave(ByVal _closetabs As Boolean) As Boolean
 
-        HTMlUPdate()
+        UpdateHtml()
         Dim _return As Boolean = True
 
         If GetStatus() = 0 Then
