@@ -87,10 +87,10 @@ Public Class InfoPanel
     Public Sub Edit()
         If LoadingComplete Then
             If InfoLoadComplete Then
-                Dim lok As Boolean = True
+                Dim _proceed As Boolean = True
                 If GetStatus() = 0 Then
-                    If lok Then RaiseEvent PreEdit(lok)
-                    If lok Then
+                    If _proceed Then RaiseEvent PreEdit(_proceed)
+                    If _proceed Then
                         SetStatus(2)
                         RaiseEvent PostEdit()
                     End If
@@ -202,9 +202,9 @@ Public Class InfoPanel
     ''' </summary>
     Private Sub ButtonSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonSave.Click
         UpdateHtml()
-        Dim ll As Boolean = True
-        RaiseEvent Save(ll)
-        If ll Then SaveInfo()
+        Dim _proceed As Boolean = True
+        RaiseEvent Save(_proceed)
+        If _proceed Then SaveInfo()
     End Sub
 
     Public Function ForceSaveInfo(ByVal _closetabs As Boolean) As Boolean
@@ -268,7 +268,7 @@ Public Class InfoPanel
     ''' Keeps the web editor at least 677 by 470 pixels. At the designed size of 813 by 497 the
     ''' width is 807, but the height of 440 is raised to 470.
     ''' </summary>
-    Private Sub CategoryPanel_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub InfoPanel_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         Dim w As Integer
         Dim h As Integer
 
