@@ -21,10 +21,10 @@ Partial Public Class CategoryPanel
 	Public Delegate Sub PreSaveEventHandler()
 	Public Delegate Sub PostSaveEventHandler()
 	''' <summary>
-	''' Handlers set CancelEdit to False to block the switch into editing; leaving it True lets Edit
+	''' Handlers set Proceed to False to block the switch into editing; leaving it True lets Edit
 	''' proceed.
 	''' </summary>
-	Public Delegate Sub PreEditEventHandler(ByRef CancelEdit As Boolean)
+	Public Delegate Sub PreEditEventHandler(ByRef Proceed As Boolean)
 	Public Delegate Sub PostEditEventHandler()
 	Public Delegate Sub PreCloseFormEventHandler()
 
@@ -68,15 +68,15 @@ Partial Public Class CategoryPanel
 		If GoApplication.LoadingComplete Then
 			' True means go ahead: a PreEdit handler sets it to False to keep the panel in view
 			' mode, and with no handler attached editing always begins.
-			Dim Cancel As Boolean = True
+			Dim _proceed As Boolean = True
 
 			If GetStatus() = 0 Then
-				If Cancel Then
-					RaiseEvent PreEdit(Cancel)
+				If _proceed Then
+					RaiseEvent PreEdit(_proceed)
 				End If
 
 				' PostEdit fires only after the status label and buttons already show editing.
-				If Cancel Then
+				If _proceed Then
 					SetStatus(2)
 					RaiseEvent PostEdit()
 				End If
