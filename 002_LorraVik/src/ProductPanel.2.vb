@@ -73,17 +73,17 @@ Partial Public Class ProductPanel
 
             If ProductLoadComplete = True Then
 
-                Dim _status As Boolean = True
+                Dim _proceed As Boolean = True
 
                 If GetStatus() = 0 Then
 
                     ' The flag is passed to PreEdit. This second check sees a handler's change
                     ' only if PreEditEventHandler takes it ByRef.
-                    If _status Then
-                        RaiseEvent PreEdit(_status)
+                    If _proceed Then
+                        RaiseEvent PreEdit(_proceed)
                     End If
 
-                    If _status Then
+                    If _proceed Then
                         SetStatus(2)
                         RaiseEvent PostEdit()
                     End If
@@ -124,10 +124,9 @@ Partial Public Class ProductPanel
         check_tax_exclude.Checked = Product.GetTaxExempt()
         comboTaxItems.Enabled = Not check_tax_exclude.Checked
 
-        Dim _choose As String = ""
         comboTaxItems.Items.Clear()
         ' The empty first item is the "no tax rate" choice that the Else branch selects.
-        comboTaxItems.Items.Add(_choose)
+        comboTaxItems.Items.Add("")
 
         Dim tax As DictionaryEntry
 
@@ -147,7 +146,6 @@ Partial Public Class ProductPanel
 
         Else
 
-            Dim boo As String = comboTaxItems.Items(0).ToString
             comboTaxItems.Text = comboTaxItems.Items(0).ToString
 
         End If
@@ -344,21 +342,21 @@ Partial Public Class ProductPanel
     ''' </summary>
     Private Sub FindInCombo(ByVal _combo As Windows.Forms.ComboBox, ByVal _item As String)
 
-        Dim index As String = GoApplication.AllProducts.ReturnValue(_item)
+        Dim _name As String = GoApplication.AllProducts.ReturnValue(_item)
 
-        If index IsNot Nothing Then
+        If _name IsNot Nothing Then
 
-            Dim _key As Integer = 0
+            Dim _index As Integer = 0
 
             ' Every item must be a String, or the loop's cast fails. The loop does not stop at a
             ' match, so if the value appears more than once, the last match is selected.
             For Each it As String In _combo.Items
 
-                If it = index Then
-                    _combo.SelectedIndex = _key
+                If it = _name Then
+                    _combo.SelectedIndex = _index
                 End If
 
-                _key += 1
+                _index += 1
 
             Next
 
