@@ -124,34 +124,34 @@ Partial Public Class ProductPanel
     Private Sub combo_related_1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo_related_1.SelectedIndexChanged
         ' SelectedItem must not be Nothing here, since ToString is called on it. The display text
         ' is mapped back to the product key.
-        Dim _type As String = GoApplication.AllProducts.ReturnKey(sender.SelectedItem.ToString())
+        Dim _productKey As String = GoApplication.AllProducts.ReturnKey(sender.SelectedItem.ToString())
         ' The combo's Tag holds the product key, not the display text.
-        sender.tag = _type
+        sender.tag = _productKey
         Edit()
     End Sub
     Private Sub combo_related_2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo_related_2.SelectedIndexChanged
-        Dim _type As String = GoApplication.AllProducts.ReturnKey(sender.SelectedItem.ToString())
-        sender.tag = _type
+        Dim _productKey As String = GoApplication.AllProducts.ReturnKey(sender.SelectedItem.ToString())
+        sender.tag = _productKey
         Edit()
     End Sub
     Private Sub combo_related_3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo_related_3.SelectedIndexChanged
-        Dim _type As String = GoApplication.AllProducts.ReturnKey(sender.SelectedItem.ToString())
-        sender.tag = _type
+        Dim _productKey As String = GoApplication.AllProducts.ReturnKey(sender.SelectedItem.ToString())
+        sender.tag = _productKey
         Edit()
     End Sub
     Private Sub combo_related_4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo_related_4.SelectedIndexChanged
-        Dim _type As String = GoApplication.AllProducts.ReturnKey(sender.SelectedItem.ToString())
-        sender.tag = _type
+        Dim _productKey As String = GoApplication.AllProducts.ReturnKey(sender.SelectedItem.ToString())
+        sender.tag = _productKey
         Edit()
     End Sub
     Private Sub combo_related_5_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo_related_5.SelectedIndexChanged
-        Dim _type As String = GoApplication.AllProducts.ReturnKey(sender.SelectedItem.ToString())
-        sender.tag = _type
+        Dim _productKey As String = GoApplication.AllProducts.ReturnKey(sender.SelectedItem.ToString())
+        sender.tag = _productKey
         Edit()
     End Sub
     Private Sub combo_related_6_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo_related_6.SelectedIndexChanged
-        Dim _type As String = GoApplication.AllProducts.ReturnKey(sender.SelectedItem.ToString())
-        sender.tag = _type
+        Dim _productKey As String = GoApplication.AllProducts.ReturnKey(sender.SelectedItem.ToString())
+        sender.tag = _productKey
         Edit()
     End Sub
 
