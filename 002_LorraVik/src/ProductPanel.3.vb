@@ -293,20 +293,15 @@ Partial Public Class ProductPanel
 
             Dim result As System.Windows.Forms.DialogResult
             Dim dialog As New OptionAdd
-            Dim point As ListViewItem = list_option_items.SelectedItems(0)
+            Dim _row As ListViewItem = list_option_items.SelectedItems(0)
 
 
-            Dim origname As String = point.Text
-            Dim adj As String
-
-
-            dialog.SetValues(point.Text, point.SubItems(1).Text)
+            dialog.SetValues(_row.Text, _row.SubItems(1).Text)
 
             result = dialog.ShowDialog()
 
             If result = DialogResult.OK Then
                 Dim name As String = dialog.getName
-                adj = dialog.getAdjustment
 
                 ' check if name exits
                 Dim item As ListViewItem
@@ -314,7 +309,7 @@ Partial Public Class ProductPanel
                 ' name.
                 For Each item In list_option_items.Items
                     If item.Text = name Then
-                        If item.Index <> point.Index Then
+                        If item.Index <> _row.Index Then
                             AskQuestion("Option item name " & name & " already exists", "Option Add Item Error", MessageBoxButtons.OK)
                             Return
                         End If
@@ -322,8 +317,8 @@ Partial Public Class ProductPanel
                 Next
 
                 ' it rename things.
-                point.Text = dialog.getName
-                point.SubItems(1).Text = dialog.getAdjustment
+                _row.Text = dialog.getName
+                _row.SubItems(1).Text = dialog.getAdjustment
             End If
 
             dialog.Dispose()
@@ -345,7 +340,6 @@ Partial Public Class ProductPanel
 
             If result = Windows.Forms.DialogResult.Yes Then
                 'delete option set and set selected index equal to n-1
-                Dim theIndex As Integer = list_option_items.Items.IndexOf(list_option_items.SelectedItems.Item(0)) - 1
                 list_option_items.Items.Remove(list_option_items.SelectedItems.Item(0))
                 Edit()
                 ' The deleted row was the selection, so there is nothing left to edit or delete.
@@ -437,8 +431,6 @@ Partial Public Class ProductPanel
     ''' slot switch would be lost.
     ''' </summary>
     Private Sub ButtonSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSave.Click
-
-        Dim cCount As Integer = CurrentOption
 
         ' save the option index!
         SaveOption(_currentOptionIndex)
