@@ -68,9 +68,9 @@ Module GoInfo
     Public Sub SaveAll()
         ErrorString = ""
         If FirstInfo Then
-            For Each _templInfo As InfoData In _Infos
-                If _templInfo IsNot Nothing Then
-                    Saveinfo(_templInfo.GetFileName)
+            For Each _tempInfo As InfoData In _Infos
+                If _tempInfo IsNot Nothing Then
+                    Saveinfo(_tempInfo.GetFileName)
                 End If
             Next
         End If
@@ -82,10 +82,10 @@ Module GoInfo
     Public Sub Saveinfo(ByVal _XMLFileName As String)
         ErrorString = ""
         If FirstInfo Then
-            For Each _templinfo As InfoData In _Infos
-                If _templinfo IsNot Nothing Then
-                    If _templinfo.GetFileName.ToUpper = _XMLFileName.ToUpper Then
-                        _templinfo.Save()
+            For Each _tempInfo As InfoData In _Infos
+                If _tempInfo IsNot Nothing Then
+                    If _tempInfo.GetFileName.ToUpper = _XMLFileName.ToUpper Then
+                        _tempInfo.Save()
                     End If
                 End If
             Next

@@ -55,7 +55,7 @@ Module GoApplication
 #Region "NoLongerInUse"
     Public LastPublishedProduct As String = ""
     Public LastPublishedCategory As String = ""
-    Public LastPublisedInfoPage As String = ""
+    Public LastPublishedInfoPage As String = ""
 #End Region
 #Region "Internal Shared Variable"
     Public CurrentTreeNode As TreeNode

@@ -5,7 +5,7 @@
 Module GoCategories
 #Region "Section: Classes"
     'exposed Data Classes
-    Private _Categorys() As Classes.CategoryData
+    Private _categories() As Classes.CategoryData
     Private _CurrentCategory As Classes.CategoryData
 
 #End Region
@@ -47,7 +47,7 @@ Module GoCategories
         ' is found, the category is loaded from file.
         If FirstCategory = True Then
             'use first load problem
-            For Each _catdata As Classes.CategoryData In _Categorys
+            For Each _catdata As Classes.CategoryData In _categories
                 If _catdata IsNot Nothing Then
                     If _catdata.GetFileName(True).ToUpper = _XMLFileName.ToUpper Then
                         _matchedCat = _catdata
@@ -73,14 +73,14 @@ Module GoCategories
         ErrorString = ""
         If FirstCategory = True Then
             'use first load problem
-            For Each _catdata As Classes.CategoryData In _Categorys
+            For Each _catdata As Classes.CategoryData In _categories
                 If _catdata IsNot Nothing Then
                     SaveCategory(_catdata.GetFileName(True))
                 End If
             Next
         End If
 
-        ReDim _Categorys(0)
+        ReDim _categories(0)
         FirstCategory = False
     End Sub
     Public Sub SaveCategory(ByVal _XMLFileName As String)
@@ -88,7 +88,7 @@ Module GoCategories
         ' Saves each cached entry with this name. Does nothing if the category is not cached.
         If FirstCategory = True Then
             'use first load problem
-            For Each _catdata As Classes.CategoryData In _Categorys
+            For Each _catdata As Classes.CategoryData In _categories
                 If _catdata IsNot Nothing Then
                     If _catdata.GetFileName(True).ToUpper = _XMLFileName.ToUpper Then
                         _catdata.Save()
@@ -102,7 +102,7 @@ Module GoCategories
         ErrorString = ""
         If FirstCategory = True Then
             'use first load problem
-            For Each _catdata As Classes.CategoryData In _Categorys
+            For Each _catdata As Classes.CategoryData In _categories
                 If _catdata IsNot Nothing Then
                     Try
                         ' Each tab is made visible and selected before its save is forced.
@@ -135,24 +135,24 @@ Module GoCategories
 
         Dim _OpenArraySpace As Integer
         If FirstCategory = False Then
-            ReDim _Categorys(0)
-            _OpenArraySpace = _Categorys.Length - 1
+            ReDim _categories(0)
+            _OpenArraySpace = _categories.Length - 1
         Else
-            For i = 0 To _Categorys.Length - 1
-                If _Categorys(i) Is Nothing Then
+            For i = 0 To _categories.Length - 1
+                If _categories(i) Is Nothing Then
                     _OpenArraySpace = i
                     Exit For
                 End If
-                If i = _Categorys.Length - 1 Then
-                    ReDim Preserve _Categorys(_Categorys.Length)
-                    _OpenArraySpace = _Categorys.Length - 1
+                If i = _categories.Length - 1 Then
+                    ReDim Preserve _categories(_categories.Length)
+                    _OpenArraySpace = _categories.Length - 1
                 End If
             Next
         End If
         Try
-            _Categorys(_OpenArraySpace) = New Classes.CategoryData(_XMLFileName)
-            Dim _newcategory As Classes.CategoryData = _Categorys(_OpenArraySpace)
-            _CurrentCategory = _Categorys(_OpenArraySpace)
+            _categories(_OpenArraySpace) = New Classes.CategoryData(_XMLFileName)
+            Dim _newcategory As Classes.CategoryData = _categories(_OpenArraySpace)
+            _CurrentCategory = _categories(_OpenArraySpace)
             ' Set only after a successful load, so a failed first load leaves the cache unused.
             FirstCategory = True
             Return _newcategory
@@ -171,29 +171,29 @@ Module GoCategories
         ErrorString = ""
         If FirstCategory = True Then
             'use first load problem
-            For Each _catdata As Classes.CategoryData In _Categorys
+            For Each _catdata As Classes.CategoryData In _categories
                 If _catdata IsNot Nothing Then
                     DestroyPanel(_catdata.GetFileName(True))
                 End If
             Next
         End If
-        ReDim _Categorys(0)
+        ReDim _categories(0)
         FirstCategory = False
 
     End Sub
     Public Sub DestroyPanel(ByVal _XMLFIle As String)
         ' Loads the category if it is not cached, so GetBarName can be read.
-        Dim _CategoryDData As Classes.CategoryData = GetCategory(_XMLFIle)
+        Dim _categoryData As Classes.CategoryData = GetCategory(_XMLFIle)
         Try
-            GoApplication.DotNetBar.Bars("Bar2").Items(_CategoryDData.GetBarName).Visible = False
-            GoApplication.DotNetBar.Bars("Bar2").Items.Remove(_CategoryDData.GetBarName)
+            GoApplication.DotNetBar.Bars("Bar2").Items(_categoryData.GetBarName).Visible = False
+            GoApplication.DotNetBar.Bars("Bar2").Items.Remove(_categoryData.GetBarName)
         Catch ex As Exception
             ' If removing from "Bar2" fails, searches all bars for one named after the category
             ' and removes that bar. Exit Try leaves both loops.
             For Each _bar In GoApplication.DotNetBar.Bars
                 If _bar.items IsNot Nothing Then
                     For Each _item In _bar.items
-                        If _bar.name = _CategoryDData.GetBarName Then
+                        If _bar.name = _categoryData.GetBarName Then
                             _bar.visible = False
                             GoApplication.DotNetBar.Bars.Remove(_bar)
                             Exit Try
@@ -211,11 +211,11 @@ Module GoCategories
         If FirstCategory = True Then
             'use first load problem
 
-            For Each _catdata As Classes.CategoryData In _Categorys
+            For Each _catdata As Classes.CategoryData In _categories
                 If _catdata IsNot Nothing AndAlso _catdata.GetFileName(True).ToUpper = _XMLFile.ToUpper Then
                     ' The array element itself is passed ByRef through _counter, so the slot
                     ' becomes Nothing and GetNewCategory can reuse it.
-                    DestroyMe(_Categorys(_counter))
+                    DestroyMe(_categories(_counter))
                 End If
                 ' Counts every slot, empty ones included, so the index stays aligned with the
                 ' array.
@@ -235,7 +235,7 @@ Module GoCategories
         Dim _result As Boolean = False
         If FirstCategory = True Then
             'use first load problem
-            For Each _catdata As Classes.CategoryData In _Categorys
+            For Each _catdata As Classes.CategoryData In _categories
                 If _catdata IsNot Nothing AndAlso _catdata.GetFileName(True).ToUpper = _XMLFILE.ToUpper Then
                     _result = True
                     _CurrentCategory = _catdata
@@ -251,7 +251,7 @@ Module GoCategories
     Public Function GetPanel(ByVal _xmlfile As String) As LorraVik.CategoryPanel
         Dim _pnl As LorraVik.CategoryPanel = Nothing
         If FirstCategory = True Then
-            For Each _catdata As Classes.CategoryData In _Categorys
+            For Each _catdata As Classes.CategoryData In _categories
                 If _catdata IsNot Nothing AndAlso _catdata.GetFileName(True).ToUpper = _xmlfile.ToUpper Then
                     _pnl = _catdata.GetPanel
                     Exit For

@@ -2264,7 +2264,7 @@ Friend Class HTMLPublisher
 
 
     Friend Function GenerateInfoPage(ByVal _htmlFile As String, ByVal _sd As ShopData, ByVal _InfoPageName As String, ByVal _htmlContent As String) As Boolean
-        GoApplication.LastPublisedInfoPage = _htmlFile
+        GoApplication.LastPublishedInfoPage = _htmlFile
         myWriter = IO.File.CreateText(_htmlFile)
 
         Dim htmlContents As String = String.Copy(masterHeader)
