@@ -6,20 +6,20 @@ Imports LorraVik.Language
 ''' "C:\App\config\languages\en\product.lan".
 ''' </summary>
 Module GoLang
-    Private ProductPanel As IniFile
-    Private CategoryPanel As IniFile
-    Private ShopPanel As IniFile
-    Private InfoPanel As IniFile
+    Private ProductTexts As IniFile
+    Private CategoryTexts As IniFile
+    Private ShopTexts As IniFile
+    Private InfoTexts As IniFile
     ''' <summary>
     ''' Unlike the other files, this one is built at declaration, so the fallback branch of FindText
     ''' works before Prepare runs. Prepare replaces it with a new instance for the same path.
     ''' </summary>
-    Private ListViewPanel As IniFile = New IniFile(GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\lists.lan")
-    Private ArchivePanel As IniFile
-    Private WizardPanel As IniFile
-    Private Control As IniFile
-    Private SelectorPanel As IniFile
-    Private FTPPanel As IniFile
+    Private ListTexts As IniFile = New IniFile(GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\lists.lan")
+    Private ArchiveTexts As IniFile
+    Private WizardTexts As IniFile
+    Private ControlTexts As IniFile
+    Private SelectorTexts As IniFile
+    Private FtpTexts As IniFile
 
     ''' <summary>
     ''' Must run before FindText or WriteLine is used with a named form, because those fields are
@@ -27,29 +27,29 @@ Module GoLang
     ''' file from the current language folder.
     ''' </summary>
     Public Function Prepare() As Boolean
-        Dim _panel, _Incategory, _inshop, _paninfo, _listsview, _archive, _wizard, _selector, _ftp As String
-        _Incategory = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\category.lan"
-        _panel = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\product.lan"
-        _inshop = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\shop.lan"
-        _paninfo = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\info.lan"
-        _listsview = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\lists.lan"
-        _archive = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\archive.lan"
-        _wizard = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\wizard.lan"
-        _selector = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\selector.lan"
-        _ftp = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\ftp.lan"
+        Dim productFile, categoryFile, shopFile, infoFile, listsFile, archiveFile, wizardFile, selectorFile, ftpFile As String
+        categoryFile = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\category.lan"
+        productFile = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\product.lan"
+        shopFile = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\shop.lan"
+        infoFile = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\info.lan"
+        listsFile = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\lists.lan"
+        archiveFile = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\archive.lan"
+        wizardFile = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\wizard.lan"
+        selectorFile = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\selector.lan"
+        ftpFile = GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\ftp.lan"
 
-        ProductPanel = New IniFile(_panel)
-        CategoryPanel = New IniFile(_Incategory)
-        ShopPanel = New IniFile(_inshop)
-        InfoPanel = New IniFile(_paninfo)
-        ListViewPanel = New IniFile(_listsview)
-        ArchivePanel = New IniFile(_archive)
-        WizardPanel = New IniFile(_wizard)
-        SelectorPanel = New IniFile(_selector)
-        FTPPanel = New IniFile(_ftp)
+        ProductTexts = New IniFile(productFile)
+        CategoryTexts = New IniFile(categoryFile)
+        ShopTexts = New IniFile(shopFile)
+        InfoTexts = New IniFile(infoFile)
+        ListTexts = New IniFile(listsFile)
+        ArchiveTexts = New IniFile(archiveFile)
+        WizardTexts = New IniFile(wizardFile)
+        SelectorTexts = New IniFile(selectorFile)
+        FtpTexts = New IniFile(ftpFile)
 
         ' Control.lan is the only file WriteLine writes for named forms.
-        Control = New IniFile(GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\Control.lan")
+        ControlTexts = New IniFile(GoApplication.StartupPath & "\config\languages\" & LorraVik.Language.Language.currentLanguage & "\Control.lan")
     End Function
 
     Public Sub SetColumn(ByRef _listview As ListView)
@@ -68,23 +68,23 @@ Module GoLang
         ' including an empty one, falls back to lists.lan.
         Select Case FormName
             Case "Product"
-                Return ProductPanel.GetString(FormName, ObjectName, _text)
+                Return ProductTexts.GetString(FormName, ObjectName, _text)
             Case "Category"
-                Return CategoryPanel.GetString(FormName, ObjectName, _text)
+                Return CategoryTexts.GetString(FormName, ObjectName, _text)
             Case "Shop"
-                Return ShopPanel.GetString(FormName, ObjectName, _text)
+                Return ShopTexts.GetString(FormName, ObjectName, _text)
             Case "Info"
-                Return InfoPanel.GetString(FormName, ObjectName, _text)
+                Return InfoTexts.GetString(FormName, ObjectName, _text)
             Case "Archive"
-                Return ArchivePanel.GetString(FormName, ObjectName, _text)
+                Return ArchiveTexts.GetString(FormName, ObjectName, _text)
             Case "Wizard"
-                Return WizardPanel.GetString(FormName, ObjectName, _text)
+                Return WizardTexts.GetString(FormName, ObjectName, _text)
             Case "Selector"
-                Return SelectorPanel.GetString(FormName, ObjectName, _text)
+                Return SelectorTexts.GetString(FormName, ObjectName, _text)
             Case "FTP"
-                Return FTPPanel.GetString(FormName, ObjectName, _text)
+                Return FtpTexts.GetString(FormName, ObjectName, _text)
             Case Else
-                Return ListViewPanel.GetString(FormName, ObjectName, _text)
+                Return ListTexts.GetString(FormName, ObjectName, _text)
         End Select
     End Function
 
@@ -93,23 +93,23 @@ Module GoLang
         ' for that form. Only the fallback case reads and writes the same file.
         Select Case FormName
             Case "Product"
-                Control.WriteString(FormName, ObjectName, _text)
+                ControlTexts.WriteString(FormName, ObjectName, _text)
             Case "Category"
-                Control.WriteString(FormName, ObjectName, _text)
+                ControlTexts.WriteString(FormName, ObjectName, _text)
             Case "Shop"
-                Control.WriteString(FormName, ObjectName, _text)
+                ControlTexts.WriteString(FormName, ObjectName, _text)
             Case "Info"
-                Control.WriteString(FormName, ObjectName, _text)
+                ControlTexts.WriteString(FormName, ObjectName, _text)
             Case "Archive"
-                Control.WriteString(FormName, ObjectName, _text)
+                ControlTexts.WriteString(FormName, ObjectName, _text)
             Case "Wizard"
-                Control.WriteString(FormName, ObjectName, _text)
+                ControlTexts.WriteString(FormName, ObjectName, _text)
             Case "Selector"
-                Control.WriteString(FormName, ObjectName, _text)
+                ControlTexts.WriteString(FormName, ObjectName, _text)
             Case "FTP"
-                Control.WriteString(FormName, ObjectName, _text)
+                ControlTexts.WriteString(FormName, ObjectName, _text)
             Case Else
-                ListViewPanel.WriteString(FormName, ObjectName, _text)
+                ListTexts.WriteString(FormName, ObjectName, _text)
         End Select
     End Sub
 End Module
