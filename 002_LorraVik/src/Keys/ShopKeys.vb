@@ -8,7 +8,7 @@ Friend Class ShopKeys
     Friend Shared Function GetNextShopKey() As String
         GetNextShopKey = incrementKey("shop_key")
     End Function
-    Private Shared Function incrementKey(ByVal _me As String) As String
+    Private Shared Function incrementKey(ByVal _keyName As String) As String
 
         Dim retkey As String
         Dim shopkey As String
@@ -16,11 +16,11 @@ Friend Class ShopKeys
         ' Every call saves the file, so each call uses up one key.
         xdoc.Load(Application.StartupPath & "\config\keys.xml")
 
-        retkey = xdoc.DocumentElement.SelectSingleNode(_me).InnerText
+        retkey = xdoc.DocumentElement.SelectSingleNode(_keyName).InnerText
         shopkey = retkey.Substring(0, 4) 'text part
         ' Needs at least seven characters, e.g. "ABcd041" gives 42, padded to "042".
-        Dim nummy As Integer = Integer.Parse(retkey.Substring(4, 3)) + 1 ' convert number part to integer and increment to next shop key
-        Dim numpart As String = nummy.ToString  ' convert back to string
+        Dim nextNumber As Integer = Integer.Parse(retkey.Substring(4, 3)) + 1 ' convert number part to integer and increment to next shop key
+        Dim numpart As String = nextNumber.ToString  ' convert back to string
         If numpart.Length = 1 Then ' pad with zeros based on the number of digits
             numpart = "00" & numpart
         ElseIf numpart.Length = 2 Then
@@ -50,7 +50,7 @@ Friend Class ShopKeys
             Dim Chars() As Char = ascii.GetChars(Bytes)
             shopkey = retkey.Substring(0, 2) & Chars(0).ToString & Chars(1).ToString
         End If
-        xdoc.DocumentElement.SelectSingleNode(_me).InnerText = shopkey & numpart
+        xdoc.DocumentElement.SelectSingleNode(_keyName).InnerText = shopkey & numpart
         xdoc.Save(Application.StartupPath & "\config\keys.xml")
 
         xdoc = Nothing
