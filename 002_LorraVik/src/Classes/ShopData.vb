@@ -147,21 +147,21 @@ Namespace Classes
             _catFile = _catFile.Replace(".xml", "")
             Dim j As String
             Dim myTmpArray As ArrayList = New ArrayList
-            Dim m As Integer = 1
-            Dim foundDupe As Boolean = False
+            Dim currentPosition As Integer = 1
+            Dim inserted As Boolean = False
             For Each j In Me.GetCategories()
-                If (m = position) Then
+                If (currentPosition = position) Then
                     myTmpArray.Add(_catFile)
-                    ' foundDupe marks that the id has already been placed, not that a duplicate
-                    ' existed. It prevents the append after the loop.
-                    foundDupe = True
+                    ' inserted marks that the id has already been placed. It prevents the append
+                    ' after the loop.
+                    inserted = True
                 End If
                 If (Not j = _catFile) Then
                     myTmpArray.Add(j)
                 End If
-                m = m + 1
+                currentPosition = currentPosition + 1
             Next
-            If (foundDupe = False) Then
+            If (inserted = False) Then
                 myTmpArray.Add(_catFile)
             End If
             Me.SetCategories(myTmpArray)
@@ -409,31 +409,31 @@ Namespace Classes
 
             ' header.info and footer.info must exist in the shop folder. StreamReader throws on a
             ' missing file, which ends Load part-way.
-            Dim F As New System.IO.StreamReader(myShopPath & "header.info")
-            header = F.ReadToEnd()
+            Dim reader As New System.IO.StreamReader(myShopPath & "header.info")
+            header = reader.ReadToEnd()
 
-            F.Close()
-            F = New System.IO.StreamReader(myShopPath & "footer.info")
-            footer = F.ReadToEnd()
+            reader.Close()
+            reader = New System.IO.StreamReader(myShopPath & "footer.info")
+            footer = reader.ReadToEnd()
 
-            F.Close()
-            Dim G As System.IO.StreamReader
-            Dim D As System.IO.StreamReader
+            reader.Close()
+            Dim leftReader As System.IO.StreamReader
+            Dim rightReader As System.IO.StreamReader
             ' A left.info or right.info file takes precedence over the style/left or style/right
             ' text in the XML.
             If System.IO.File.Exists(myShopPath & "left.info") Then
-                G = New System.IO.StreamReader(myShopPath & "left.info")
-                leftColData = G.ReadToEnd()
+                leftReader = New System.IO.StreamReader(myShopPath & "left.info")
+                leftColData = leftReader.ReadToEnd()
                 leftColData = HTMLImageParse.parseInImagePath(leftColData)
-                G.Close()
+                leftReader.Close()
             Else
                 leftColData = HTMLImageParse.parseInImagePath(element.SelectSingleNode("/shop/style/left").InnerText)
             End If
 
             If System.IO.File.Exists(myShopPath & "right.info") Then
-                D = New System.IO.StreamReader(myShopPath & "right.info")
-                rightColData = D.ReadToEnd()
-                D.Close()
+                rightReader = New System.IO.StreamReader(myShopPath & "right.info")
+                rightColData = rightReader.ReadToEnd()
+                rightReader.Close()
             Else
                 rightColData = HTMLImageParse.parseInImagePath(element.SelectSingleNode("/shop/style/right").InnerText)
             End If
@@ -489,26 +489,23 @@ Namespace Classes
 
             node = element.SelectSingleNode("/shop/default_options")
             defaultOptions = New PelradexLibrary.Collections.KeyedList
-            Dim s1 As String = ""
-            Dim D1 As PelradexLibrary.Collections.KeyedList
-            Dim N1 As Xml.XmlNode
+            Dim optionItems As PelradexLibrary.Collections.KeyedList
+            Dim itemNode As Xml.XmlNode
             ' Option prices are stored in hundredths and shown with two decimals. "+100" loads as
             ' "1.00", "150" as "1.50", "-100" as "-1.00" and "1234" as "12.34". Save multiplies by
             ' 100 to restore them.
-            For Each nD As Xml.XmlNode In node.ChildNodes
-                s1 = nD.Attributes.GetNamedItem("name").Value
-                D1 = New PelradexLibrary.Collections.KeyedList
-                defaultOptions.Add(nD.Attributes.GetNamedItem("name").Value, D1)
-                For Each N1 In nD.ChildNodes
+            For Each optionNode As Xml.XmlNode In node.ChildNodes
+                optionItems = New PelradexLibrary.Collections.KeyedList
+                defaultOptions.Add(optionNode.Attributes.GetNamedItem("name").Value, optionItems)
+                For Each itemNode In optionNode.ChildNodes
                     ' member children are skipped. Every other child must carry name and value
                     ' attributes.
-                    If Not N1.LocalName = "member" Then
-                        s1 = N1.Attributes.GetNamedItem("name").Value
+                    If Not itemNode.LocalName = "member" Then
                         ' When an option repeats an item name, the first entry wins and later ones
                         ' are ignored.
-                        If D1.Contains(N1.Attributes.GetNamedItem("name").Value) Then
+                        If optionItems.Contains(itemNode.Attributes.GetNamedItem("name").Value) Then
                         Else
-                            Dim m As String = N1.Attributes.GetNamedItem("value").Value
+                            Dim m As String = itemNode.Attributes.GetNamedItem("value").Value
                             Dim amount As Decimal = Decimal.Divide(Decimal.Parse(m), 100)
                             m = amount.ToString
                             If m.IndexOf(".") = -1 Then
@@ -516,7 +513,7 @@ Namespace Classes
                             ElseIf m.IndexOf(".") = m.Length - 2 Then
                                 m &= "0"
                             End If
-                            D1.Add(N1.Attributes.GetNamedItem("name").Value, m)
+                            optionItems.Add(itemNode.Attributes.GetNamedItem("name").Value, m)
                         End If
                     End If
                 Next
@@ -886,33 +883,33 @@ Namespace Classes
 
             node = element.SelectSingleNode("/shop/default_options")
             node.RemoveAll()
-            Dim d1 As DictionaryEntry
-            For Each d1 In defaultOptions
-                Dim K1 As PelradexLibrary.Collections.KeyedList = d1.Value
+            Dim optionEntry As DictionaryEntry
+            For Each optionEntry In defaultOptions
+                Dim optionItems As PelradexLibrary.Collections.KeyedList = optionEntry.Value
                 node = myDoc.CreateElement("option_item")
                 attribute = myDoc.CreateAttribute("name")
-                Dim m1 As String = d1.Key.ToString
+                Dim optionName As String = optionEntry.Key.ToString
                 ' Anything up to and including the first colon of an option name is dropped in the
                 ' file, so "2:Size" is written as "Size". The in-memory key keeps its prefix.
-                If m1.IndexOf(":") <> -1 Then
-                    m1 = m1.Remove(0, m1.IndexOf(":") + 1)
+                If optionName.IndexOf(":") <> -1 Then
+                    optionName = optionName.Remove(0, optionName.IndexOf(":") + 1)
                 End If
-                attribute.Value = m1
+                attribute.Value = optionName
                 node.Attributes.Append(attribute)
-                Dim L2 As String = ""
-                For Each d0 As DictionaryEntry In K1
-                    L2 = d0.Key.ToString
+                Dim itemName As String = ""
+                For Each itemEntry As DictionaryEntry In optionItems
+                    itemName = itemEntry.Key.ToString
                     ' Item prices must be numeric text, because Double.Parse runs on whatever was
                     ' stored. For example "1.50" is written as "150".
-                    Dim m2 As Double = Double.Parse(d0.Value.ToString) * 100
-                    Dim node1 As Xml.XmlNode = myDoc.CreateElement("item")
+                    Dim itemValue As Double = Double.Parse(itemEntry.Value.ToString) * 100
+                    Dim itemNode As Xml.XmlNode = myDoc.CreateElement("item")
                     attribute = myDoc.CreateAttribute("name")
-                    attribute.Value = L2
-                    node1.Attributes.Append(attribute)
+                    attribute.Value = itemName
+                    itemNode.Attributes.Append(attribute)
                     attribute = myDoc.CreateAttribute("value")
-                    attribute.Value = m2.ToString
-                    node1.Attributes.Append(attribute)
-                    node.AppendChild(node1)
+                    attribute.Value = itemValue.ToString
+                    itemNode.Attributes.Append(attribute)
+                    node.AppendChild(itemNode)
                 Next
                 element.SelectSingleNode("/shop/default_options").AppendChild(node)
             Next
@@ -1351,10 +1348,10 @@ Namespace Classes
             myTemplatePath &= "\config\templates\"
             ' index.info is created before index.dat is opened, and it is written only after the
             ' image copies. A failing open or copy leaves index.info empty.
-            Dim F As System.IO.StreamWriter = System.IO.File.CreateText(myShopPath & "index.info")
-            Dim G As System.IO.StreamReader = New System.IO.StreamReader(myTemplatePath & "index.dat")
+            Dim writer As System.IO.StreamWriter = System.IO.File.CreateText(myShopPath & "index.info")
+            Dim templateReader As System.IO.StreamReader = New System.IO.StreamReader(myTemplatePath & "index.dat")
 
-            Dim ind As String = G.ReadToEnd()
+            Dim indexText As String = templateReader.ReadToEnd()
             If Not System.IO.Directory.Exists(myShopPath & "images") Then
                 System.IO.Directory.CreateDirectory(myShopPath & "images")
             End If
@@ -1376,85 +1373,85 @@ Namespace Classes
                 System.IO.File.Copy(myTemplatePath & "home-product-4.jpg", myShopPath & "images\home-product-4.jpg")
             End If
 
-            F.Write(ind)
+            writer.Write(indexText)
 
-            F.Close()
-            G.Close()
+            writer.Close()
+            templateReader.Close()
 
-            F = System.IO.File.CreateText(myShopPath & "header.info")
-            G = New System.IO.StreamReader(myTemplatePath & "header.dat")
-            F.Write(G.ReadToEnd())
-            F.Close()
-            G.Close()
+            writer = System.IO.File.CreateText(myShopPath & "header.info")
+            templateReader = New System.IO.StreamReader(myTemplatePath & "header.dat")
+            writer.Write(templateReader.ReadToEnd())
+            writer.Close()
+            templateReader.Close()
 
-            F = System.IO.File.CreateText(myShopPath & "footer.info")
+            writer = System.IO.File.CreateText(myShopPath & "footer.info")
 
-            G = New System.IO.StreamReader(myTemplatePath & "footer.dat")
-            F.Write(G.ReadToEnd())
-            F.Close()
-            G.Close()
+            templateReader = New System.IO.StreamReader(myTemplatePath & "footer.dat")
+            writer.Write(templateReader.ReadToEnd())
+            writer.Close()
+            templateReader.Close()
 
-            F = System.IO.File.CreateText(myShopPath & "about.info")
-            G = New System.IO.StreamReader(myTemplatePath & "about.dat")
+            writer = System.IO.File.CreateText(myShopPath & "about.info")
+            templateReader = New System.IO.StreamReader(myTemplatePath & "about.dat")
 
-            F.Write(G.ReadToEnd())
+            writer.Write(templateReader.ReadToEnd())
 
-            F.Close()
+            writer.Close()
 
-            G.Close()
-            F = System.IO.File.CreateText(myShopPath & "help.info")
-            G = New System.IO.StreamReader(myTemplatePath & "help.dat")
-            F.Write(G.ReadToEnd())
-            F.Close()
-            G.Close()
-            F = System.IO.File.CreateText(myShopPath & "terms.info")
-            G = New System.IO.StreamReader(myTemplatePath & "terms.dat")
+            templateReader.Close()
+            writer = System.IO.File.CreateText(myShopPath & "help.info")
+            templateReader = New System.IO.StreamReader(myTemplatePath & "help.dat")
+            writer.Write(templateReader.ReadToEnd())
+            writer.Close()
+            templateReader.Close()
+            writer = System.IO.File.CreateText(myShopPath & "terms.info")
+            templateReader = New System.IO.StreamReader(myTemplatePath & "terms.dat")
 
-            F.Write(G.ReadToEnd())
-            F.Close()
-            G.Close()
+            writer.Write(templateReader.ReadToEnd())
+            writer.Close()
+            templateReader.Close()
 
-            F = System.IO.File.CreateText(myShopPath & "left.info")
-            G = New System.IO.StreamReader(myTemplatePath & "left.dat")
+            writer = System.IO.File.CreateText(myShopPath & "left.info")
+            templateReader = New System.IO.StreamReader(myTemplatePath & "left.dat")
 
-            F.Write(G.ReadToEnd())
-            F.Close()
-            G.Close()
+            writer.Write(templateReader.ReadToEnd())
+            writer.Close()
+            templateReader.Close()
 
-            F = System.IO.File.CreateText(myShopPath & "right.info")
-            G = New System.IO.StreamReader(myTemplatePath & "right.dat")
+            writer = System.IO.File.CreateText(myShopPath & "right.info")
+            templateReader = New System.IO.StreamReader(myTemplatePath & "right.dat")
 
-            F.Write(G.ReadToEnd())
-            F.Close()
-            G.Close()
+            writer.Write(templateReader.ReadToEnd())
+            writer.Close()
+            templateReader.Close()
 
             ' The cart page is written as "_cart.info" from "cart.dat".
-            F = System.IO.File.CreateText(myShopPath & "_cart.info")
-            G = New System.IO.StreamReader(myTemplatePath & "cart.dat")
-            F.Write(G.ReadToEnd())
-            F.Close()
-            G.Close()
+            writer = System.IO.File.CreateText(myShopPath & "_cart.info")
+            templateReader = New System.IO.StreamReader(myTemplatePath & "cart.dat")
+            writer.Write(templateReader.ReadToEnd())
+            writer.Close()
+            templateReader.Close()
 
 
-            F = System.IO.File.CreateText(myShopPath & "checkout.info")
-            G = New System.IO.StreamReader(myTemplatePath & "checkout.dat")
-            F.Write(G.ReadToEnd())
-            F.Close()
-            G.Close()
+            writer = System.IO.File.CreateText(myShopPath & "checkout.info")
+            templateReader = New System.IO.StreamReader(myTemplatePath & "checkout.dat")
+            writer.Write(templateReader.ReadToEnd())
+            writer.Close()
+            templateReader.Close()
 
-            F = System.IO.File.CreateText(myShopPath & "search.info")
-            G = New System.IO.StreamReader(myTemplatePath & "search.dat")
-            F.Write(G.ReadToEnd())
-            F.Close()
-            G.Close()
+            writer = System.IO.File.CreateText(myShopPath & "search.info")
+            templateReader = New System.IO.StreamReader(myTemplatePath & "search.dat")
+            writer.Write(templateReader.ReadToEnd())
+            writer.Close()
+            templateReader.Close()
 
-            F = System.IO.File.CreateText(myShopPath & "keys.xml")
-            G = New System.IO.StreamReader(myTemplatePath & "keys.xml")
+            writer = System.IO.File.CreateText(myShopPath & "keys.xml")
+            templateReader = New System.IO.StreamReader(myTemplatePath & "keys.xml")
 
-            F.Write(G.ReadToEnd())
+            writer.Write(templateReader.ReadToEnd())
 
-            F.Close()
-            G.Close()
+            writer.Close()
+            templateReader.Close()
         End Sub
         Friend Function GetTheme() As String
             Return theme
@@ -1790,7 +1787,7 @@ Namespace Classes
         Friend Sub SetOrderServerPassword(ByVal _password As String)
             order_server_pw = _password
         End Sub
-        Friend Function SetFtpPasv() As Boolean
+        Friend Function GetFtpPasv() As Boolean
             Return ftpPasv
         End Function
         Friend Function GetKeywords() As String
@@ -1864,24 +1861,24 @@ Namespace Classes
         ''' counter lives in the shop folder's keys.xml, which Create copies from the templates
         ''' folder.
         ''' </summary>
-        Private Function incrementKey(ByVal _me As String) As String
+        Private Function incrementKey(ByVal _keyName As String) As String
             Dim myDoc As New Xml.XmlDocument
             myDoc.XmlResolver = Nothing
-            Dim myKey As String = ""
-            If _me = "shop_key" Then
-                myKey = GoApplication.StartupPath & "\config\keys.xml"
+            Dim keysFile As String = ""
+            If _keyName = "shop_key" Then
+                keysFile = GoApplication.StartupPath & "\config\keys.xml"
             Else
-                myKey = myShopPath & "\keys.xml"
+                keysFile = myShopPath & "\keys.xml"
             End If
-            myDoc.Load(myKey)
-            Dim strRet As String = myDoc.DocumentElement.SelectSingleNode(_me).InnerText
+            myDoc.Load(keysFile)
+            Dim strRet As String = myDoc.DocumentElement.SelectSingleNode(_keyName).InnerText
 
-            If strRet Is Nothing And _me = "info_key" Then
-                Dim myNode As Xml.XmlElement = myDoc.CreateElement(_me)
+            If strRet Is Nothing And _keyName = "info_key" Then
+                Dim myNode As Xml.XmlElement = myDoc.CreateElement(_keyName)
 
                 myNode.InnerText = "ifaa001"
                 myDoc.AppendChild(myNode)
-                strRet = myDoc.DocumentElement.SelectSingleNode(_me).InnerText
+                strRet = myDoc.DocumentElement.SelectSingleNode(_keyName).InnerText
             End If
             ' Positions 0 to 3 are the prefix and 4 to 6 the number. Anything after position 6 is
             ' dropped when the next key is written back. A stored key shorter than seven
@@ -1922,8 +1919,8 @@ Namespace Classes
                 ' last two can change.
                 myPrefix = strRet.Substring(0, 2) & chars(0).ToString & chars(1).ToString
             End If
-            myDoc.DocumentElement.SelectSingleNode(_me).InnerText = myPrefix & strNuKeyNo
-            myDoc.Save(myKey)
+            myDoc.DocumentElement.SelectSingleNode(_keyName).InnerText = myPrefix & strNuKeyNo
+            myDoc.Save(keysFile)
             myDoc = Nothing
             ' Returns the value read before the increment, not the one just saved.
             Return strRet
