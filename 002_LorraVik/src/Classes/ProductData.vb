@@ -5,7 +5,7 @@ Imports System.IO
 Imports System.Xml
 Namespace Classes
     Public Class ProductData
-        Private Shared DEF_QAUNTITY As Integer = 1
+        Private Shared DEF_QUANTITY As Integer = 1
         Private Shared XML_CURRENT_VERSION As String = "2.1"
         ''' <summary>
         ''' Holds four OptionDetails after Load, with index 0 to 3 standing for option_set1 to
@@ -699,9 +699,9 @@ Namespace Classes
                     xmlDoc.Load(_filename)
                 End If
                 Dim xmlRoot As XmlNode = xmlDoc.DocumentElement
-                Dim productVersion As Boolean = False
+                Dim needsSave As Boolean = False
                 ' When the version attribute is missing, GetXml.AppendAttributeNode is given "1.0"
-                ' for it, and productVersion forces a write-back below. Create puts the version in
+                ' for it, and needsSave forces a write-back below. Create puts the version in
                 ' an element, not an attribute, so every newly created file takes this path on its
                 ' first Load and is rewritten.
                 Try
@@ -709,16 +709,16 @@ Namespace Classes
                 Catch ex As Exception
 
                     GetXml.AppendAttributeNode(xmlDoc, "/product", "version", "1.0")
-                    productVersion = True
+                    needsSave = True
                 End Try
                 Try
                     Dim value As String = xmlRoot.SelectSingleNode("/product/price").Attributes.GetNamedItem("taxname").Value
                 Catch ex As Exception
                     GetXml.AppendAttributeNode(xmlDoc, "/product/price", "taxname", "")
-                    productVersion = True
+                    needsSave = True
                 End Try
 
-                ' The appended shopkeeper_id node does not set productVersion. It reaches disk
+                ' The appended shopkeeper_id node does not set needsSave. It reaches disk
                 ' only if another step here rewrites the file. The field then stays Nothing, which
                 ' VB compares equal to "", so GetShopkeeperID falls back to GetUniqueID.
                 Try
@@ -733,10 +733,10 @@ Namespace Classes
                     GetXml.AppendNode(xmlDoc, "/product/meta/title", "")
                     GetXml.AppendNode(xmlDoc, "/product/meta/description", "")
                     GetXml.AppendNode(xmlDoc, "/product/meta/keywords", "")
-                    productVersion = True
+                    needsSave = True
                 End Try
 
-                If productVersion Then
+                If needsSave Then
                     If _filename = "" Then
                         xmlDoc.Save(Me.myPath & "\" & myFilename)
                     Else
@@ -793,7 +793,7 @@ Namespace Classes
                 End Try
                 Me.SetOutOfStockCaption(xmlRoot.SelectSingleNode("out_of_stock_caption").InnerText)
                 ' Integer.Parse throws on empty or non-numeric text, which ends the load. Create
-                ' writes DEF_QAUNTITY here so new files parse. A stored 0 becomes 1 in
+                ' writes DEF_QUANTITY here so new files parse. A stored 0 becomes 1 in
                 ' SetDefaultQauntity.
                 Me.SetDefaultQauntity(Integer.Parse(xmlRoot.SelectSingleNode("default_qauntity").InnerText))
                 Me.SetDefaultQauntityCaption(xmlRoot.SelectSingleNode("default_qauntity_caption").InnerText)
@@ -915,12 +915,7 @@ Namespace Classes
                 ' last wins.
                 GoApplication.ProductData = Me
             Catch ex As Exception
-                Dim strError As String = ex.Message
-                strError = ex.StackTrace
-                strError = ex.Source
-                strError = ex.ToString
-                strError += ""
-                SFASK.AskQuestion(strError)
+                SFASK.AskQuestion(ex.ToString)
             End Try
         End Sub
         ''' <summary>
@@ -1132,8 +1127,7 @@ Namespace Classes
                 tempOptionSet = CType(OptionsList.Item(i), OptionDetails)
                 tempnode = xmlDoc.CreateElement("option_set" & (i + 1).ToString.TrimStart)
                 tempOptionSet.rebuildNode(tempnode, xmlDoc)
-                ' This increments i by one. The result of Min is discarded.
-                System.Math.Min(System.Threading.Interlocked.Increment(i), i - 1)
+                i += 1
                 xmlDoc.SelectSingleNode("product").AppendChild(tempnode)
             End While
             Try
@@ -1230,7 +1224,7 @@ Namespace Classes
             writer.WriteStartElement("out_of_stock_caption")
             writer.WriteEndElement()
             writer.WriteStartElement("default_qauntity")
-            writer.WriteRaw(DEF_QAUNTITY.ToString())
+            writer.WriteRaw(DEF_QUANTITY.ToString())
             writer.WriteEndElement()
             writer.WriteStartElement("default_qauntity_caption")
             writer.WriteEndElement()
@@ -1346,11 +1340,11 @@ Namespace Classes
             _tempfile = _tempfile.Remove(0, _tempfile.LastIndexOf("\") + 1)
             _idatt.Value = _tempfile.Remove(_tempfile.Length - 4, 4)
             _oProduct.Attributes.Append(_idatt)
-            Dim _catFound As Boolean = False
-            For Each _cat As XmlNode In _catRoot.SelectSingleNode("products").ChildNodes
-                If _cat.Attributes.GetNamedItem("id").Equals(_idatt.Value) Then _catFound = True
+            Dim _productFound As Boolean = False
+            For Each _prod As XmlNode In _catRoot.SelectSingleNode("products").ChildNodes
+                If _prod.Attributes.GetNamedItem("id").Equals(_idatt.Value) Then _productFound = True
             Next
-            If Not _catFound Then
+            If Not _productFound Then
                 _catRoot.SelectSingleNode("products").AppendChild(_oProduct)
             End If
             tempDoc.Save(_parentFilename)
@@ -1828,12 +1822,12 @@ Namespace Classes
         ''' Every id is followed by ";", so ["a", "b"] gives "a;b;" and an empty list gives "".
         ''' </summary>
         Friend Function GetExportCategories() As String
-            Dim myStri As String = ""
+            Dim result As String = ""
             Dim _cats As ArrayList = GetMyCategories()
             For Each _cat As String In _cats
-                myStri = myStri & _cat & ";"
+                result = result & _cat & ";"
             Next
-            Return myStri
+            Return result
         End Function
         ''' <summary>
         ''' Double quotes become two apostrophes, so 12" pizza is stored as 12'' pizza. Save does
@@ -1985,7 +1979,7 @@ Namespace Classes
                     tempStr = tempStr.Replace(".xml", "")
                 End If
                 _categories.Item(i) = tempStr
-                System.Math.Min(System.Threading.Interlocked.Increment(i), i - 1)
+                i += 1
             End While
             myCategories = _categories
         End Sub
@@ -2034,19 +2028,19 @@ Namespace Classes
             tempString = tempString.Remove(0, tempString.LastIndexOf("\") + 1)
             tempString = tempString.Replace(".xml", "")
 
-            Dim added As Integer
+            Dim currentPosition As Integer
             Dim _tempArray As ArrayList = New ArrayList()
-            added = 1
+            currentPosition = 1
             Dim foundposition As Boolean = False
             For Each _str As String In GetCategories()
-                If added = position Then
+                If currentPosition = position Then
                     _tempArray.Add(tempString)
                     foundposition = True
                 End If
                 If Not _str = tempString Then
                     _tempArray.Add(_str)
                 End If
-                added = added + 1
+                currentPosition = currentPosition + 1
             Next
             If Not foundposition Then
                 _tempArray.Add(tempString)
@@ -2064,13 +2058,13 @@ Namespace Classes
         ''' Returns 0 when myCategories is Nothing, as after Dispose.
         ''' </summary>
         Friend Function CategoryCount() As Integer
-            Dim myprodCount As Integer
+            Dim count As Integer
             Try
-                myprodCount = myCategories.Count
+                count = myCategories.Count
             Catch ex As Exception
-                myprodCount = 0
+                count = 0
             End Try
-            Return myprodCount
+            Return count
         End Function
 
         ''' <summary>
@@ -2195,8 +2189,7 @@ Namespace Classes
             If Me.ShopData Is Nothing Then
                 Return Decimal.Zero
             End If
-            Dim test As Decimal = Nothing
-            Return test
+            Return Decimal.Zero
         End Function
         Friend Sub SetTaxRateName(ByVal _rate As String)
             tax_rate_name = _rate
@@ -2249,22 +2242,22 @@ Namespace Classes
         Friend Function getOptionByIndex(ByVal _index As Integer) As OptionDetails
             Return CType(OptionsList.Item(_index), OptionDetails)
         End Function
-        Friend Function AddOption(ByVal _zd As OptionDetails) As Boolean
-            If OptionsList.Contains(_zd) Then
+        Friend Function AddOption(ByVal _option As OptionDetails) As Boolean
+            If OptionsList.Contains(_option) Then
                 Return False
             Else
-                OptionsList.Add(_zd)
+                OptionsList.Add(_option)
                 Return True
             End If
         End Function
         ''' <summary>
-        ''' Moves _zd to position 1 to 4, which is index position - 1. Other positions are ignored.
-        ''' If _zd was not in the list, it is inserted and the list grows.
+        ''' Moves _option to position 1 to 4, which is index position - 1. Other positions are ignored.
+        ''' If _option was not in the list, it is inserted and the list grows.
         ''' </summary>
-        Friend Sub UpdateOption(ByVal _zd As OptionDetails, ByVal position As Integer)
+        Friend Sub UpdateOption(ByVal _option As OptionDetails, ByVal position As Integer)
             If position < 1 Or position > 4 Then Return
-            OptionsList.Remove(_zd)
-            OptionsList.Insert(position - 1, _zd)
+            OptionsList.Remove(_option)
+            OptionsList.Insert(position - 1, _option)
         End Sub
 
     End Class

@@ -8,7 +8,7 @@ Namespace Classes
     ''' to the parent category file.
     ''' </summary>
     Public Class newInfoData
-        Private Shared DEF_QAUNTITY As Integer = 1
+        Private Shared DEF_QUANTITY As Integer = 1
 
         Private Shared XML_CURRENT_VERSION As String = "2.1"
         Friend Shared Sub Create(ByVal _fileName As String, ByVal _prodName As String, ByVal _parentFilename As String)
@@ -91,7 +91,7 @@ Namespace Classes
 
             strWriter.WriteStartElement("default_qauntity")
             ' New products start with a default quantity of 1.
-            strWriter.WriteRaw(DEF_QAUNTITY.ToString)
+            strWriter.WriteRaw(DEF_QUANTITY.ToString)
             strWriter.WriteEndElement()
 
             strWriter.WriteStartElement("default_qauntity_caption")
