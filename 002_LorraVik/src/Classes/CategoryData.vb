@@ -810,8 +810,7 @@ Public Class CategoryData
                 category = category.Replace(".xml", "")
             End If
             _categories(i) = category
-            ' This only increments i; the Min result is discarded.
-            System.Math.Min(System.Threading.Interlocked.Increment(i), i - 1)
+            i += 1
         End While
         myCategories = _categories
     End Sub

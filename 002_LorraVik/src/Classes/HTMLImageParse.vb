@@ -49,8 +49,7 @@ Namespace Classes
                     tempHash.Add(indexPosition - 1, result.IndexOf(">", indexPosition) + 1)
                 End If
 
-                ' Only the increment matters here; the Math.Min result is discarded.
-                Math.Min(Threading.Interlocked.Increment(indexPosition), indexPosition - 1)
+                indexPosition += 1
             Loop While indexPosition < result.Length - 3
 
 
@@ -137,7 +136,7 @@ Namespace Classes
                     End If
 
                 End If
-                Math.Min(Threading.Interlocked.Increment(indexPosition), indexPosition - 1) 'update index
+                indexPosition += 1 'update index
             Loop While indexPosition < result.Length - 3
 
             Return result
@@ -357,7 +356,7 @@ Namespace Classes
                     ' Continues after the closing quote of this src value.
                     indexPosition = DATAend
                 End If
-                Math.Min(Threading.Interlocked.Increment(indexPosition), indexPosition - 1) 'update index
+                indexPosition += 1 'update index
             Loop While indexPosition < DATAlength - 3
 
             Return result
