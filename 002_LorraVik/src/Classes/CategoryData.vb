@@ -470,7 +470,7 @@ Public Class CategoryData
     ''' </summary>
     Friend Sub Save()
         Dim xmldoc As XmlDocument
-        Dim xmlappndchild As XmlDocumentFragment
+        Dim hotspotFragment As XmlDocumentFragment
         Dim node As XmlNode = Nothing, subnode As XmlAttribute = Nothing
         xmldoc = New XmlDocument
         xmldoc.Load(myPath & "\" & myFilename)
@@ -494,35 +494,35 @@ Public Class CategoryData
         End If
 
         'Add Categories
-        Dim catIdList As String
+        Dim catId As String
         ' RemoveAll clears attributes as well as child elements, so the element is rebuilt only
         ' from myCategories.
         rootnode.SelectSingleNode("categories").RemoveAll()
-        For Each catIdList In myCategories
+        For Each catId In myCategories
             node = xmldoc.CreateElement("category")
             subnode = xmldoc.CreateAttribute("id")
-            subnode.Value = catIdList
+            subnode.Value = catId
             node.Attributes.Append(subnode)
             rootnode.SelectSingleNode("categories").AppendChild(node)
         Next
 
         'add products
-        Dim ProductIDList As String
+        Dim productId As String
         rootnode.SelectSingleNode("products").RemoveAll()
-        For Each ProductIDList In myProducts
+        For Each productId In myProducts
             node = xmldoc.CreateElement("product")
             subnode = xmldoc.CreateAttribute("id")
-            subnode.Value = ProductIDList
+            subnode.Value = productId
             node.Attributes.Append(subnode)
             rootnode.SelectSingleNode("products").AppendChild(node)
         Next
 
-        xmlappndchild = xmldoc.CreateDocumentFragment
+        hotspotFragment = xmldoc.CreateDocumentFragment
         ' The hotspot HTML is wrapped in CDATA so its markup stays text. The text must not contain
         ' "]]>", which would end the section early and make InnerXml fail to parse.
-        xmlappndchild.InnerXml = "<hotspot1><![CDATA[" & HTMLImageParse.parseOutImagePath(GetHotspot1()) & "]]></hotspot1>" & vbCrLf & " <hotspot2><![CDATA[" & HTMLImageParse.parseOutImagePath(GetHotspot2()) & "]]></hotspot2>" & vbCrLf & " "
+        hotspotFragment.InnerXml = "<hotspot1><![CDATA[" & HTMLImageParse.parseOutImagePath(GetHotspot1()) & "]]></hotspot1>" & vbCrLf & " <hotspot2><![CDATA[" & HTMLImageParse.parseOutImagePath(GetHotspot2()) & "]]></hotspot2>" & vbCrLf & " "
         rootnode.SelectSingleNode("hot_spot").RemoveAll()
-        rootnode.SelectSingleNode("hot_spot").AppendChild(xmlappndchild)
+        rootnode.SelectSingleNode("hot_spot").AppendChild(hotspotFragment)
 
         ' SelectSingleNode returns Nothing when there is no UserKeys node, and RemoveChild then
         ' throws. That case is the one swallowed here.
@@ -854,19 +854,19 @@ Public Class CategoryData
         'add category
         Dim tempCats As New ArrayList
         Dim currentCount As Integer = 1 'they start at position one
-        Dim notPrePopulate As Boolean = False
+        Dim inserted As Boolean = False
 
         For Each category As String In GetCategories()
             If currentCount = position Then
                 tempCats.Add(newFilename)
-                notPrePopulate = True
+                inserted = True
             End If
             If category <> newFilename Then
                 tempCats.Add(category)
             End If
             currentCount = currentCount + 1
         Next
-        If Not notPrePopulate Then
+        If Not inserted Then
             tempCats.Add(newFilename)
         End If
         SetCategories(tempCats)
@@ -901,18 +901,18 @@ Public Class CategoryData
         'add product for this category
         Dim tempProds As New ArrayList
         Dim currentProdCount As Integer = 1 'they start at position one
-        Dim notPrePopulate As Boolean = False
+        Dim inserted As Boolean = False
         For Each productId As String In GetProducts()
             If currentProdCount = position Then
                 tempProds.Add(newProdFilename)
-                notPrePopulate = True
+                inserted = True
             End If
             If productId <> newProdFilename Then
                 tempProds.Add(productId)
             End If
             currentProdCount = currentProdCount + 1
         Next
-        If Not notPrePopulate Then
+        If Not inserted Then
             tempProds.Add(newProdFilename)
         End If
         SetProducts(tempProds)
