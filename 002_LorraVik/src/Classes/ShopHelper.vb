@@ -56,10 +56,10 @@ Public Class ShopHelper
 			helpNode = helpDocument.SelectSingleNode("/persist/help")
 		End If
 
-		Dim doninhelp As String = helpNode.InnerText
+		Dim helpText As String = helpNode.InnerText
 		helpDocument.Save(GoApplication.StartupPath & "\config\persist.xml")
 		helpDocument = Nothing
-		If doninhelp = "" Then
+		If helpText = "" Then
 			GoApplication.OpenHelper(True)
 		End If
 	End Sub
@@ -80,7 +80,7 @@ Public Class ShopHelper
 		GoApplication.Shopform.ShopFormRefresh()
 	End Sub
 
-	Private Sub ProcessumOfProducts(ByVal _tn As TreeNode, ByVal _numOfProds As Int32)
+	Private Sub ProcessNumOfProducts(ByVal _tn As TreeNode, ByVal _numOfProds As Int32)
 	End Sub
 
 	''' <summary>
@@ -145,17 +145,17 @@ Public Class ShopHelper
 		Dim shopFile As String = _shopData.GetFileName(True)
 
 		Dim shopNode As New TreeNode(_shopData.GetName() & "   .", 11, 11)
-		Dim infoFilesNode As New TreeNode("Info Pages", 9, 10)
-		Dim layoutFilesNode As New TreeNode("Layout Pages", 14, 14)
+		Dim infoFilesNode As New TreeNode("Info Pages", ModuleFile.SF4Image.shoprelated, 10)
+		Dim layoutFilesNode As New TreeNode("Layout Pages", ModuleFile.SF4Image.installrelated, ModuleFile.SF4Image.installrelated)
 
-		Dim headerNode As New TreeNode("Header", 15, 15)
-		Dim footerNode As New TreeNode("Footer", 15, 15)
-		Dim leftNode As New TreeNode("Left", 15, 15)
-		Dim rightNode As New TreeNode("Right", 15, 15)
+		Dim headerNode As New TreeNode("Header", ModuleFile.SF4Image.otherrelated, ModuleFile.SF4Image.otherrelated)
+		Dim footerNode As New TreeNode("Footer", ModuleFile.SF4Image.otherrelated, ModuleFile.SF4Image.otherrelated)
+		Dim leftNode As New TreeNode("Left", ModuleFile.SF4Image.otherrelated, ModuleFile.SF4Image.otherrelated)
+		Dim rightNode As New TreeNode("Right", ModuleFile.SF4Image.otherrelated, ModuleFile.SF4Image.otherrelated)
 		' This local shadows the Shared searchNode field, which is left unchanged here.
-		Dim searchNode As New TreeNode("Search", 15, 15)
-		Dim cartNode As New TreeNode("Cart", 15, 15)
-		Dim checkoutNode As New TreeNode("Checkout", 15, 15)
+		Dim searchNode As New TreeNode("Search", ModuleFile.SF4Image.otherrelated, ModuleFile.SF4Image.otherrelated)
+		Dim cartNode As New TreeNode("Cart", ModuleFile.SF4Image.otherrelated, ModuleFile.SF4Image.otherrelated)
+		Dim checkoutNode As New TreeNode("Checkout", ModuleFile.SF4Image.otherrelated, ModuleFile.SF4Image.otherrelated)
 		Dim treeFont As Font = New Font(_inTree.Font, FontStyle.Italic)
 		Dim specialTreeFont As Font = New Font(_inTree.Font, FontStyle.Bold Or FontStyle.Italic)
 
@@ -215,7 +215,7 @@ Public Class ShopHelper
 		refToLayoutNode = layoutFilesNode
 		refToInfoNode = infoFilesNode
 
-		Dim shopItemsNode As New TreeNode("Shop Items", 0, 1)
+		Dim shopItemsNode As New TreeNode("Shop Items", ModuleFile.SF4Image.catrelated, ModuleFile.SF4Image.prorelated)
 
 		shopItemsNode.Tag = _shopData.GetFileName(True)
 		shopItemsNode.NodeFont = treeFont
@@ -259,8 +259,7 @@ Public Class ShopHelper
 			' A delivery page is always present after loading. If none is listed, its node is
 			' added and the page is created.
 			If addDeliveryNode Then
-				Dim tname As String = "delivery"
-				Dim deliveryNode As New TreeNode(tname, 7, 8)
+				Dim deliveryNode As New TreeNode("delivery", 7, 8)
 				deliveryNode.Tag = _docRoot & deliveryNode.Text.Replace(" ", "_") & ".info"
 				progressInfoForm.SetText("Adding info node ", deliveryNode.Text)
 				Application.DoEvents()
@@ -306,7 +305,7 @@ Public Class ShopHelper
 		If File.Exists(tempString) Then
 			xdoc.Load(tempString)
 			Dim displayString As String = GetXml.GetNameFromXML(tempString)
-			Dim onode As XmlNode
+			Dim subCategoriesNode As XmlNode
 			Dim catNode As XmlNode = xdoc.DocumentElement
 			Dim categoryTreeNode As TreeNode
 			Try
@@ -326,22 +325,22 @@ Public Class ShopHelper
 
 			categoryTreeNode.Tag = tempString
 			_inNode.Nodes.Add(categoryTreeNode)
-			onode = catNode.SelectSingleNode("categories")
+			subCategoriesNode = catNode.SelectSingleNode("categories")
 			' Lists are deduplicated by file path. A category or product linked from several
 			' parents appears under each parent but is counted once.
 			If Not listOfCats.Contains(categoryTreeNode.Tag.ToString) Then
 				listOfCats.Add(categoryTreeNode.Tag.ToString)
 			End If
 			Dim mintI As Integer = 0
-			For Each catSubNode As XmlNode In onode.ChildNodes
+			For Each catSubNode As XmlNode In subCategoriesNode.ChildNodes
 				progressInfoForm.SetText("Adding category ", catSubNode.Attributes.Item(0).Value)
 				System.Windows.Forms.Application.DoEvents()
 				ProcessCategory(_shopPath, catSubNode.Attributes.Item(0).Value, categoryTreeNode)
 				Interlocked.Increment(mintI)
 			Next
-			Dim onode2 As XmlNode = catNode.SelectSingleNode("products")
+			Dim productsNode As XmlNode = catNode.SelectSingleNode("products")
 			Dim tempTn As TreeNode
-			For Each catSubNode As XmlNode In onode2.ChildNodes
+			For Each catSubNode As XmlNode In productsNode.ChildNodes
 				Dim PDFile As String = _shopPath & catSubNode.Attributes.Item(0).Value & ".xml"
 				' AllProducts is keyed by product id and receives each product file only on its
 				' first occurrence.
@@ -349,11 +348,11 @@ Public Class ShopHelper
 					listOfProds.Add(PDFile)
 					GoApplication.AllProducts.Add(catSubNode.Attributes.Item(0).Value, GetAttributeFromXML(PDFile, "/product", "name"))
 				End If
-				Dim activeNode As Boolean = False
+				Dim isActive As Boolean = False
 				' Unlike categories, there is no fallback here. A missing attribute makes CType
 				' throw, and the exception ends the whole load in PopulateShopItems.
-				activeNode = CType(GetAttributeFromXML(PDFile, "/product", "active"), Double) = 1
-				If Not activeNode Then
+				isActive = CType(GetAttributeFromXML(PDFile, "/product", "active"), Double) = 1
+				If Not isActive Then
 					tempTn = New TreeNode(GetXml.GetNameFromXML(PDFile).Replace("&#x20AC;", "€"), 19, 20)
 					tempTn.Tag = PDFile
 				Else
@@ -436,10 +435,6 @@ Public Class ShopHelper
 		Try
 			GetAttributeFromXML = xmlDoc.DocumentElement.SelectSingleNode(_nodePath).Attributes.GetNamedItem(_attr).Value
 		Catch ex As Exception
-			Dim message As String = ex.Message
-			message = ex.StackTrace
-			message = ex.ToString
-
 			Dim caption As String = SF4BaseForm.languageClass.GetXmlNodeText("/language/xml_attribute_error", "errors", "caption")
 			Dim content As String = SF4BaseForm.languageClass.GetXmlNodeText("/language/xml_attribute_error", "errors", "content")
 			content = content.Replace("PARSEATTR", _attr)
@@ -469,9 +464,6 @@ Public Class ShopHelper
 		xmlDoc.Load(_xmlFile)
 		Dim tempKeyedList As New Hashtable
 		For Each tempNode As XmlNode In xmlDoc.DocumentElement.SelectSingleNode(_nodePath).ChildNodes
-			Dim mystr As String = tempNode.InnerText
-			mystr = tempNode.Name
-			mystr = tempNode.ToString
 			' Keys are element texts. Hashtable.Add throws ArgumentException when two children
 			' have the same text.
 			tempKeyedList.Add(tempNode.InnerText, tempNode.Attributes.GetNamedItem(_attr).Value)
@@ -555,15 +547,15 @@ Public Class ShopHelper
 	''' The product id is the file name without ".xml". For example, "x\pr12.xml" gives "pr12".
 	''' </summary>
 	Friend Shared Sub DeleteProductPage(ByVal _inNode As TreeNode, ByVal _xmlProductFile As String, ByVal _xmlParentFile As String)
-		Dim d As String
-		Dim b As String = ""
-		d = ""
-		b = _xmlProductFile.Remove(0, _xmlProductFile.LastIndexOf("\") + 1)
-		b = b.Remove(b.LastIndexOf("."), 4)
+		Dim parentId As String
+		Dim productId As String = ""
+		parentId = ""
+		productId = _xmlProductFile.Remove(0, _xmlProductFile.LastIndexOf("\") + 1)
+		productId = productId.Remove(productId.LastIndexOf("."), 4)
 		Dim xmlDoc As New XmlDocument
 		xmlDoc.Load(_xmlParentFile)
 		For Each tempNode As XmlNode In xmlDoc.DocumentElement.SelectSingleNode("products").ChildNodes
-			If tempNode.Attributes.GetNamedItem("id").Value.Equals(b) Then
+			If tempNode.Attributes.GetNamedItem("id").Value.Equals(productId) Then
 				xmlDoc.DocumentElement.SelectSingleNode("products").RemoveChild(tempNode)
 				xmlDoc.Save(_xmlParentFile)
 			End If
@@ -573,9 +565,9 @@ Public Class ShopHelper
 		Dim tXmlDoc As New XmlDocument
 		tXmlDoc.Load(_xmlProductFile)
 		For Each tempNode As XmlNode In tXmlDoc.DocumentElement.SelectSingleNode("categories").ChildNodes
-			d = _xmlParentFile.Remove(0, _xmlParentFile.LastIndexOf("\") + 1)
-			d = d.Remove(d.LastIndexOf("."), 4)
-			If tempNode.Attributes.GetNamedItem("id").Value.Equals(d) Then
+			parentId = _xmlParentFile.Remove(0, _xmlParentFile.LastIndexOf("\") + 1)
+			parentId = parentId.Remove(parentId.LastIndexOf("."), 4)
+			If tempNode.Attributes.GetNamedItem("id").Value.Equals(parentId) Then
 				tXmlDoc.DocumentElement.SelectSingleNode("categories").RemoveChild(tempNode)
 			End If
 		Next
@@ -585,7 +577,7 @@ Public Class ShopHelper
 		End If
 	End Sub
 
-	Friend Shared Sub DeleteInfoPage(ByVal _inNode As TreeNode, ByVal _xmlProdcutFile As String, ByVal _xmlParentFile As String)
+	Friend Shared Sub DeleteInfoPage(ByVal _inNode As TreeNode, ByVal _xmlInfoFile As String, ByVal _xmlParentFile As String)
 		Dim xmlDoc As New XmlDocument
 		xmlDoc.Load(_xmlParentFile)
 		For Each tempNode As XmlNode In xmlDoc.DocumentElement.SelectSingleNode("/shop/infopages").ChildNodes
@@ -593,7 +585,7 @@ Public Class ShopHelper
 				xmlDoc.DocumentElement.SelectSingleNode("/shop/infopages").RemoveChild(tempNode)
 				xmlDoc.Save(_xmlParentFile)
 				If xmlDoc.DocumentElement.SelectSingleNode("/shop/infopages").ChildNodes.Count = 0 Then
-					File.Delete(_xmlProdcutFile)
+					File.Delete(_xmlInfoFile)
 				End If
 			End If
 		Next
@@ -712,22 +704,18 @@ Public Class ShopHelper
 	End Sub
 
 	''' <summary>
-	''' _attr is the value written to the "current" attribute, not an attribute name.
+	''' _language is the value written to the "current" attribute.
 	''' </summary>
-	Friend Shared Sub SetLanguage(ByVal _xmlFile As String, ByVal _nodePath As String, ByVal _attr As String)
+	Friend Shared Sub SetLanguage(ByVal _xmlFile As String, ByVal _nodePath As String, ByVal _language As String)
 		Dim xmlDoc As New XmlDocument
 		xmlDoc.Load(_xmlFile)
 		Try
-			xmlDoc.DocumentElement.SelectSingleNode(_nodePath).Attributes.GetNamedItem("current").Value = _attr
+			xmlDoc.DocumentElement.SelectSingleNode(_nodePath).Attributes.GetNamedItem("current").Value = _language
 			xmlDoc.Save(_xmlFile)
 		Catch ex As Exception
-			Dim message As String = ex.Message
-			message = ex.StackTrace
-			message = ex.ToString
-
 			Dim caption As String = SF4BaseForm.languageClass.GetXmlNodeText("/language/xml_attribute_error", "errors", "caption")
 			Dim content As String = SF4BaseForm.languageClass.GetXmlNodeText("/language/xml_attribute_error", "errors", "content")
-			content = content.Replace("PARSEATTR", _attr)
+			content = content.Replace("PARSEATTR", _language)
 			content = content.Replace("PARSEFILE", _xmlFile)
 			content = content.Replace("PARSENODE", _nodePath)
 			content = content.Replace("PARSEFILE", _nodePath)
