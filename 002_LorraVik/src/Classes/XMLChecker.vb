@@ -25,7 +25,7 @@ Public Class XMLChecker
     Private NameNode As String
     Private count As Integer = 0
 
-    Friend Sub checkXML(ByVal _filename As String, ByVal _versionskin As Boolean, ByVal _pricefix As Boolean)
+    Friend Sub checkXML(ByVal _filename As String, ByVal _ignoreVersion As Boolean, ByVal _pricefix As Boolean)
         Dim FileType As String
         filename = _filename
         ' The path must contain a backslash. ShopPath is the folder without its trailing
@@ -39,11 +39,11 @@ Public Class XMLChecker
             XMLDOC.Load(filename)
             Root = XMLDOC.DocumentElement
             ' Shop files are always rechecked. Product and category files already at the current
-            ' version are skipped, and not saved, unless _versionskin is set. A missing version
+            ' version are skipped, and not saved, unless _ignoreVersion is set. A missing version
             ' attribute throws, the exception is swallowed, and the check goes ahead.
             If Fileid.StartsWith("sh") Then
             Else
-                If _versionskin = False Then
+                If _ignoreVersion = False Then
                     Try
                         ' VB converts the attribute string to Double with the current culture
                         ' before comparing. CStr stamps the version the same way, so the two agree
@@ -81,16 +81,16 @@ Public Class XMLChecker
         End Try
     End Sub
     Friend Sub CreateKeysXml()
-        Dim shadow As String = filename.Substring(0, filename.LastIndexOf("\") + 1)
+        Dim shopFolder As String = filename.Substring(0, filename.LastIndexOf("\") + 1)
         ' An existing keys.xml is never overwritten. Only a missing one is copied from the
         ' application's template folder.
-        If File.Exists(shadow & "keys.xml") Then
+        If File.Exists(shopFolder & "keys.xml") Then
 
         Else
-            Dim t As String = GoApplication.StartupPath
-            t &= "\config\templates\"
-            Dim sw As StreamWriter = File.CreateText(shadow & "keys.xml")
-            Dim sr As New StreamReader(t & "keys.xml")
+            Dim templateFolder As String = GoApplication.StartupPath
+            templateFolder &= "\config\templates\"
+            Dim sw As StreamWriter = File.CreateText(shopFolder & "keys.xml")
+            Dim sr As New StreamReader(templateFolder & "keys.xml")
             sw.Write(sr.ReadToEnd())
             sw.Close()
             sr.Close()
@@ -101,88 +101,88 @@ Public Class XMLChecker
     ''' shop folder as .info, only where that file is missing. Existing pages are kept.
     ''' </summary>
     Friend Sub CheckInfo()
-        Dim shadow As String = filename.Substring(0, filename.LastIndexOf("\") + 1)
-        Dim t As String = GoApplication.StartupPath
-        t &= "\config\templates\"
+        Dim shopFolder As String = filename.Substring(0, filename.LastIndexOf("\") + 1)
+        Dim templateFolder As String = GoApplication.StartupPath
+        templateFolder &= "\config\templates\"
         Dim sw As StreamWriter
         Dim sr As StreamReader
-        If Not File.Exists(shadow & "index.info") Then
-            sw = File.CreateText(shadow & "index.info")
-            sr = New StreamReader(t & "index.dat")
+        If Not File.Exists(shopFolder & "index.info") Then
+            sw = File.CreateText(shopFolder & "index.info")
+            sr = New StreamReader(templateFolder & "index.dat")
             sw.Write(sr.ReadToEnd())
             sw.Close()
             sr.Close()
         End If
-        If File.Exists(shadow & "header.info") Then
+        If File.Exists(shopFolder & "header.info") Then
 
         Else
-            sw = File.CreateText(shadow & "header.info")
-            sr = New StreamReader(t & "header.dat")
+            sw = File.CreateText(shopFolder & "header.info")
+            sr = New StreamReader(templateFolder & "header.dat")
             sw.Write(sr.ReadToEnd())
             sw.Close()
             sr.Close()
         End If
-        If File.Exists(shadow & "footer.info") Then
+        If File.Exists(shopFolder & "footer.info") Then
 
         Else
-            sw = File.CreateText(shadow & "footer.info")
-            sr = New StreamReader(t & "footer.dat")
+            sw = File.CreateText(shopFolder & "footer.info")
+            sr = New StreamReader(templateFolder & "footer.dat")
             sw.Write(sr.ReadToEnd())
             sw.Close()
             sr.Close()
         End If
-        If File.Exists(shadow & "about.info") Then
+        If File.Exists(shopFolder & "about.info") Then
 
         Else
-            sw = File.CreateText(shadow & "about.info")
-            sr = New StreamReader(t & "about.dat")
+            sw = File.CreateText(shopFolder & "about.info")
+            sr = New StreamReader(templateFolder & "about.dat")
             sw.Write(sr.ReadToEnd())
             sw.Close()
             sr.Close()
         End If
-        If File.Exists(shadow & "help.info") Then
+        If File.Exists(shopFolder & "help.info") Then
 
         Else
-            sw = File.CreateText(shadow & "help.info")
-            sr = New StreamReader(t & "help.dat")
+            sw = File.CreateText(shopFolder & "help.info")
+            sr = New StreamReader(templateFolder & "help.dat")
             sw.Write(sr.ReadToEnd())
             sw.Close()
             sr.Close()
         End If
-        If File.Exists(shadow & "terms.info") Then
+        If File.Exists(shopFolder & "terms.info") Then
 
         Else
-            sw = File.CreateText(shadow & "terms.info")
-            sr = New StreamReader(t & "terms.dat")
+            sw = File.CreateText(shopFolder & "terms.info")
+            sr = New StreamReader(templateFolder & "terms.dat")
             sw.Write(sr.ReadToEnd())
             sw.Close()
             sr.Close()
         End If
         ' The destination name has a leading underscore while the template is cart.dat.
-        If File.Exists(shadow & "_cart.info") Then
+        If File.Exists(shopFolder & "_cart.info") Then
 
         Else
-            sw = File.CreateText(shadow & "_cart.info")
-            sr = New StreamReader(t & "cart.dat")
+            sw = File.CreateText(shopFolder & "_cart.info")
+            sr = New StreamReader(templateFolder & "cart.dat")
             sw.Write(sr.ReadToEnd())
             sw.Close()
             sr.Close()
         End If
 
-        If File.Exists(shadow & "checkout.info") Then
+        If File.Exists(shopFolder & "checkout.info") Then
 
         Else
-            sw = File.CreateText(shadow & "checkout.info")
-            sr = New StreamReader(t & "checkout.dat")
+            sw = File.CreateText(shopFolder & "checkout.info")
+            sr = New StreamReader(templateFolder & "checkout.dat")
             sw.Write(sr.ReadToEnd())
             sw.Close()
             sr.Close()
         End If
-        If File.Exists(shadow & "search.info") Then
+        If File.Exists(shopFolder & "search.info") Then
 
         Else
-            sw = File.CreateText(shadow & "search.info")
-            sr = New StreamReader(t & "search.dat")
+            sw = File.CreateText(shopFolder & "search.info")
+            sr = New StreamReader(templateFolder & "search.dat")
             sw.Write(sr.ReadToEnd())
             sw.Close()
             sr.Close()
@@ -525,23 +525,23 @@ Public Class XMLChecker
     ''' ".xml") to that product's own category list. Only products missing the link are saved.
     ''' </summary>
     Friend Function EnsureProductCategoryLink()
-        Dim l As Boolean = False
+        Dim linked As Boolean = False
         Dim _NewProdData As ProductData
-        Dim _count As ArrayList
-        Dim cia As ArrayList = GetListFromXml("/products")
-        For Each sl As String In cia
-            l = False
+        Dim categories As ArrayList
+        Dim productIds As ArrayList = GetListFromXml("/products")
+        For Each productId As String In productIds
+            linked = False
             ' Each listed id names a product file "<id>.xml" in the shop folder.
-            _NewProdData = New ProductData(ShopPath & "\", sl & ".xml")
-            _count = _NewProdData.GetCategories
-            For Each c As String In _count
+            _NewProdData = New ProductData(ShopPath & "\", productId & ".xml")
+            categories = _NewProdData.GetCategories
+            For Each c As String In categories
                 If c = Fileid.Replace(".xml", "") Then
-                    l = True
+                    linked = True
                 End If
             Next
-            If Not l Then
-                _count.Add(Fileid.Replace(".xml", ""))
-                _NewProdData.SetCategories(_count)
+            If Not linked Then
+                categories.Add(Fileid.Replace(".xml", ""))
+                _NewProdData.SetCategories(categories)
                 _NewProdData.Save()
             End If
         Next
