@@ -287,76 +287,76 @@ Public Class ShopOptionClass
     Friend Sub populateMe(ByVal _myNode As xml.XmlNode)
 
         Dim strFileString As String = myFileName
-        Dim attribName As xml.XmlNode = Nothing
+        Dim attribute As xml.XmlNode = Nothing
         Dim myNode As xml.XmlNode = Nothing
         Try
-            attribName = _myNode.Attributes.GetNamedItem("display_notice")
-            If attribName IsNot Nothing Then
-                DisplayNotice = (attribName.Value = "1")
+            attribute = _myNode.Attributes.GetNamedItem("display_notice")
+            If attribute IsNot Nothing Then
+                DisplayNotice = (attribute.Value = "1")
             End If
-            attribName = _myNode.Attributes.GetNamedItem("display_shipping_row")
-            If attribName IsNot Nothing Then
-                DisplayShippingRow = (attribName.Value = "1")
+            attribute = _myNode.Attributes.GetNamedItem("display_shipping_row")
+            If attribute IsNot Nothing Then
+                DisplayShippingRow = (attribute.Value = "1")
             End If
-            attribName = _myNode.Attributes.GetNamedItem("display_tax_row")
-            If attribName IsNot Nothing Then
-                DisplayTaxRow = (attribName.Value = "1")
+            attribute = _myNode.Attributes.GetNamedItem("display_tax_row")
+            If attribute IsNot Nothing Then
+                DisplayTaxRow = (attribute.Value = "1")
             End If
-            attribName = _myNode.Attributes.GetNamedItem("display_tax_exempt")
-            If attribName IsNot Nothing Then
-                DisplayTaxExempt = (attribName.Value = "1")
+            attribute = _myNode.Attributes.GetNamedItem("display_tax_exempt")
+            If attribute IsNot Nothing Then
+                DisplayTaxExempt = (attribute.Value = "1")
             End If
-            attribName = _myNode.Attributes.GetNamedItem("MinimumOrderValue")
-            If attribName IsNot Nothing Then
+            attribute = _myNode.Attributes.GetNamedItem("MinimumOrderValue")
+            If attribute IsNot Nothing Then
                 ' The attribute text is converted to Decimal by implicit conversion, which follows
                 ' the current culture. Text that does not convert ends reading here.
-                MinimumOrder = attribName.Value
+                MinimumOrder = attribute.Value
             End If
-            attribName = _myNode.Attributes.GetNamedItem("MinimumOrderPrompt")
-            If attribName IsNot Nothing Then
-                MinimumOrderPrompt = attribName.Value
+            attribute = _myNode.Attributes.GetNamedItem("MinimumOrderPrompt")
+            If attribute IsNot Nothing Then
+                MinimumOrderPrompt = attribute.Value
             End If
-            attribName = _myNode.Attributes.GetNamedItem("EmptyCartPrompt")
-            If attribName IsNot Nothing Then
-                EmptyCartPrompt = attribName.Value
+            attribute = _myNode.Attributes.GetNamedItem("EmptyCartPrompt")
+            If attribute IsNot Nothing Then
+                EmptyCartPrompt = attribute.Value
             End If
-            attribName = _myNode.Attributes.GetNamedItem("BreadCrumbSep")
-            If attribName IsNot Nothing Then
-                BreadCrumbSeperator = attribName.Value
+            attribute = _myNode.Attributes.GetNamedItem("BreadCrumbSep")
+            If attribute IsNot Nothing Then
+                BreadCrumbSeperator = attribute.Value
             End If
-            attribName = _myNode.Attributes.GetNamedItem("usebreadcrumbs")
-            If attribName IsNot Nothing Then
-                UseBreadCrumbs = (attribName.Value = "1")
+            attribute = _myNode.Attributes.GetNamedItem("usebreadcrumbs")
+            If attribute IsNot Nothing Then
+                UseBreadCrumbs = (attribute.Value = "1")
             End If
             'HomePageName
-            attribName = _myNode.Attributes.GetNamedItem("HomePageName")
-            If attribName IsNot Nothing Then
-                HomePageName = attribName.Value
+            attribute = _myNode.Attributes.GetNamedItem("HomePageName")
+            If attribute IsNot Nothing Then
+                HomePageName = attribute.Value
             End If
             'jumptocart
-            attribName = _myNode.Attributes.GetNamedItem("jumptocart")
-            If attribName IsNot Nothing Then
-                JumpToCart = (attribName.Value = "1")
+            attribute = _myNode.Attributes.GetNamedItem("jumptocart")
+            If attribute IsNot Nothing Then
+                JumpToCart = (attribute.Value = "1")
             End If
             'reload
-            attribName = _myNode.Attributes.GetNamedItem("reloadpage")
-            If attribName IsNot Nothing Then
-                ReloadPage = (attribName.Value = "1")
+            attribute = _myNode.Attributes.GetNamedItem("reloadpage")
+            If attribute IsNot Nothing Then
+                ReloadPage = (attribute.Value = "1")
             End If
 
-            attribName = _myNode.Attributes.GetNamedItem("alertblack")
-            If attribName IsNot Nothing Then
+            attribute = _myNode.Attributes.GetNamedItem("alertblack")
+            If attribute IsNot Nothing Then
                 ' The colour is stored as a signed packed ARGB integer, so alpha survives.
                 ' Color.Red, for example, is stored as -65536.
-                AlertBlack = System.Drawing.Color.FromArgb(CInt(attribName.Value))
+                AlertBlack = System.Drawing.Color.FromArgb(CInt(attribute.Value))
             End If
-            attribName = _myNode.Attributes.GetNamedItem("alertred")
-            If attribName IsNot Nothing Then
-                AlertRed = System.Drawing.Color.FromArgb(CInt(attribName.Value))
+            attribute = _myNode.Attributes.GetNamedItem("alertred")
+            If attribute IsNot Nothing Then
+                AlertRed = System.Drawing.Color.FromArgb(CInt(attribute.Value))
             End If
-            attribName = _myNode.Attributes.GetNamedItem("forcethumb")
-            If attribName IsNot Nothing Then
-                ForceThumb = (attribName.Value = "1")
+            attribute = _myNode.Attributes.GetNamedItem("forcethumb")
+            If attribute IsNot Nothing Then
+                ForceThumb = (attribute.Value = "1")
             End If
 
             ' Children are read by position, not by name, so their order must match the AddNode

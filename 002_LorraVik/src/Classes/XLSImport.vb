@@ -191,7 +191,7 @@ Public Class XLSImport
                 ' the value from the previous row. A parent has to be in catList before its
                 ' children reach this point.
                 For Each temp As DictionaryEntry In catList
-                    If temp.Key.ToString.Equals(record(2).ToString) Then
+                    If temp.Key.ToString.Equals(record(2)) Then
                         parentCatFile = temp.Value.ToString
                     End If
                 Next
@@ -237,7 +237,7 @@ Public Class XLSImport
             record = de.Value
 
             For Each temp As DictionaryEntry In catList
-                If temp.Key.ToString.Equals(record(2).ToString) Then
+                If temp.Key.ToString.Equals(record(2)) Then
                     parentCatFile = temp.Value.ToString
                 End If
             Next
@@ -271,7 +271,7 @@ Public Class XLSImport
                 Try
                     p.SetPrice(Decimal.Parse(record(8)))
                 Catch ex As Exception
-                    SFASK.AskQuestion("Import Line Incorrect: " & record(1).ToString & vbCr & _
+                    SFASK.AskQuestion("Import Line Incorrect: " & record(1) & vbCr & _
                                       "Expecting Price, Recieved " & record(8))
                 End Try
             End If
@@ -280,7 +280,7 @@ Public Class XLSImport
                 Try
                     p.SetDefaultQauntity(Integer.Parse(record(9)))
                 Catch ex As Exception
-                    SFASK.AskQuestion("Import Line Incorrect: " & record(1).ToString & vbCr & _
+                    SFASK.AskQuestion("Import Line Incorrect: " & record(1) & vbCr & _
                                       "Expecting Quantity, Recieved " & record(9))
                 End Try
             End If

@@ -364,14 +364,12 @@ Namespace Classes
             _inNode.Attributes.GetNamedItem("title").Value = title
             ' Example: fixedPrice 2.5 is written as "250".
             Dim _price As Double = fixedPrice * 100
-            Dim _current As String = ""
 
             _inNode.Attributes.GetNamedItem("peritem").Value = _price.ToString
             _price = perBasket * 100
             _inNode.Attributes.GetNamedItem("perbasket").Value = _price.ToString
 
-            _current = taxRate
-            _inNode.Attributes.GetNamedItem("taxrate").Value = _current
+            _inNode.Attributes.GetNamedItem("taxrate").Value = taxRate
             _price = perBasket * 100
             _inNode.Attributes.GetNamedItem("perbasket").Value = _price.ToString
             _price = percentRate * 100
