@@ -24,7 +24,7 @@ Namespace Classes
             Dim tempHash As Hashtable
             Dim endOfImgCodePosition As Integer
             Dim imgCodeSection As String
-            Dim imgCodeBackup As String
+            Dim imgCodeLower As String
             Dim intAltPlace As Integer
             Dim strAltText As String
             Dim endOfImg As Integer
@@ -57,13 +57,13 @@ Namespace Classes
             For Each key As Integer In tempHash.Keys
                 endOfImgCodePosition = tempHash.Item(key)
                 imgCodeSection = result.Substring(key, endOfImgCodePosition - key)
-                imgCodeBackup = imgCodeSection.ToLower
+                imgCodeLower = imgCodeSection.ToLower
 
-                intAltPlace = imgCodeBackup.IndexOf("alt")
+                intAltPlace = imgCodeLower.IndexOf("alt")
 
                 ' The search runs on the lowercased copy, so "ALT" and "Alt" also count, and such
                 ' tags are left alone.
-                If imgCodeBackup.IndexOf("alt") = -1 Then
+                If imgCodeLower.IndexOf("alt") = -1 Then
                     endOfImg = imgCodeSection.Length
                     strAltText = imgCodeSection.Remove(0, imgCodeSection.LastIndexOf("\") + 1)
                     strAltText = strAltText.Substring(0, strAltText.IndexOf(""""))
@@ -369,8 +369,8 @@ Namespace Classes
             'hotspot image to the image folder. the path is always file:///images
             'plus hotspot.jpg or .png. so if we need to publish, use htmlImageParse.hotspotpublish(_html from text editor), we then need to copy the file
             'from the path in app to the relevant publish folder,
-            Dim Bars() As String
-            Dim bar As String
+            Dim parts() As String
+            Dim part As String
             Dim startPosition As Integer
             Dim Result2 As String
             Dim counter As Integer
@@ -384,18 +384,18 @@ Namespace Classes
             If _html <> "" Then
                 Dim SearchString = _html
                 Dim SearchString1 = "file:///"
-                Bars = SearchString.Split(Chr(34))
+                parts = SearchString.Split(Chr(34))
 
-                For Each bar In Bars
+                For Each part In parts
 
-                    If bar.StartsWith(SearchString1) Then
+                    If part.StartsWith(SearchString1) Then
 
-                        Result2 = bar.Remove(0, 7)
-                        bar = bar.Remove(0, bar.LastIndexOf("/"))
-                        bar = "images" + bar
+                        Result2 = part.Remove(0, 7)
+                        part = part.Remove(0, part.LastIndexOf("/"))
+                        part = "images" + part
 
                     End If
-                    result += bar
+                    result += part
 
                 Next
             End If
