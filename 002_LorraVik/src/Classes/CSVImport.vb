@@ -176,9 +176,7 @@ Public Class CSVImport
     ''' Only String values are decoded; numbers and other types from the driver come back unchanged.
     ''' </summary>
     Private Function ReplaceSF4s(ByVal _string)
-        Dim test As String = ""
-
-        If _string.GetType Is test.GetType Then
+        If _string.GetType Is GetType(String) Then
             _string = _string.replace("#SF4.C13#", Chr(13))
             _string = _string.replace("#SF4.C10#", Chr(10))
         End If
@@ -215,49 +213,49 @@ Public Class CSVImport
         adapter = New System.Data.Odbc.OdbcDataAdapter("select * from [" & tableName.Replace("]", "]]") & "]", connection)
         adapter.Fill(dt)
 
-        Dim firstsc As Boolean = True
+        Dim firstRow As Boolean = True
         Dim categories As PelradexLibrary.Collections.KeyedList
-        Dim optionitems As PelradexLibrary.Collections.KeyedList
-        Dim catpath As String
+        Dim productItems As PelradexLibrary.Collections.KeyedList
+        Dim shopFile As String
         Dim categoryFilenames As PelradexLibrary.Collections.KeyedList
-        Dim catname As String
+        Dim shopFolder As String
         Dim productfile As Boolean
 
         categories = New PelradexLibrary.Collections.KeyedList
-        optionitems = New PelradexLibrary.Collections.KeyedList
+        productItems = New PelradexLibrary.Collections.KeyedList
 
-        catname = ""
+        shopFolder = ""
         categoryFilenames = New PelradexLibrary.Collections.KeyedList
         productfile = False
 
 
         For Each record As System.Data.DataRow In dt.Rows
-            If firstsc = True Then ''''shop row and categories
-                catname = _path + "\" + DBNULLS(record(0)).Trim
-                If Not IsInsideFolder(catname, _path) Then
+            If firstRow = True Then ''''shop row and categories
+                shopFolder = _path + "\" + DBNULLS(record(0)).Trim
+                If Not IsInsideFolder(shopFolder, _path) Then
                     Throw New IO.IOException("The shop name cannot be used as a folder name: " & DBNULLS(record(0)).ToString)
                 End If
-                If IO.Directory.Exists(catname) Then
+                If IO.Directory.Exists(shopFolder) Then
 
                     ' No and Cancel both abandon the import before anything is written, leaving
                     ' created_success False.
-                    Dim ba As System.Windows.Forms.DialogResult = SFASK.AskQuestion("A folder/shop of that name exists. Delete?", "Delete existing shop", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
-                    If ba = Windows.Forms.DialogResult.Cancel Then
+                    Dim answer As System.Windows.Forms.DialogResult = SFASK.AskQuestion("A folder/shop of that name exists. Delete?", "Delete existing shop", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                    If answer = Windows.Forms.DialogResult.Cancel Then
                         Exit Sub
-                    ElseIf ba = Windows.Forms.DialogResult.No Then
+                    ElseIf answer = Windows.Forms.DialogResult.No Then
                         Exit Sub
-                    ElseIf ba = Windows.Forms.DialogResult.Yes Then
+                    ElseIf answer = Windows.Forms.DialogResult.Yes Then
                         'delete the existing dir here..
                         Try
                             ' The existing shop folder is deleted recursively. If deletion fails,
                             ' the import stops.
-                            IO.Directory.Delete(catname, True)
+                            IO.Directory.Delete(shopFolder, True)
                         Catch ex As Exception
                             Dim _caption As String
                             Dim _message As String
                             _caption = SF4BaseForm.languageClass.GetXmlNodeText("/language/class_csv_import/delete_previous_shop", "errors", "caption")
                             _message = SF4BaseForm.languageClass.GetXmlNodeText("/language/class_csv_import/delete_previous_shop", "errors", "caption")
-                            _message = _message.Replace("PARSEDIR", catname)
+                            _message = _message.Replace("PARSEDIR", shopFolder)
                             _message = _message & " " & ex.Message
                             SFASK.AskQuestion(_message, _caption)
                             Exit Sub
@@ -267,16 +265,16 @@ Public Class CSVImport
                     End If
                 End If
 
-                IO.Directory.CreateDirectory(catname & "\dat")
-                IO.Directory.CreateDirectory(catname & "\web")
-                IO.Directory.CreateDirectory(catname & "\web\common")
-                IO.Directory.CreateDirectory(catname & "\web\images")
+                IO.Directory.CreateDirectory(shopFolder & "\dat")
+                IO.Directory.CreateDirectory(shopFolder & "\web")
+                IO.Directory.CreateDirectory(shopFolder & "\web\common")
+                IO.Directory.CreateDirectory(shopFolder & "\web\images")
 
                 ' The shop file is named from the next shop key. Category and product files later
                 ' take their keys from this shop.
-                catpath = catname & "\dat\" & Keys.ShopKeys.GetNextShopKey() & ".xml"
-                ShopData.Create(catpath, DBNULLS(record(0)).Trim.ToString)
-                sd = New ShopData(catpath)
+                shopFile = shopFolder & "\dat\" & Keys.ShopKeys.GetNextShopKey() & ".xml"
+                ShopData.Create(shopFile, DBNULLS(record(0)).Trim.ToString)
+                sd = New ShopData(shopFile)
                 sd.SetDescription( _
                     DBNULLS(record(4)).Trim)
                 sd.SetMetatitle( _
@@ -305,9 +303,9 @@ Public Class CSVImport
                 ' is 0 are attached to the shop.
                 categories.Add(0, record)
 
-                categoryFilenames.Add(0, catpath)
+                categoryFilenames.Add(0, shopFile)
 
-                firstsc = False
+                firstRow = False
 
 
             Else ''''products and checks for options''''
@@ -328,14 +326,14 @@ Public Class CSVImport
                 If DBNULLS(record(8)).Equals("") Then
                     categories.Add(prev_key, record)
                 Else
-                    optionitems.Add(prev_key, record)
+                    productItems.Add(prev_key, record)
                 End If
             End If
         Next
         'create Category Folder 
 
 
-        Call BuildRest(catname, categoryFilenames, categories, optionitems)
+        Call BuildRest(shopFolder, categoryFilenames, categories, productItems)
 
     End Sub
 
@@ -361,40 +359,40 @@ Public Class CSVImport
         writeaudit("Nominal Update: " & fullfile, Win32.Bool.F)
         dt = Excel.Import.Query(_csvfile)
 
-        Dim firstsc As Boolean = True
+        Dim firstRow As Boolean = True
         Dim categories As PelradexLibrary.Collections.KeyedList
-        Dim optionitems As PelradexLibrary.Collections.KeyedList
-        Dim catpath As String = ""
+        Dim productItems As PelradexLibrary.Collections.KeyedList
+        Dim shopFile As String = ""
         Dim categoryFilenames As PelradexLibrary.Collections.KeyedList
-        Dim catname As String
+        Dim shopFolder As String
         Dim productfile As Boolean
 
         categories = New PelradexLibrary.Collections.KeyedList
-        optionitems = New PelradexLibrary.Collections.KeyedList
+        productItems = New PelradexLibrary.Collections.KeyedList
 
-        catname = ""
+        shopFolder = ""
         categoryFilenames = New PelradexLibrary.Collections.KeyedList
         productfile = False
 
         ' The folder name is fixed, so each run either replaces the previous DropShop or stops,
         ' depending on the answer.
-        catname = _path & "\DropShop"
-        If IO.Directory.Exists(catname) Then
-            Dim ba As System.Windows.Forms.DialogResult = SFASK.AskQuestion("A folder/shop of that name exists. Delete?", "Delete existing shop", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
-            If ba = Windows.Forms.DialogResult.Cancel Then
+        shopFolder = _path & "\DropShop"
+        If IO.Directory.Exists(shopFolder) Then
+            Dim answer As System.Windows.Forms.DialogResult = SFASK.AskQuestion("A folder/shop of that name exists. Delete?", "Delete existing shop", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+            If answer = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
-            ElseIf ba = Windows.Forms.DialogResult.No Then
+            ElseIf answer = Windows.Forms.DialogResult.No Then
                 Exit Sub
-            ElseIf ba = Windows.Forms.DialogResult.Yes Then
+            ElseIf answer = Windows.Forms.DialogResult.Yes Then
                 'delete the existing dir here..
                 Try
-                    IO.Directory.Delete(catname, True)
+                    IO.Directory.Delete(shopFolder, True)
                 Catch ex As Exception
                     Dim _caption As String
                     Dim _message As String
                     _caption = SF4BaseForm.languageClass.GetXmlNodeText("/language/class_csv_import/delete_previous_shop", "errors", "caption")
                     _message = SF4BaseForm.languageClass.GetXmlNodeText("/language/class_csv_import/delete_previous_shop", "errors", "caption")
-                    _message = _message.Replace("PARSEDIR", catname)
+                    _message = _message.Replace("PARSEDIR", shopFolder)
                     _message = _message & " " & ex.Message
                     SFASK.AskQuestion(_message, _caption)
                     Exit Sub
@@ -402,16 +400,16 @@ Public Class CSVImport
 
             End If
         End If
-        IO.Directory.CreateDirectory(catname & "\dat")
-        IO.Directory.CreateDirectory(catname & "\dat\images")
-        IO.Directory.CreateDirectory(catname & "\web")
-        IO.Directory.CreateDirectory(catname & "\web\common")
-        IO.Directory.CreateDirectory(catname & "\web\images")
+        IO.Directory.CreateDirectory(shopFolder & "\dat")
+        IO.Directory.CreateDirectory(shopFolder & "\dat\images")
+        IO.Directory.CreateDirectory(shopFolder & "\web")
+        IO.Directory.CreateDirectory(shopFolder & "\web\common")
+        IO.Directory.CreateDirectory(shopFolder & "\web\images")
 
 
-        catpath = catname & "\dat\" & Keys.ShopKeys.GetNextShopKey() & ".xml"
-        ShopData.Create(catpath, "DropShop")
-        sd = New ShopData(catpath)
+        shopFile = shopFolder & "\dat\" & Keys.ShopKeys.GetNextShopKey() & ".xml"
+        ShopData.Create(shopFile, "DropShop")
+        sd = New ShopData(shopFile)
         sd.Save(False)
 
         Dim row As System.Data.DataRow
@@ -434,14 +432,14 @@ Public Class CSVImport
             Catch ex As Exception
 
             End Try
-            optionitems.Add(prev_key, row)
+            productItems.Add(prev_key, row)
             recno = recno + 1
         Next
 
         'create Category Folder 
 
 
-        Call BuildRestDrop(catname, categoryFilenames, categories, optionitems)
+        Call BuildRestDrop(shopFolder, categoryFilenames, categories, productItems)
 
 
     End Sub
@@ -449,10 +447,10 @@ Public Class CSVImport
     Private Sub BuildRest(ByVal shopfolder As String, ByRef categoryFilenames As PelradexLibrary.Collections.KeyedList, ByRef categoryitems As PelradexLibrary.Collections.KeyedList, ByRef productitems As PelradexLibrary.Collections.KeyedList)
 
         Dim category As CategoryData
-        Dim catExists As Boolean
+        Dim isNewProduct As Boolean
         Dim CategoryFilename As String = ""
-        Dim LRrecord As System.Xml.XmlNode
-        Dim CategoryTitleID As String = ""
+        Dim shopNode As System.Xml.XmlNode
+        Dim parentCategoryFile As String = ""
 
         Dim productFilename As String
         Dim product As ProductData
@@ -474,16 +472,16 @@ Public Class CSVImport
 
                     ' The PID lookup only finds the shop and categories already created in this
                     ' loop, so a parent must come before its children. When no key matches,
-                    ' CategoryTitleID keeps the previous row's value.
+                    ' parentCategoryFile keeps the previous row's value.
                     If entry2.Key.ToString.Equals(DBNULLS(record(2)).ToString) Then
-                        CategoryTitleID = entry2.Value.ToString
+                        parentCategoryFile = entry2.Value.ToString
 
                     End If
                 Next
 
                 CategoryFilename = shopfolder & "\dat\" & sd.GetNextCategoryKey & ".xml"
                 categoryFilenames.Add(entry.Key, CategoryFilename)
-                CategoryData.Create(CategoryTitleID, CategoryFilename, DBNULLS(record(0)))
+                CategoryData.Create(parentCategoryFile, CategoryFilename, DBNULLS(record(0)))
                 category = New CategoryData(CategoryFilename)
 
                 category.SetDescription(DBNULLS(record(4)).Trim)
@@ -510,15 +508,15 @@ Public Class CSVImport
         Next
 
         CategoryFilename = ""
-        CategoryTitleID = ""
+        parentCategoryFile = ""
         productFilename = ""
-        catExists = False
+        isNewProduct = False
         productfilenames = New PelradexLibrary.Collections.KeyedList
 
         For Each entry As DictionaryEntry In productitems
 
             record = CType(entry.Value, DataRow)
-            catExists = False
+            isNewProduct = False
             ' The product name is the identity. The first row with a name creates the file and
             ' supplies all details. Later rows with the same name reuse that file and only add the
             ' product to another category.
@@ -528,19 +526,19 @@ Public Class CSVImport
                 ' "Filename" is a placeholder, replaced with the real path once the file is
                 ' created below.
                 productfilenames.Add(DBNULLS(record(0)), "Filename")
-                catExists = True
+                isNewProduct = True
             End If
 
             For Each entry2 As DictionaryEntry In categoryFilenames
 
                 If entry2.Key.ToString.Equals(DBNULLS(record(2)).ToString) Then
-                    CategoryTitleID = entry2.Value.ToString
+                    parentCategoryFile = entry2.Value.ToString
                 End If
             Next
 
-            If catExists Then
+            If isNewProduct Then
                 productFilename = shopfolder & "\dat\" & sd.GetNextProductKey & ".xml"
-                ProductData.Create(productFilename, DBNULLS(record(0)), CategoryTitleID)
+                ProductData.Create(productFilename, DBNULLS(record(0)), parentCategoryFile)
                 productfilenames.Remove(DBNULLS(record(0)))
                 productfilenames.Add(DBNULLS(record(0)), productFilename)
             Else
@@ -556,8 +554,8 @@ Public Class CSVImport
             product.SetMetatitle(DBNULLS(record(5)).Trim)
             product.SetMetadescription(DBNULLS(record(6)).Trim)
 
-            If catExists = False Then
-                product.AddToCategory(CategoryTitleID, "no")
+            If isNewProduct = False Then
+                product.AddToCategory(parentCategoryFile, "no")
             Else
                 'try to populate the product with the remainder of the information since this is the first instance of the product. 
                 If product.GetMetatitle.Length > 66 Then
@@ -604,46 +602,46 @@ Public Class CSVImport
                     product.SetImage(DBNULLS(record(10)))
                 End If
                 ' Declared inside the loop body, so it starts as Nothing for each product.
-                Dim ioptwo As LorraVik.Dialogs.IgnoreOptionRepeatsCSV = Nothing
+                Dim repeatDialog As LorraVik.Dialogs.IgnoreOptionRepeatsCSV = Nothing
                 'option 1
-                Dim optname2 As String = ""
-                Dim optname3 As String
+                Dim optionName1 As String = ""
+                Dim optionName2 As String
 
                 ' The option column holds the list name followed by name;cost pairs, with commas
                 ' accepted as separators. Example: "Size,Small,0,Large,2.50" gives list "Size"
                 ' with Small=0 and Large=2.50.
                 If Not DBNULLS(record(11)) = "" Then
                     record(11) = record(11).replace(",", ";")
-                    optname2 = record(11).Substring(0, record(11).IndexOf(";"))
+                    optionName1 = record(11).Substring(0, record(11).IndexOf(";"))
                     record(11) = record(11).Remove(0, (record(11).IndexOf(";") + 1))
-                    product.SetOptionList1Name(optname2)
+                    product.SetOptionList1Name(optionName1)
                     product.SetOptionList1(ParseOptions(record(11)))
                     product.SetOption1ListCustom(True)
                 End If
 
                 If Not DBNULLS(record(12)) = "" Then
                     record(12) = record(12).replace(",", ";")
-                    optname3 = record(12).Substring(0, record(12).IndexOf(";"))
+                    optionName2 = record(12).Substring(0, record(12).IndexOf(";"))
                     record(12) = record(12).Remove(0, record(12).IndexOf(";") + 1)
                     ' When list 2 has the same name as list 1 it is not stored; the dialog is
                     ' shown with the product name instead.
-                    If optname2.Equals(optname3) Then
-                        If Not ioptwo Is Nothing Then
-                            If Not ioptwo.GetRepeatStatus Then
-                                ioptwo.SetProductName(product.GetName)
+                    If optionName1.Equals(optionName2) Then
+                        If Not repeatDialog Is Nothing Then
+                            If Not repeatDialog.GetRepeatStatus Then
+                                repeatDialog.SetProductName(product.GetName)
 
-                                ioptwo.ShowDialog()
+                                repeatDialog.ShowDialog()
                             End If
                         Else
-                            ioptwo = New Dialogs.IgnoreOptionRepeatsCSV
-                            ioptwo.SetProductName(product.GetName)
+                            repeatDialog = New Dialogs.IgnoreOptionRepeatsCSV
+                            repeatDialog.SetProductName(product.GetName)
 
-                            ioptwo.ShowDialog()
+                            repeatDialog.ShowDialog()
 
                         End If
                     Else
 
-                        product.SetOptionList2Name(optname3)
+                        product.SetOptionList2Name(optionName2)
                         product.SetOptionList2(ParseOptions(DBNULLS(record(12))))
 
                         product.SetOption2ListCustom(True)
@@ -667,9 +665,9 @@ Public Class CSVImport
 
         Dim nodeWebRoot As System.Xml.XmlNode
         nodeWebRoot = xmlDoc.SelectSingleNode("/persist/shops")
-        LRrecord = xmlDoc.CreateElement("shop")
-        LRrecord.InnerText = sd.GetFileName(True)
-        nodeWebRoot.AppendChild(LRrecord)
+        shopNode = xmlDoc.CreateElement("shop")
+        shopNode.InnerText = sd.GetFileName(True)
+        nodeWebRoot.AppendChild(shopNode)
         xmlDoc.Save(GoApplication.StartupPath & "\config\persist.xml")
         created_success = True
     End Sub
@@ -677,10 +675,10 @@ Public Class CSVImport
     Private Sub BuildRestDrop(ByVal shopfolder As String, ByRef categoryFilenames As PelradexLibrary.Collections.KeyedList, ByRef categoryitems As PelradexLibrary.Collections.KeyedList, ByRef productitems As PelradexLibrary.Collections.KeyedList)
 
         Dim category As CategoryData
-        Dim catExists As Boolean
+        Dim isNewProduct As Boolean
         Dim categoryFilename As String = ""
-        Dim LRrecord As System.Xml.XmlNode
-        Dim CategoryTitleID As String = sd.GetFileName(True)
+        Dim shopNode As System.Xml.XmlNode
+        Dim parentCategoryFile As String = sd.GetFileName(True)
 
         Dim productFilename As String
         Dim product As ProductData
@@ -699,7 +697,7 @@ Public Class CSVImport
                     'only create the parent folder.. since no children are created
                     categoryFilename = shopfolder & "\dat\" & sd.GetNextCategoryKey & ".xml"
                     categoryFilenames.Add(entry.Key, categoryFilename)
-                    CategoryData.Create(CategoryTitleID, categoryFilename, record(3))
+                    CategoryData.Create(parentCategoryFile, categoryFilename, record(3))
                     category = New CategoryData(categoryFilename)
                     category.Save()
                     Try
@@ -726,13 +724,13 @@ Public Class CSVImport
                     Else
                         categoryFilename = shopfolder & "\dat\" & sd.GetNextCategoryKey & ".xml"
                         categoryFilenames.Add(entry.Key, categoryFilename)
-                        CategoryTitleID = ""
+                        parentCategoryFile = ""
                         For Each entry2 As DictionaryEntry In categoryFilenames
                             If record(3) = entry2.Key Then
-                                CategoryTitleID = entry2.Value
+                                parentCategoryFile = entry2.Value
                             End If
                         Next
-                        CategoryData.Create(CategoryTitleID, categoryFilename, record(4))
+                        CategoryData.Create(parentCategoryFile, categoryFilename, record(4))
                         category = New CategoryData(categoryFilename)
                         category.Save()
                         'change the key to the file path now
@@ -748,25 +746,25 @@ Public Class CSVImport
             End If
         Next
 
-        CategoryTitleID = ""
+        parentCategoryFile = ""
         productFilename = ""
-        catExists = True
+        isNewProduct = True
         productfilenames = New PelradexLibrary.Collections.KeyedList
 
-        ' Every row creates a new product file, since catExists is always True here. The category
+        ' Every row creates a new product file, since isNewProduct is always True here. The category
         ' is found by the column 4 name; with no match, the previous row's category is kept.
         For Each entry As DictionaryEntry In productitems
             record = CType(entry.Value, DataRow)
             For Each entry2 As DictionaryEntry In categoryFilenames
                 If entry2.Key.ToString.Equals(record(4).ToString) Then
-                    CategoryTitleID = entry2.Value.ToString
+                    parentCategoryFile = entry2.Value.ToString
 
                 End If
             Next
 
-            If catExists Then
+            If isNewProduct Then
                 productFilename = shopfolder & "\dat\" & sd.GetNextProductKey & ".xml"
-                ProductData.Create(productFilename, DBNULLS(record(0)), CategoryTitleID)
+                ProductData.Create(productFilename, DBNULLS(record(0)), parentCategoryFile)
             End If
 
             product = New ProductData(productFilename)
@@ -790,9 +788,9 @@ Public Class CSVImport
 
         Dim nodeWebRoot As System.Xml.XmlNode
         nodeWebRoot = xmlDoc.SelectSingleNode("/persist/shops")
-        LRrecord = xmlDoc.CreateElement("shop")
-        LRrecord.InnerText = sd.GetFileName(True)
-        nodeWebRoot.AppendChild(LRrecord)
+        shopNode = xmlDoc.CreateElement("shop")
+        shopNode.InnerText = sd.GetFileName(True)
+        nodeWebRoot.AppendChild(shopNode)
         xmlDoc.Save(GoApplication.StartupPath & "\config\persist.xml")
         created_success = True
     End Sub
