@@ -5,7 +5,7 @@ Imports LorraVik.Classes
 Imports System.Threading
 Namespace Publish
 
-    Public Class PubishHelper
+    Public Class PublishHelper
 
        
     End Class
@@ -120,13 +120,13 @@ Namespace Publish
 
             ' Every category and product is put on the rename list before UpdateLinks runs and
             ' before any page is generated. Keep this order.
-            For Each ChildNodes As TreeNode In ShopHelper.getRefToItemsNode().Nodes
-                Me.GenerateRenameList(ChildNodes)
+            For Each childNode As TreeNode In ShopHelper.getRefToItemsNode().Nodes
+                Me.GenerateRenameList(childNode)
             Next
 
             publisher.UpdateLinks()
-            For Each ChildNodes As TreeNode In ShopHelper.getRefToItemsNode().Nodes
-                ProcessTreeNode(ChildNodes)
+            For Each childNode As TreeNode In ShopHelper.getRefToItemsNode().Nodes
+                ProcessTreeNode(childNode)
             Next
 
             ShopHelper.LogEntry("Completed categories and products")
@@ -135,23 +135,23 @@ Namespace Publish
 
             Dim infodat As String
 
-            For Each infoPages As String In shopData.GetInfoPages()
+            For Each infoPage As String In shopData.GetInfoPages()
                 ' These three names get no page of their own from this loop, and neither does
                 ' "index.html".
-                If Not infoPages.Equals("home") And Not infoPages.Equals("left") And Not infoPages.Equals("right") Then
-                    ShopHelper.LogEntry("Generating Info Page " + infoPages)
+                If Not infoPage.Equals("home") And Not infoPage.Equals("left") And Not infoPage.Equals("right") Then
+                    ShopHelper.LogEntry("Generating Info Page " + infoPage)
 
-                    If Not infoPages.Equals("index.html") Then
-                        ShopHelper.LogEntry("Creating info page " + shopWebPath + infoPages + ".htm")
+                    If Not infoPage.Equals("index.html") Then
+                        ShopHelper.LogEntry("Creating info page " + shopWebPath + infoPage + ".htm")
                         ' Spaces become underscores in both the source .info name and the output
                         ' .htm name. The two must match.
-                        mainreader = New StreamReader(shopDatPath + infoPages.Replace(" ", "_") + ".info")
+                        mainreader = New StreamReader(shopDatPath + infoPage.Replace(" ", "_") + ".info")
                         infodat = mainreader.ReadToEnd()
 
                         mainreader.Close()
-                        publisher.GenerateInfoPage(shopWebPath + "\" + infoPages.Replace(" ", "_") + ".htm", shopData, infoPages, infodat)
+                        publisher.GenerateInfoPage(shopWebPath + "\" + infoPage.Replace(" ", "_") + ".htm", shopData, infoPage, infodat)
 
-                        publisher.AddtoURLMap(infoPages.Replace(" ", "_") + ".htm", infoPages)
+                        publisher.AddtoURLMap(infoPage.Replace(" ", "_") + ".htm", infoPage)
 
 
                     End If
@@ -175,9 +175,9 @@ Namespace Publish
 
             ShopHelper.LogEntry("Parsing out code names with actual names")
 
-            Dim outstr As String = ""
-            Dim outstr2 As String = ""
-            Dim nextstr As String = ""
+            Dim searchName As String = ""
+            Dim fileText As String = ""
+            Dim replacementName As String = ""
             Dim productspath As String = shopWebPath + "index.html"
             Dim outstrRename As String = ""
 
@@ -206,52 +206,49 @@ Namespace Publish
                 If publisher.GetRenameItems().Contains(path) Then
 
                     mainreader = New StreamReader(path)
-                    outstr2 = mainreader.ReadToEnd()
+                    fileText = mainreader.ReadToEnd()
                     mainreader.Close()
 
                     For Each DE As DictionaryEntry In publisher.GetRenameItems()
-                        outstr = DE.Key.ToString()
+                        searchName = DE.Key.ToString()
 
 
-                        If outstr.Equals(path) Then
+                        If searchName.Equals(path) Then
                             outstrRename = DE.Value.ToString().Replace(" ", "_")
                         End If
 
                         ' The search text is the bare file name with any ".htm" removed. Replace
                         ' is plain text, so the name also changes where it appears inside longer
                         ' words.
-                        outstr = outstr.Remove(0, outstr.LastIndexOf("\") + 1)
-                        If outstr.EndsWith(".htm") Then
-                            outstr = outstr.Substring(0, outstr.Length - 4)
+                        searchName = searchName.Remove(0, searchName.LastIndexOf("\") + 1)
+                        If searchName.EndsWith(".htm") Then
+                            searchName = searchName.Substring(0, searchName.Length - 4)
                         End If
-                        nextstr = DE.Value.ToString().Replace(" ", "_")
+                        replacementName = DE.Value.ToString().Replace(" ", "_")
 
-                        'hack on our nextstr so it is index.html!
+                        'hack on our replacementName so it is index.html!
                         ShopHelper.LogEntry("Publish.Publish. Changing any home.htm to index.html")
-                        nextstr = nextstr.Replace("home.htm", "index.html")
-                        nextstr = nextstr.Replace("index", "index.html")
-                        outstr2 = outstr2.Replace(outstr, nextstr)
+                        replacementName = replacementName.Replace("home.htm", "index.html")
+                        replacementName = replacementName.Replace("index", "index.html")
+                        fileText = fileText.Replace(searchName, replacementName)
                     Next
 
                     Try
-                        Dim newfnb As String = path
+                        Dim newFileName As String = path
                         File.Delete(path)
 
                         ' The index page keeps the ".html" extension. Every other page is written
                         ' as ".htm".
-                        If newfnb.EndsWith("index.html") Then
-                            newfnb = shopWebPath + "\" + outstrRename + ".html"
+                        If newFileName.EndsWith("index.html") Then
+                            newFileName = shopWebPath + "\" + outstrRename + ".html"
                         Else
-                            newfnb = shopWebPath + "\" + outstrRename + ".htm"
+                            newFileName = shopWebPath + "\" + outstrRename + ".htm"
                         End If
 
-                        wr = New StreamWriter(newfnb)
-                        wr.WriteLine(outstr2)
+                        wr = New StreamWriter(newFileName)
+                        wr.WriteLine(fileText)
                         wr.Close()
                     Catch Exc As Exception
-                        Dim Message As String = Exc.Message
-                        Message = Exc.StackTrace
-                        Message = Exc.ToString()
                     End Try
 
                 End If
@@ -267,35 +264,35 @@ Namespace Publish
             File.Copy(Application.StartupPath + "\config\js\language-en.js", shopWebPath + "\common\language-en.js", True)
 
             mainreader = New StreamReader(Application.StartupPath + "\config\js\sfcart.js")
-            outstr2 = mainreader.ReadToEnd()
+            fileText = mainreader.ReadToEnd()
             mainreader.Close()
             Dim currencyCode As String = publisher.GetCurrencyCode
             wr = New StreamWriter(shopWebPath + "\common\sfcart.js")
-            outstr2 = outstr2.Replace("#NOP.EMPTYCART#", GoApplication.ShopData.CurrentShopOptions.EmptyCartPrompt)
-            outstr2 = outstr2.Replace("#NOP.DISPLAYNOTICE#", GoApplication.ShopData.CurrentShopOptions.NOPBool(GoApplication.ShopData.CurrentShopOptions.DisplayNotice))
-            outstr2 = outstr2.Replace("#NOP.DISPLAYSHIPPINGROW#", GoApplication.ShopData.CurrentShopOptions.NOPBool(GoApplication.ShopData.CurrentShopOptions.DisplayShippingRow))
-            outstr2 = outstr2.Replace("#NOP.DISPLAYTAXEXEMPT#", GoApplication.ShopData.CurrentShopOptions.NOPBool(GoApplication.ShopData.CurrentShopOptions.DisplayTaxExempt))
-            outstr2 = outstr2.Replace("#NOP.DISPLAYTAXROW#", GoApplication.ShopData.CurrentShopOptions.NOPBool(GoApplication.ShopData.CurrentShopOptions.DisplayTaxRow))
-            outstr2 = outstr2.Replace("#NOP.MINIMUMORDER#", GoApplication.ShopData.CurrentShopOptions.GXDec(GoApplication.ShopData.CurrentShopOptions.MinimumOrder))
-            outstr2 = outstr2.Replace("#NOP.MINIMUMORDERPROMPT#", GoApplication.ShopData.CurrentShopOptions.MinimumOrderPrompt)
-            outstr2 = outstr2.Replace("#NOP.JUMPTOCART#", GoApplication.ShopData.CurrentShopOptions.NOPBool(GoApplication.ShopData.CurrentShopOptions.JumpToCart))
-            outstr2 = outstr2.Replace("#NOP.RELOADPAGE#", GoApplication.ShopData.CurrentShopOptions.NOPBool(GoApplication.ShopData.CurrentShopOptions.ReloadPage))
+            fileText = fileText.Replace("#NOP.EMPTYCART#", GoApplication.ShopData.CurrentShopOptions.EmptyCartPrompt)
+            fileText = fileText.Replace("#NOP.DISPLAYNOTICE#", GoApplication.ShopData.CurrentShopOptions.NOPBool(GoApplication.ShopData.CurrentShopOptions.DisplayNotice))
+            fileText = fileText.Replace("#NOP.DISPLAYSHIPPINGROW#", GoApplication.ShopData.CurrentShopOptions.NOPBool(GoApplication.ShopData.CurrentShopOptions.DisplayShippingRow))
+            fileText = fileText.Replace("#NOP.DISPLAYTAXEXEMPT#", GoApplication.ShopData.CurrentShopOptions.NOPBool(GoApplication.ShopData.CurrentShopOptions.DisplayTaxExempt))
+            fileText = fileText.Replace("#NOP.DISPLAYTAXROW#", GoApplication.ShopData.CurrentShopOptions.NOPBool(GoApplication.ShopData.CurrentShopOptions.DisplayTaxRow))
+            fileText = fileText.Replace("#NOP.MINIMUMORDER#", GoApplication.ShopData.CurrentShopOptions.GXDec(GoApplication.ShopData.CurrentShopOptions.MinimumOrder))
+            fileText = fileText.Replace("#NOP.MINIMUMORDERPROMPT#", GoApplication.ShopData.CurrentShopOptions.MinimumOrderPrompt)
+            fileText = fileText.Replace("#NOP.JUMPTOCART#", GoApplication.ShopData.CurrentShopOptions.NOPBool(GoApplication.ShopData.CurrentShopOptions.JumpToCart))
+            fileText = fileText.Replace("#NOP.RELOADPAGE#", GoApplication.ShopData.CurrentShopOptions.NOPBool(GoApplication.ShopData.CurrentShopOptions.ReloadPage))
             ' The decimal and group separators come from the current thread culture, so the
             ' published cart follows the regional settings of the publishing machine.
-            outstr2 = outstr2.Replace("#NOP.DECIMALPLACE#", Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator)
-            outstr2 = outstr2.Replace("#NOP.CURRENCYSEPERATOR#", Thread.CurrentThread.CurrentCulture.NumberFormat.NumberGroupSeparator)
+            fileText = fileText.Replace("#NOP.DECIMALPLACE#", Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+            fileText = fileText.Replace("#NOP.CURRENCYSEPERATOR#", Thread.CurrentThread.CurrentCulture.NumberFormat.NumberGroupSeparator)
             ' The alert colour channels come from AlertBlack and the error channels from AlertRed.
-            outstr2 = outstr2.Replace("#NOP.ALERTRED#", GoApplication.ShopData.CurrentShopOptions.GXDec0(GoApplication.ShopData.CurrentShopOptions.AlertBlack.R))
+            fileText = fileText.Replace("#NOP.ALERTRED#", GoApplication.ShopData.CurrentShopOptions.GXDec0(GoApplication.ShopData.CurrentShopOptions.AlertBlack.R))
 
-            outstr2 = outstr2.Replace("#NOP.ALERTGREEN#", GoApplication.ShopData.CurrentShopOptions.GXDec0(GoApplication.ShopData.CurrentShopOptions.AlertBlack.G))
-            outstr2 = outstr2.Replace("#NOP.ALERTBLUE#", GoApplication.ShopData.CurrentShopOptions.GXDec0(GoApplication.ShopData.CurrentShopOptions.AlertBlack.B))
+            fileText = fileText.Replace("#NOP.ALERTGREEN#", GoApplication.ShopData.CurrentShopOptions.GXDec0(GoApplication.ShopData.CurrentShopOptions.AlertBlack.G))
+            fileText = fileText.Replace("#NOP.ALERTBLUE#", GoApplication.ShopData.CurrentShopOptions.GXDec0(GoApplication.ShopData.CurrentShopOptions.AlertBlack.B))
 
-            outstr2 = outstr2.Replace("#NOP.ERRORRED#", GoApplication.ShopData.CurrentShopOptions.GXDec0(GoApplication.ShopData.CurrentShopOptions.AlertRed.R))
-            outstr2 = outstr2.Replace("#NOP.ERRORGREEN#", GoApplication.ShopData.CurrentShopOptions.GXDec0(GoApplication.ShopData.CurrentShopOptions.AlertRed.G))
-            outstr2 = outstr2.Replace("#NOP.ERRORBLUE#", GoApplication.ShopData.CurrentShopOptions.GXDec0(GoApplication.ShopData.CurrentShopOptions.AlertRed.B))
+            fileText = fileText.Replace("#NOP.ERRORRED#", GoApplication.ShopData.CurrentShopOptions.GXDec0(GoApplication.ShopData.CurrentShopOptions.AlertRed.R))
+            fileText = fileText.Replace("#NOP.ERRORGREEN#", GoApplication.ShopData.CurrentShopOptions.GXDec0(GoApplication.ShopData.CurrentShopOptions.AlertRed.G))
+            fileText = fileText.Replace("#NOP.ERRORBLUE#", GoApplication.ShopData.CurrentShopOptions.GXDec0(GoApplication.ShopData.CurrentShopOptions.AlertRed.B))
             ' Every "$" in the finished script becomes the currency code, including any "$" inside
             ' option text substituted above.
-            wr.WriteLine(outstr2.Replace("$", publisher.GetCurrencyCode))
+            wr.WriteLine(fileText.Replace("$", publisher.GetCurrencyCode))
             wr.Close()
 
             File.Copy(Application.StartupPath + "\config\js\pelradex_core.js", shopWebPath + "\common\pelradex_core.js", True)
@@ -325,9 +322,9 @@ Namespace Publish
                             thumbPath = thumbPath.Substring(0, thumbPath.Length - 3)
                             thumbPath = thumbPath + "jpg"
                         End If
-                        Dim orginalImage As Image = Image.FromFile(imageFile.Replace("\"c, IO.Path.DirectorySeparatorChar))
+                        Dim originalImage As Image = Image.FromFile(imageFile.Replace("\"c, IO.Path.DirectorySeparatorChar))
                         ' The thumbnail is always 64 by 64, whatever the source's aspect ratio.
-                        Dim thumbnailedImage As Image = orginalImage.GetThumbnailImage(64, 64, New Image.GetThumbnailImageAbort(AddressOf ThumbnailCallback), IntPtr.Zero)
+                        Dim thumbnailedImage As Image = originalImage.GetThumbnailImage(64, 64, New Image.GetThumbnailImageAbort(AddressOf ThumbnailCallback), IntPtr.Zero)
                         thumbnailedImage.Save(thumbPath.Replace("\"c, IO.Path.DirectorySeparatorChar), ImageFormat.Jpeg)
                         If File.Exists(thumbPath) Then
                             File.Copy((thumbPath), (shopWebPath + "\images\thumb") + imgPath, True)
