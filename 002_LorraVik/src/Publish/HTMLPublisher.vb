@@ -186,7 +186,7 @@ Friend Class HTMLPublisher
                     ' copy is filled. Swapping these two steps would leave the tokens in place.
                     content += toRepeat.Clone
 
-                    content = content.Replace("#majorlinks.uri#", RemoveIlleagles(vv.Value.ToString))
+                    content = content.Replace("#majorlinks.uri#", RemoveIllegalChars(vv.Value.ToString))
                     content = content.Replace("#majorlinks.name#", ValidateString(vv.Key.ToString))
                 Next
 
@@ -305,7 +305,7 @@ Friend Class HTMLPublisher
 
         For Each xx As DictionaryEntry In GetRenameList()
             Dim vv As DictionaryEntry = xx
-            leftHandLinks = leftHandLinks.Replace(vv.Key, RemoveIlleagles(vv.Value.ToString.Replace(" ", "_")) & ".htm")
+            leftHandLinks = leftHandLinks.Replace(vv.Key, RemoveIllegalChars(vv.Value.ToString.Replace(" ", "_")) & ".htm")
         Next
     End Sub
 
@@ -360,7 +360,7 @@ Friend Class HTMLPublisher
                 If found.EndsWith(".htm") Then
                     found = found.Substring(0, found.Length - 4)
                 End If
-                newName = RemoveIlleagles(vv.Value.ToString.Replace(" ", "_"))
+                newName = RemoveIllegalChars(vv.Value.ToString.Replace(" ", "_"))
                 newName = newName.Replace("home.htm", "index.html")
                 Exit For
             End If
@@ -370,7 +370,7 @@ Friend Class HTMLPublisher
         Return file
     End Function
 
-    Friend Function RemoveIlleagles(ByVal filename As String) As String
+    Friend Function RemoveIllegalChars(ByVal filename As String) As String
         If filename.ToUpper.StartsWith("HTTP://") Then
 
         Else
@@ -395,7 +395,7 @@ Friend Class HTMLPublisher
     ''' file maps to shop_web_path plus ".htm".
     ''' </summary>
     Friend Function GetRealPath(ByVal Filename As String) As String
-        Return shop_web_path & RemoveIlleagles(GetRealName(Filename))
+        Return shop_web_path & RemoveIllegalChars(GetRealName(Filename))
     End Function
 
 
@@ -2473,7 +2473,7 @@ Friend Class HTMLPublisher
     ''' Prices and shipping are stored in hundredths. Example: 1250 becomes 12.5, and ensureFormat
     ''' turns that into "12.50".
     ''' </summary>
-    Private Sub WritePdrodInCat1(ByVal _pd As ProductData, ByVal _optSet1 As String, ByVal _optSet2 As String)
+    Private Sub WriteProdInCat1(ByVal _pd As ProductData, ByVal _optSet1 As String, ByVal _optSet2 As String)
 
         Dim productfilename As String = _pd.GetFileName(True).Replace(".xml", ".htm")
         Dim partsPrice As Decimal = _pd.GetPrice() / 100
@@ -2846,7 +2846,7 @@ Friend Class HTMLPublisher
     ''' <summary>
     ''' Returns an empty string when breadcrumbs are switched off. Each step prepends, so the trail
     ''' reads home, then the outer categories, then this node, for example Home › Mugs › Blue Mug.
-    ''' Link names use the same underscore and RemoveIlleagles mapping as GetRealName.
+    ''' Link names use the same underscore and RemoveIllegalChars mapping as GetRealName.
     ''' </summary>
     Friend Function BreadCrumb(ByVal _prodNode As TreeNode) As String
         BreadCrumb = ""
@@ -2868,7 +2868,7 @@ Friend Class HTMLPublisher
         fileName = textString.ToString.Replace(" ", "_") & ".htm"
         textString = ValidateString(textString)
 
-        fileName = RemoveIlleagles(fileName)
+        fileName = RemoveIllegalChars(fileName)
         BreadCrumb = hTop & "<a href=" & Chr(34) & fileName & Chr(34) & ">" & textString & "</a>" & hTail
 
         'Get liks for category above
@@ -2878,7 +2878,7 @@ Friend Class HTMLPublisher
             textString = FileNode.Text
             fileName = textString.ToString.Replace(" ", "_") & ".htm"
             textString = ValidateString(textString)
-            fileName = RemoveIlleagles(fileName)
+            fileName = RemoveIllegalChars(fileName)
             BreadCrumb = hTop & "<a href=" & Chr(34) & fileName & Chr(34) & ">" & textString & "</a>" & hTail & hSep & BreadCrumb
             FileNode = FileNode.Parent
         End While
@@ -2887,7 +2887,7 @@ Friend Class HTMLPublisher
         textString = ValidateString(GoApplication.ShopData.CurrentShopOptions.HomePageName)
         fileName = "index.html"
         textString = ValidateString(textString)
-        fileName = RemoveIlleagles(fileName)
+        fileName = RemoveIllegalChars(fileName)
         BreadCrumb = hTop & "<a href=" & Chr(34) & fileName & Chr(34) & ">" & textString & "</a>" & hTail & hSep & BreadCrumb
 
         FileNode = FileNode.Parent
@@ -2909,7 +2909,7 @@ Friend Class HTMLPublisher
         For Each b As DictionaryEntry In _SitemapUrl
             ' This is the same underscore, character and home-page mapping that names the page
             ' files, so the listed URLs match them.
-            iLine = RemoveIlleagles(b.Key.ToString.Replace(" ", "_"))
+            iLine = RemoveIllegalChars(b.Key.ToString.Replace(" ", "_"))
             iLine = iLine.Replace("home.htm", "index.html")
             ' Strips the web folder when a key was stored as a full path.
             iLine = iLine.Replace(_webpath, "")
@@ -2933,7 +2933,7 @@ Friend Class HTMLPublisher
         xmlWriter.WriteAttributeString("xsi:schemaLocation", "http://www.google.com/schemas/sitemap/0.84")
         ' For Web pages
         For Each b As DictionaryEntry In _SitemapUrl
-            iLine = RemoveIlleagles(b.Key.ToString.Replace(" ", "_"))
+            iLine = RemoveIllegalChars(b.Key.ToString.Replace(" ", "_"))
             iLine = iLine.Replace("home.htm", "index.html")
             iLine = iLine.Replace(_webpath, "")
             xmlWriter.WriteStartElement("url")
