@@ -1403,7 +1403,7 @@ Friend Class HTMLPublisher
 
         Dim reader As IO.StreamReader
         Dim relProdContent As String = ""
-        Dim relPodAllContent As String = ""
+        Dim relProdAllContent As String = ""
         If (IO.File.Exists(Application.StartupPath & "\themes\" & _sd.GetTheme & "\relprod.inc")) Then
             reader = New IO.StreamReader(Application.StartupPath & "\themes\" & _sd.GetTheme & "\relprod.inc")
             relProdContent = reader.ReadToEnd
@@ -1417,31 +1417,24 @@ Friend Class HTMLPublisher
         ' count is passed ByRef. PublishRelatedProduct adds one per call and takes it back for an
         ' excluded product, so count ends as the number shown. Zero cuts the RELPROD block.
         Dim count As Integer = 0
-        Dim stringItem As String = ""
 
         If productData.RelatedProduct1 <> "" Then
-            stringItem = PublishRelatedProduct(count, productData.RelatedProduct1, relProdContent, _shopWebPath)
-            relPodAllContent += stringItem
+            relProdAllContent += PublishRelatedProduct(count, productData.RelatedProduct1, relProdContent, _shopWebPath)
         End If
         If productData.RelatedProduct2 <> "" Then
-            stringItem = PublishRelatedProduct(count, productData.RelatedProduct2, relProdContent, _shopWebPath)
-            relPodAllContent += stringItem
+            relProdAllContent += PublishRelatedProduct(count, productData.RelatedProduct2, relProdContent, _shopWebPath)
         End If
         If productData.RelatedProduct3 <> "" Then
-            stringItem = PublishRelatedProduct(count, productData.RelatedProduct3, relProdContent, _shopWebPath)
-            relPodAllContent += stringItem
+            relProdAllContent += PublishRelatedProduct(count, productData.RelatedProduct3, relProdContent, _shopWebPath)
         End If
         If productData.RelatedProduct4 <> "" Then
-            stringItem = PublishRelatedProduct(count, productData.RelatedProduct4, relProdContent, _shopWebPath)
-            relPodAllContent += stringItem
+            relProdAllContent += PublishRelatedProduct(count, productData.RelatedProduct4, relProdContent, _shopWebPath)
         End If
         If productData.RelatedProduct5 <> "" Then
-            stringItem = PublishRelatedProduct(count, productData.RelatedProduct5, relProdContent, _shopWebPath)
-            relPodAllContent += stringItem
+            relProdAllContent += PublishRelatedProduct(count, productData.RelatedProduct5, relProdContent, _shopWebPath)
         End If
         If productData.RelatedProduct6 <> "" Then
-            stringItem = PublishRelatedProduct(count, productData.RelatedProduct6, relProdContent, _shopWebPath)
-            relPodAllContent += stringItem
+            relProdAllContent += PublishRelatedProduct(count, productData.RelatedProduct6, relProdContent, _shopWebPath)
         End If
         If count = 0 Then
             Try
@@ -1458,7 +1451,7 @@ Friend Class HTMLPublisher
 
         UpdateString("#SF3.RELPRODEND#", "", catContents, "Product.inc")
 
-        UpdateString("#SF3.RELATEDPRODUCTSLINK#", relPodAllContent, catContents, "Product.inc")
+        UpdateString("#SF3.RELATEDPRODUCTSLINK#", relProdAllContent, catContents, "Product.inc")
         'Add Sf4 URL 
         PelraDexLink(catContents)
 
@@ -2567,10 +2560,10 @@ Friend Class HTMLPublisher
 
         For Each x As String In _products
             xmlProdDoc.Load(x)
-            Dim ele As String = x.Remove(0, x.LastIndexOf("\") + 1)
+            Dim pageFile As String = x.Remove(0, x.LastIndexOf("\") + 1)
             ' Product file names come from RenameList through GetRealName. Products must be added
             ' to it before this runs, or every entry gets ".htm".
-            ele = GetRealName(ele.Replace(".xml", ".htm"))
+            pageFile = GetRealName(pageFile.Replace(".xml", ".htm"))
             'Get Product Name
             prodStatus = xmlProdDoc.DocumentElement.Attributes.GetNamedItem("active").Value
             prodShopkeeperID = xmlProdDoc.DocumentElement.SelectSingleNode("/product/shopkeeper_id").InnerText.ToUpper
@@ -2614,7 +2607,7 @@ Friend Class HTMLPublisher
             End If
             'Add tax field
 
-            stringContent = "s[x++] = """ & prodName & "^" & ele & "^" & prodDesc & "^" & prodKeywords & "^" & prodPrice & "^" & prodWeight & "^" & prodTax & "^" & ele & "^" & prodWeightRate & "^" & prodShopkeeperID & """;"
+            stringContent = "s[x++] = """ & prodName & "^" & pageFile & "^" & prodDesc & "^" & prodKeywords & "^" & prodPrice & "^" & prodWeight & "^" & prodTax & "^" & pageFile & "^" & prodWeightRate & "^" & prodShopkeeperID & """;"
 
             'if active then write to product list
             If prodStatus = "1" Then myWriter.WriteLine(stringContent)
@@ -2685,7 +2678,7 @@ Friend Class HTMLPublisher
         Dim shippingPolicy As String = ""
         Dim shippingTitle As String = "Please Select"
         Dim shippingTax As String = "0"
-        Dim shippingExepat As String = "0"
+        Dim shippingExempt As String = "0"
         Dim shippingWeight As String = "0"
         Dim shippingBasket As String = "0"
         Dim shippingBasketPrice As String = "0"
@@ -2702,7 +2695,7 @@ Friend Class HTMLPublisher
         myWriter.WriteLine("")
 
         shippingString += "shippingZones[x++] = new zone("
-        shippingString += """" & shippingTitle & """,""" & shippingTax & """," & shippingExepat & ","
+        shippingString += """" & shippingTitle & """,""" & shippingTax & """," & shippingExempt & ","
         shippingString += """" & shippingDescription & ""","
         shippingString += shippingmaxthr & "," & shippingmaxPrice & "," & shippingminthr & "," & shippingminPrice & ","
         shippingString += shippingWeight & "," & shippingBasket & ","
@@ -2723,7 +2716,7 @@ Friend Class HTMLPublisher
                 shippingTitle = xmlnodex.Attributes.GetNamedItem("title").Value
 
                 shippingTax = xmlnodex.Attributes.GetNamedItem("taxrate").Value
-                shippingExepat = xmlnodex.Attributes.GetNamedItem("taxexempt").Value
+                shippingExempt = xmlnodex.Attributes.GetNamedItem("taxexempt").Value
                 shippingWeight = (xmlnodex.Attributes.GetNamedItem("peritem").Value / 100).ToString
                 shippingBasket = (xmlnodex.Attributes.GetNamedItem("perbasket").Value / 100).ToString
                 shippingPercent = (xmlnodex.Attributes.GetNamedItem("perpercent").Value / 100).ToString
@@ -2751,7 +2744,7 @@ Friend Class HTMLPublisher
                 myWriter.WriteLine("")
                 myWriter.WriteLine("")
                 shippingString += "shippingZones[x++] = new zone("
-                shippingString += """" & shippingTitle & """,""" & shippingTax & """," & shippingExepat & ","
+                shippingString += """" & shippingTitle & """,""" & shippingTax & """," & shippingExempt & ","
                 shippingString += """" & shippingDescription & ""","
                 shippingString += shippingmaxthr & "," & shippingmaxPrice & "," & shippingminthr & "," & shippingminPrice & ","
                 shippingString += shippingWeight & "," & shippingBasket & ","
@@ -2767,9 +2760,9 @@ Friend Class HTMLPublisher
                     myWriter.WriteLine("zoneWeight[" & GroupCount.ToString & "] = new Array();")
                     ItemCount = 0
 
-                    For Each chilxmlnode As Xml.XmlNode In xmlnodex.SelectSingleNode("pricesplicing").ChildNodes
-                        Dim stringline As String = "zoneWeight[" & GroupCount.ToString & "]" & "[" & ItemCount.ToString & "]" & " = """ & chilxmlnode.Attributes.GetNamedItem("key").Value & "^" & chilxmlnode.Attributes.GetNamedItem("value").Value & """;"
-                        myWriter.WriteLine("zoneWeight[" & GroupCount.ToString & "]" & "[" & ItemCount.ToString & "]" & " = """ & chilxmlnode.Attributes.GetNamedItem("key").Value & "^" & chilxmlnode.Attributes.GetNamedItem("value").Value & """;")
+                    For Each childXmlNode As Xml.XmlNode In xmlnodex.SelectSingleNode("pricesplicing").ChildNodes
+                        Dim stringline As String = "zoneWeight[" & GroupCount.ToString & "]" & "[" & ItemCount.ToString & "]" & " = """ & childXmlNode.Attributes.GetNamedItem("key").Value & "^" & childXmlNode.Attributes.GetNamedItem("value").Value & """;"
+                        myWriter.WriteLine("zoneWeight[" & GroupCount.ToString & "]" & "[" & ItemCount.ToString & "]" & " = """ & childXmlNode.Attributes.GetNamedItem("key").Value & "^" & childXmlNode.Attributes.GetNamedItem("value").Value & """;")
                         ItemCount += 1
                     Next
                     GroupCount += 1
@@ -2778,9 +2771,9 @@ Friend Class HTMLPublisher
 
                     myWriter.WriteLine("zoneWeight[" & GroupCount.ToString & "] = new Array();")
                     ItemCount = 0
-                    For Each chilxmlnode As Xml.XmlNode In xmlnodex.SelectSingleNode("cartsplicing").ChildNodes
-                        Dim stringline As String = "zoneWeight[" & GroupCount.ToString & "]" & "[" & ItemCount.ToString & "]" & " = """ & chilxmlnode.Attributes.GetNamedItem("key").Value & "^" & chilxmlnode.Attributes.GetNamedItem("value").Value & """;"
-                        myWriter.WriteLine("zoneWeight[" & GroupCount.ToString & "]" & "[" & ItemCount.ToString & "]" & " = """ & chilxmlnode.Attributes.GetNamedItem("key").Value & "^" & chilxmlnode.Attributes.GetNamedItem("value").Value & """;")
+                    For Each childXmlNode As Xml.XmlNode In xmlnodex.SelectSingleNode("cartsplicing").ChildNodes
+                        Dim stringline As String = "zoneWeight[" & GroupCount.ToString & "]" & "[" & ItemCount.ToString & "]" & " = """ & childXmlNode.Attributes.GetNamedItem("key").Value & "^" & childXmlNode.Attributes.GetNamedItem("value").Value & """;"
+                        myWriter.WriteLine("zoneWeight[" & GroupCount.ToString & "]" & "[" & ItemCount.ToString & "]" & " = """ & childXmlNode.Attributes.GetNamedItem("key").Value & "^" & childXmlNode.Attributes.GetNamedItem("value").Value & """;")
                         ItemCount += 1
                     Next
                     GroupCount += 1
@@ -2789,9 +2782,9 @@ Friend Class HTMLPublisher
 
                     myWriter.WriteLine("zoneWeight[" & GroupCount.ToString & "] = new Array();")
                     ItemCount = 0
-                    For Each chilxmlnode As Xml.XmlNode In xmlnodex.SelectSingleNode("cartweights").ChildNodes
-                        Dim stringline As String = "zoneWeight[" & GroupCount.ToString & "]" & "[" & ItemCount.ToString & "]" & " = """ & chilxmlnode.Attributes.GetNamedItem("key").Value & "^" & chilxmlnode.Attributes.GetNamedItem("value").Value & """;"
-                        myWriter.WriteLine("zoneWeight[" & GroupCount.ToString & "]" & "[" & ItemCount.ToString & "]" & " = """ & chilxmlnode.Attributes.GetNamedItem("key").Value & "^" & chilxmlnode.Attributes.GetNamedItem("value").Value & """;")
+                    For Each childXmlNode As Xml.XmlNode In xmlnodex.SelectSingleNode("cartweights").ChildNodes
+                        Dim stringline As String = "zoneWeight[" & GroupCount.ToString & "]" & "[" & ItemCount.ToString & "]" & " = """ & childXmlNode.Attributes.GetNamedItem("key").Value & "^" & childXmlNode.Attributes.GetNamedItem("value").Value & """;"
+                        myWriter.WriteLine("zoneWeight[" & GroupCount.ToString & "]" & "[" & ItemCount.ToString & "]" & " = """ & childXmlNode.Attributes.GetNamedItem("key").Value & "^" & childXmlNode.Attributes.GetNamedItem("value").Value & """;")
 
                         ItemCount += 1
                     Next
@@ -2802,9 +2795,9 @@ Friend Class HTMLPublisher
                     myWriter.WriteLine("zoneWeight[" & GroupCount.ToString & "] = new Array();")
 
                     ItemCount = 0
-                    For Each chilxmlnode As Xml.XmlNode In xmlnodex.SelectSingleNode("weights").ChildNodes
-                        Dim stringline As String = "zoneWeight[" & GroupCount.ToString & "]" & "[" & ItemCount.ToString & "]" & " = """ & chilxmlnode.Attributes.GetNamedItem("key").Value & "^" & chilxmlnode.Attributes.GetNamedItem("value").Value & """;"
-                        myWriter.WriteLine("zoneWeight[" & GroupCount.ToString & "]" & "[" & ItemCount.ToString & "]" & " = """ & chilxmlnode.Attributes.GetNamedItem("key").Value & "^" & chilxmlnode.Attributes.GetNamedItem("value").Value & """;")
+                    For Each childXmlNode As Xml.XmlNode In xmlnodex.SelectSingleNode("weights").ChildNodes
+                        Dim stringline As String = "zoneWeight[" & GroupCount.ToString & "]" & "[" & ItemCount.ToString & "]" & " = """ & childXmlNode.Attributes.GetNamedItem("key").Value & "^" & childXmlNode.Attributes.GetNamedItem("value").Value & """;"
+                        myWriter.WriteLine("zoneWeight[" & GroupCount.ToString & "]" & "[" & ItemCount.ToString & "]" & " = """ & childXmlNode.Attributes.GetNamedItem("key").Value & "^" & childXmlNode.Attributes.GetNamedItem("value").Value & """;")
                         ItemCount += 1
                     Next
 
