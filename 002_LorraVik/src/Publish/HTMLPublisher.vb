@@ -689,10 +689,10 @@ Friend Class HTMLPublisher
 
         If SubCatCount = 0 Then
             Try
-                Dim Faddstart As String = catContents.Substring(0, catContents.IndexOf("#SF3.SUBCATSTART#"))
+                Dim beforeBlock As String = catContents.Substring(0, catContents.IndexOf("#SF3.SUBCATSTART#"))
 
-                Dim Faddend As String = catContents.Substring(catContents.IndexOf("#SF3.SUBCATEND#"))
-                catContents = Faddstart + Faddend
+                Dim afterBlock As String = catContents.Substring(catContents.IndexOf("#SF3.SUBCATEND#"))
+                catContents = beforeBlock + afterBlock
             Catch ex As Exception
 
             End Try
@@ -784,8 +784,8 @@ Friend Class HTMLPublisher
 
         'substring range of product Listing Tags
         Dim start As Integer = catContents.IndexOf("#SF3.PRODUCTLISTSTART#") + 22
-        Dim toRepeat As Integer = catContents.IndexOf("#SF3.PRODUCTLISTEND#") - (catContents.IndexOf("#SF3.PRODUCTLISTSTART#") + 22)
-        Dim productListContent As String = catContents.Substring(start, toRepeat)
+        Dim listLength As Integer = catContents.IndexOf("#SF3.PRODUCTLISTEND#") - (catContents.IndexOf("#SF3.PRODUCTLISTSTART#") + 22)
+        Dim productListContent As String = catContents.Substring(start, listLength)
         ' startingHTML is everything before the list block, and each product's filled copy is
         ' appended to it. endingHTML is everything after the END marker. The markers themselves
         ' never reach the output.
@@ -793,7 +793,7 @@ Friend Class HTMLPublisher
         Dim endingHTML As String = catContents.Remove(0, catContents.IndexOf("#SF3.PRODUCTLISTEND#") + 20)
         Dim content As String = ""
 
-        Dim optSet2 As String = ""
+        Dim altCatTemplate As String = ""
         Dim altClass As String = ""
         'add products to Category Sections
         For Each nodex As TreeNode In _catNode.Nodes
@@ -803,7 +803,7 @@ Friend Class HTMLPublisher
 
             If _Path.StartsWith("pr") Then
                 productData = New ProductData(nodex.Tag.ToString, shopData)
-                optSet2 = productData.AltIncCATFile
+                altCatTemplate = productData.AltIncCATFile
 
                 If productData.GetExclude = True Then                 'bin off if excluded
                     Continue For
@@ -813,7 +813,7 @@ Friend Class HTMLPublisher
                 ' its list block, or "no" plus its name when out of stock. Otherwise it is the
                 ' list block or noprodcat.inc. Templates other than the list block are whole files
                 ' read from the theme folder.
-                If optSet2 = "" Then
+                If altCatTemplate = "" Then
 
                     If categoryData.AltIncFile = "" Then
                         If productData.GetOutOfStock = True Then
@@ -838,11 +838,11 @@ Friend Class HTMLPublisher
 
                 Else
                     If productData.GetOutOfStock = True Then
-                        Dim reader As New System.IO.StreamReader(Application.StartupPath & "\themes\" & _sd.GetTheme & "\no" & optSet2)
+                        Dim reader As New System.IO.StreamReader(Application.StartupPath & "\themes\" & _sd.GetTheme & "\no" & altCatTemplate)
                         content = reader.ReadToEnd
                         reader.Close()
                     Else
-                        Dim reader As New System.IO.StreamReader(Application.StartupPath & "\themes\" & _sd.GetTheme & "\" & optSet2)
+                        Dim reader As New System.IO.StreamReader(Application.StartupPath & "\themes\" & _sd.GetTheme & "\" & altCatTemplate)
                         content = reader.ReadToEnd
                         reader.Close()
                     End If
@@ -1217,10 +1217,10 @@ Friend Class HTMLPublisher
 
         If productData.Picture2 = "" Then
             Try
-                Dim Faddstart As String = catContents.Substring(0, catContents.IndexOf("#SF3.PRODIMAGE2START#"))
+                Dim beforeBlock As String = catContents.Substring(0, catContents.IndexOf("#SF3.PRODIMAGE2START#"))
 
-                Dim Faddend As String = catContents.Substring(catContents.IndexOf("#SF3.PRODIMAGE2END#"))
-                catContents = Faddstart + Faddend
+                Dim afterBlock As String = catContents.Substring(catContents.IndexOf("#SF3.PRODIMAGE2END#"))
+                catContents = beforeBlock + afterBlock
             Catch ex As Exception
 
             End Try
@@ -1264,10 +1264,10 @@ Friend Class HTMLPublisher
 
         If productData.Picture3 = "" Then
             Try
-                Dim Faddstart As String = catContents.Substring(0, catContents.IndexOf("#SF3.PRODIMAGE3START#"))
+                Dim beforeBlock As String = catContents.Substring(0, catContents.IndexOf("#SF3.PRODIMAGE3START#"))
 
-                Dim Faddend As String = catContents.Substring(catContents.IndexOf("#SF3.PRODIMAGE3END#"))
-                catContents = Faddstart + Faddend
+                Dim afterBlock As String = catContents.Substring(catContents.IndexOf("#SF3.PRODIMAGE3END#"))
+                catContents = beforeBlock + afterBlock
             Catch ex As Exception
 
             End Try
@@ -1438,10 +1438,10 @@ Friend Class HTMLPublisher
         End If
         If count = 0 Then
             Try
-                Dim Faddstart As String = catContents.Substring(0, catContents.IndexOf("#SF3.RELPRODSTART#"))
+                Dim beforeBlock As String = catContents.Substring(0, catContents.IndexOf("#SF3.RELPRODSTART#"))
 
-                Dim Faddend As String = catContents.Substring(catContents.IndexOf("#SF3.RELPRODEND#"))
-                catContents = Faddstart + Faddend
+                Dim afterBlock As String = catContents.Substring(catContents.IndexOf("#SF3.RELPRODEND#"))
+                catContents = beforeBlock + afterBlock
             Catch ex As Exception
 
             End Try
@@ -1498,91 +1498,91 @@ Friend Class HTMLPublisher
         'Add Columns
         AddColumns(_html)
 
-        Dim _slink As String = "http://www.storebuilder.example"
-        Dim _sfslink As String = "Powered by Pelradex"
+        Dim linkUrl As String = "http://www.storebuilder.example"
+        Dim linkText As String = "Powered by Pelradex"
         If _html.Contains("#SF4.SFHREF#") Then
 
             Select Case _SFLinkCount
                 Case 1
-                    _slink += ""
-                    _sfslink = "ecommerce software"
+                    linkUrl += ""
+                    linkText = "ecommerce software"
 
                 Case 2
-                    _slink += ""
-                    _sfslink = "e-commerce"
+                    linkUrl += ""
+                    linkText = "e-commerce"
 
                 Case 3
-                    _slink += "/website-build.htm"
-                    _sfslink = "web site design"
+                    linkUrl += "/website-build.htm"
+                    linkText = "web site design"
 
                 Case 4
-                    _slink += ""
-                    _sfslink = "e commerce system"
+                    linkUrl += ""
+                    linkText = "e commerce system"
 
                 Case 5
-                    _slink += "/website-build.htm"
-                    _sfslink = "website design"
+                    linkUrl += "/website-build.htm"
+                    linkText = "website design"
 
                 Case 6
-                    _slink += ""
-                    _sfslink = "online shop"
+                    linkUrl += ""
+                    linkText = "online shop"
 
                 Case 7
-                    _slink += "/why-storebuilder.htm"
-                    _sfslink = "e commerce templates"
+                    linkUrl += "/why-storebuilder.htm"
+                    linkText = "e commerce templates"
 
                 Case 8
-                    _slink += ""
-                    _sfslink = "internet shopping system"
+                    linkUrl += ""
+                    linkText = "internet shopping system"
 
                 Case 9
-                    _slink += "/why-storebuilder.htm"
-                    _sfslink = "ecommerce engine"
+                    linkUrl += "/why-storebuilder.htm"
+                    linkText = "ecommerce engine"
 
                 Case 10
-                    _slink += ""
-                    _sfslink = "e commerce website"
+                    linkUrl += ""
+                    linkText = "e commerce website"
 
                 Case 11
-                    _slink += ""
-                    _sfslink = "website software"
+                    linkUrl += ""
+                    linkText = "website software"
 
                 Case 12
-                    _slink += "/why-storebuilder.htm"
-                    _sfslink = "ecommerce site"
+                    linkUrl += "/why-storebuilder.htm"
+                    linkText = "ecommerce site"
 
                 Case 13
-                    _slink += ""
-                    _sfslink = "free ecommerce software"
+                    linkUrl += ""
+                    linkText = "free ecommerce software"
 
                 Case 14
-                    _slink += "/seo.htm"
-                    _sfslink = "seo friendly websites"
+                    linkUrl += "/seo.htm"
+                    linkText = "seo friendly websites"
 
                 Case 15
-                    _slink += "/seo.htm"
-                    _sfslink = "seo friendly e commerce"
+                    linkUrl += "/seo.htm"
+                    linkText = "seo friendly e commerce"
 
                 Case 16
-                    _slink += "/seo.htm"
-                    _sfslink = "seo software"
+                    linkUrl += "/seo.htm"
+                    linkText = "seo software"
 
                 Case 17
-                    _slink += "/download.htm"
-                    _sfslink = "ecommerce download"
+                    linkUrl += "/download.htm"
+                    linkText = "ecommerce download"
 
                 Case 18
-                    _slink += ""
-                    _sfslink = "ecommerce web design"
+                    linkUrl += ""
+                    linkText = "ecommerce web design"
 
                 Case 19
-                    _slink += "/services.htm"
-                    _sfslink = "online marketing"
+                    linkUrl += "/services.htm"
+                    linkText = "online marketing"
 
             End Select
 
-            UpdateString("#SF4.SFHREF#", _slink, _html, "Linker")
-            UpdateString("#SF4.SFLINK#", _sfslink, _html, "Linker")
+            UpdateString("#SF4.SFHREF#", linkUrl, _html, "Linker")
+            UpdateString("#SF4.SFLINK#", linkText, _html, "Linker")
             _SFLinkCount += 1
             If _SFLinkCount > 19 Then
                 _SFLinkCount = 0
@@ -2160,10 +2160,10 @@ Friend Class HTMLPublisher
         Else
             Try
 
-                Dim Faddstart As String = catContents.Substring(0, catContents.IndexOf("#SF3.VOUCHERSTART#"))
+                Dim beforeBlock As String = catContents.Substring(0, catContents.IndexOf("#SF3.VOUCHERSTART#"))
 
-                Dim Faddend As String = catContents.Substring(catContents.IndexOf("#SF3.VOUCHEREND#"))
-                catContents = Faddstart + Faddend
+                Dim afterBlock As String = catContents.Substring(catContents.IndexOf("#SF3.VOUCHEREND#"))
+                catContents = beforeBlock + afterBlock
             Catch ex As Exception
 
             End Try
