@@ -170,10 +170,7 @@ Friend Class HTMLPublisher
                 Dim content As String = ""
                 Dim c As Integer = 0
 
-                For Each xx As DictionaryEntry In _shopData.GetLinks
-                    Dim vv As DictionaryEntry = xx
-                    Dim v1 As String = vv.Key.ToString
-                    Dim v2 As String = vv.Value.ToString
+                For Each entry As DictionaryEntry In _shopData.GetLinks
 
                     ' Interlocked.Increment is used here only as a counter. On the last link,
                     ' "menubartoptab" in the template becomes "menubartoptabend", so only the
@@ -186,8 +183,8 @@ Friend Class HTMLPublisher
                     ' copy is filled. Swapping these two steps would leave the tokens in place.
                     content += toRepeat.Clone
 
-                    content = content.Replace("#majorlinks.uri#", RemoveIllegalChars(vv.Value.ToString))
-                    content = content.Replace("#majorlinks.name#", ValidateString(vv.Key.ToString))
+                    content = content.Replace("#majorlinks.uri#", RemoveIllegalChars(entry.Value.ToString))
+                    content = content.Replace("#majorlinks.name#", ValidateString(entry.Key.ToString))
                 Next
 
                 ShopHelper.LogEntry("Major links constructed, changing any home.htm to index.html")
@@ -303,9 +300,8 @@ Friend Class HTMLPublisher
     'Add filename to the rename_list then replace links with New File name
     Friend Sub UpdateLinks()
 
-        For Each xx As DictionaryEntry In GetRenameList()
-            Dim vv As DictionaryEntry = xx
-            leftHandLinks = leftHandLinks.Replace(vv.Key, RemoveIllegalChars(vv.Value.ToString.Replace(" ", "_")) & ".htm")
+        For Each entry As DictionaryEntry In GetRenameList()
+            leftHandLinks = leftHandLinks.Replace(entry.Key, RemoveIllegalChars(entry.Value.ToString.Replace(" ", "_")) & ".htm")
         Next
     End Sub
 
@@ -352,15 +348,14 @@ Friend Class HTMLPublisher
         Dim newName As String = ""
         Dim found As String = ""
         Dim realName As String = ""
-        For Each xx As DictionaryEntry In GetRenameList()
-            Dim vv As DictionaryEntry = xx
-            found = vv.Key.ToString
+        For Each entry As DictionaryEntry In GetRenameList()
+            found = entry.Key.ToString
             realName = filename.Remove(0, filename.LastIndexOf("\") + 1).Replace(".xml", ".htm")
             If found = realName Then
                 If found.EndsWith(".htm") Then
                     found = found.Substring(0, found.Length - 4)
                 End If
-                newName = RemoveIllegalChars(vv.Value.ToString.Replace(" ", "_"))
+                newName = RemoveIllegalChars(entry.Value.ToString.Replace(" ", "_"))
                 newName = newName.Replace("home.htm", "index.html")
                 Exit For
             End If
@@ -536,9 +531,8 @@ Friend Class HTMLPublisher
     ''' targets are overwritten. The first failed copy throws and stops the rest.
     ''' </summary>
     Friend Sub DumpImages()
-        For Each xx As DictionaryEntry In Imagelist
-            Dim vv As DictionaryEntry = xx
-            IO.File.Copy(vv.Key, vv.Value, True)
+        For Each entry As DictionaryEntry In Imagelist
+            IO.File.Copy(entry.Key, entry.Value, True)
         Next
     End Sub
 
@@ -949,8 +943,7 @@ Friend Class HTMLPublisher
     End Sub
 
     Private Sub DumpThemeError()
-        For Each xx As DictionaryEntry In ThemeError
-            Dim vv As DictionaryEntry = xx
+        For Each entry As DictionaryEntry In ThemeError
 
         Next
     End Sub
@@ -1886,10 +1879,9 @@ Friend Class HTMLPublisher
 
                         'Not Important
                         '##############################################################
-                        Dim anElement = aVar
                         GetOption += "<option value=" & Chr(34)
-                        GetOption += anElement.Key & "^" & anElement.Value & Chr(34)
-                        GetOption += ">" & anElement.Key & "</option>"
+                        GetOption += aVar.Key & "^" & aVar.Value & Chr(34)
+                        GetOption += ">" & aVar.Key & "</option>"
                         '##############################################################
                     Next
 
@@ -1902,10 +1894,9 @@ Friend Class HTMLPublisher
                             'Not Important
                             '##############################################################
 
-                            Dim anElement = aVar
                             GetOption += "<option value=" & Chr(34)
-                            GetOption += anElement.Key & "^" & anElement.Value & Chr(34)
-                            GetOption += ">" & anElement.Key & "</option>"
+                            GetOption += aVar.Key & "^" & aVar.Value & Chr(34)
+                            GetOption += ">" & aVar.Key & "</option>"
                             '##############################################################
                         Next
 
@@ -1982,10 +1973,9 @@ Friend Class HTMLPublisher
 
                         'Not Important
                         '##############################################################
-                        Dim anElement = aVar
                         GetOptionFromProduct += "<option value=" & Chr(34)
-                        GetOptionFromProduct += anElement.Key & "^" & anElement.Value & Chr(34)
-                        GetOptionFromProduct += ">" & anElement.Key & "</option>"
+                        GetOptionFromProduct += aVar.Key & "^" & aVar.Value & Chr(34)
+                        GetOptionFromProduct += ">" & aVar.Key & "</option>"
                         '##############################################################
                     Next
 
@@ -1998,10 +1988,9 @@ Friend Class HTMLPublisher
                             'Not Important
                             '##############################################################
 
-                            Dim anElement = aVar
                             GetOptionFromProduct += "<option value=" & Chr(34)
-                            GetOptionFromProduct += anElement.Key & "^" & anElement.Value & Chr(34)
-                            GetOptionFromProduct += ">" & anElement.Key & "</option>"
+                            GetOptionFromProduct += aVar.Key & "^" & aVar.Value & Chr(34)
+                            GetOptionFromProduct += ">" & aVar.Key & "</option>"
                             '##############################################################
                         Next
 
@@ -2656,11 +2645,10 @@ Friend Class HTMLPublisher
 
         myWriter.WriteLine("x=0;")
 
-        For Each xx As DictionaryEntry In shopData.GetTaxList
-            Dim vv As DictionaryEntry = xx
+        For Each entry As DictionaryEntry In shopData.GetTaxList
             ' The tax key is written as a quoted string and the value without quotes, so tax
             ' values must be valid JavaScript numbers.
-            myWriter.WriteLine("taxItems[x++] = new taxrate(""" & vv.Key & Chr(34) & "," & vv.Value.ToString & ");")
+            myWriter.WriteLine("taxItems[x++] = new taxrate(""" & entry.Key & Chr(34) & "," & entry.Value.ToString & ");")
 
         Next
 
