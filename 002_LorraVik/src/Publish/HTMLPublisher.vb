@@ -2198,8 +2198,7 @@ Friend Class HTMLPublisher
         ' now do the .js mess 
         myWriter.WriteLine("<script language=""JavaScript1.3"" type=""text/javascript"" src=""common/pelradex_core.js""></script>")
 
-        Dim shopyscript As String = ""
-        myWriter.WriteLine(shopyscript)
+        myWriter.WriteLine("")
 
         WriteFooter(_sd, myWriter)
 
@@ -3041,8 +3040,7 @@ Friend Class HTMLPublisher
     ''' Converts to UTC first, so the trailing Z matches the time shown.
     ''' </summary>
     Private Function GoogleDate(ByVal _date As Date) As String
-        Dim _gdate = _date.ToUniversalTime.ToString("yyyy-MM-ddTHH:mm:ssZ")
-        Return _gdate
+        Return _date.ToUniversalTime.ToString("yyyy-MM-ddTHH:mm:ssZ")
     End Function
 
     Private Function HTMLFILEONLY(ByVal _filename As String) As String
