@@ -9,7 +9,7 @@ Public Class WebControl
     Public info As InfoData = Nothing
     Public isDirty As Boolean = False
     Public IAmValidated As Boolean = False
-    Public LaunguageNode As String = ""
+    Public LanguageNode As String = ""
     Dim _useframework As Boolean = True
     Dim _onPanel As Boolean = True
     Dim _isloading As Boolean = True

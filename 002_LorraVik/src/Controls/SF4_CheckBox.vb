@@ -4,7 +4,7 @@ Partial Public Class SF4_CheckBox
     Public isDirty As Boolean = False
     Private _backcolor As Color
     Public IAmValidated As Boolean = False
-    Public LaunguageNode As String = ""
+    Public LanguageNode As String = ""
     ''' <summary>
     ''' Handlers can set IsValid to False through ByRef to reject the value. DoValidate always
     ''' passes False for FromForm.

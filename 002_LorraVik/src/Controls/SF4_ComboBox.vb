@@ -12,7 +12,7 @@ Public Class SF4_ComboBox
     Private _BackColor As Color
     Public isDirty As Boolean = False
     Public IAmValidated As Boolean = False
-    Public LaunguageNode As String = ""
+    Public LanguageNode As String = ""
     Public Event ISValid(ByRef sender As SF4_ComboBox, ByRef IsValid As Boolean, ByVal FromForm As Boolean) 'kalaný kaheýnda sender yolluýordum dili deđiţsin..
     Private _useframework As Boolean
     <System.ComponentModel.DefaultValue(True)> _
@@ -110,7 +110,7 @@ Public Class SF4_ComboBox
     ''' nested call from firing PreIndexChange a second time. A handler vetoes the change by setting
     ''' llok to False.
     ''' </summary>
-    Private Sub New_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.SelectedIndexChanged
+    Private Sub _SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.SelectedIndexChanged
         If Not _changing Then
             _changing = True
             Dim llOK As Boolean = True

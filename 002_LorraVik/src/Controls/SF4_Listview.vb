@@ -36,7 +36,7 @@ Public Class SF4_Listview
 
     Private _onPanel As Boolean = False
 
-    Public LaunguageNode As String = ""
+    Public LanguageNode As String = ""
 #End Region
 
 #Region "Properties"
@@ -200,7 +200,7 @@ Public Class SF4_Listview
     ''' Every selection change marks the list dirty and clears its validated state, so the next
     ''' DoValidate raises ISValid.
     ''' </summary>
-    Private Sub _TextChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs) Handles Me.ItemSelectionChanged
+    Private Sub _ItemSelectionChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs) Handles Me.ItemSelectionChanged
         SetDirty(True)
         Edit()
     End Sub

@@ -32,7 +32,7 @@ Public Class SF4_NumericUpDown
 
     Private _onPanel As Boolean = False
 
-    Public LaunguageNode As String = ""
+    Public LanguageNode As String = ""
 
     Public rate As Integer
 #End Region

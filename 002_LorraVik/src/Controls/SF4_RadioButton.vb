@@ -9,7 +9,7 @@ Partial Public Class SF4_RadioButton
 
     Public IAmValidated As Boolean = False
 
-    Public LaunguageNode As String = ""
+    Public LanguageNode As String = ""
 
     Public Event ISValid(ByRef sender As SF4_RadioButton, ByRef IsValid As Boolean, ByVal FromForm As Boolean)
     Private _useframework As Boolean

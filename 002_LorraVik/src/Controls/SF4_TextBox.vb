@@ -10,7 +10,7 @@ Public Class SF4_TextBox
 
     Public IAmValidated As Boolean = False
 
-    Public LaunguageNode As String = ""
+    Public LanguageNode As String = ""
 
     Public Event ISValid(ByRef sender As SF4_TextBox, ByRef IsValid As Boolean, ByVal FromForm As Boolean)
 
