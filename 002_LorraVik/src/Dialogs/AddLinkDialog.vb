@@ -28,7 +28,6 @@ Public Class AddLinkDialog
             Exit Sub
         End If
 
-        Dim pos As Integer = control.Text.IndexOf("""")
         If control.Text.IndexOf("""") = -1 Then
             errorProvider1.SetError(control, "")
             control.Width = 240

@@ -65,7 +65,7 @@ Public Class CustomLinkDelete
 
     Private Sub list_chosen_links_MouseUp(ByVal sender As Object, ByVal args As System.Windows.Forms.MouseEventArgs)
         ' Rechecked on each mouse release in the list.
-        buttonDeleteSelected.Enabled = If(list_chosen_links_delete_form.SelectedIndices.Count > 0, True, False)
+        buttonDeleteSelected.Enabled = list_chosen_links_delete_form.SelectedIndices.Count > 0
     End Sub
 
     ''' <summary>

@@ -15,7 +15,7 @@ Namespace Dialogs
         Private showBalloon As Boolean = False 'needed to prevent shift + 2 double error showing
         Private errorSpeechMarksCaption As String
         Private errorSpeechMarksContent As String
-        Private _numbericonly As Boolean = False
+        Private _numericOnly As Boolean = False
 
         Sub New()
 
@@ -48,10 +48,10 @@ Namespace Dialogs
 
             Get
 
-                Return _numbericonly
+                Return _numericOnly
             End Get
             Set(ByVal Value As Boolean)
-                _numbericonly = Value
+                _numericOnly = Value
 
             End Set
         End Property
@@ -83,7 +83,7 @@ Namespace Dialogs
         Private Sub name_keypress(ByVal sender As System.Object, ByVal args As System.Windows.Forms.KeyPressEventArgs)
             ' In numeric mode only digits, backspace and a single decimal point get through, e.g.
             ' with "1.5" typed, another "." is swallowed.
-            If _numbericonly Then
+            If _numericOnly Then
 
                 'decimal
                 If args.KeyChar = ControlChars.Back Then
@@ -145,7 +145,6 @@ Namespace Dialogs
             ' Leaving the rate box moves focus to OK when it is enabled, otherwise to Cancel.
             If buttonOk.Enabled Then
                 buttonOk.Focus()
-                Dim res As String = ShopHelper.Decimalise2Places(rate.Value.ToString)
                 rate.Value = Decimal.Parse(ShopHelper.Decimalise2Places(rate.Value.ToString))
             Else
                 buttonCancel.Focus()
@@ -195,7 +194,6 @@ Namespace Dialogs
             Return Myname.Text
         End Function
         Friend Function getAdjustment() As String
-            Dim rate As String = Me.rate.Value.ToString
             'format for display.- do this at  db generation so - means enter - in option
             If Me.rate.Value < 0 Then
                 Return Me.rate.Value.ToString
