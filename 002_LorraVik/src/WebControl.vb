@@ -60,8 +60,7 @@ Public Class WebControl
     ''' <returns>Formated html</returns>
     ''' <remarks>Replaces all LineFeed with CrLf.</remarks>
     Public Function FormatText(ByRef _html As String) As String
-        Dim _result As String = _html.Replace(vbLf, vbCrLf)
-        Return _result
+        Return _html.Replace(vbLf, vbCrLf)
     End Function
 
     ''' <summary>
@@ -92,9 +91,9 @@ Public Class WebControl
         ' Only False has an effect. It marks the owning panel as edited.
         If _show = False Then
             Try
-                Dim Natpan As Object = GoApplication.GetCurrentPanel(Me.Tag)
-                If Natpan IsNot Nothing Then
-                    Natpan.edit()
+                Dim currentPanel As Object = GoApplication.GetCurrentPanel(Me.Tag)
+                If currentPanel IsNot Nothing Then
+                    currentPanel.edit()
                 End If
             Catch ex As Exception
 
@@ -112,8 +111,7 @@ Public Class WebControl
                             BarItem.visible = False
                             'removing connection information
                             'there is the possibility reopen a form without the buttons
-                            Dim Gitem As String = info.GetFileName(True)
-                            GoInfo.DestroyConnection(Gitem)
+                            GoInfo.DestroyConnection(info.GetFileName(True))
                             BarItem.dispose()
                             ' Exit Try leaves both loops after the first matching bar. Its
                             ' connection is removed before the bar is disposed.
@@ -161,16 +159,16 @@ Public Class WebControl
         ' The error tooltip and the normal tooltip are never enabled together. The panel found by
         ' Tag is used when OnPanel is set, otherwise the base form.
         If _onPanel = True Then
-            Dim Natpan As Object = GoApplication.GetCurrentPanel(Me.Tag)
+            Dim currentPanel As Object = GoApplication.GetCurrentPanel(Me.Tag)
             If Not IAmValidated Then
-                Natpan.SF4ErrorMessage.Enabled = True
-                Natpan.SF4Tooltip.HideTooltip()
-                Natpan.SF4Tooltip.Enabled = False
-                Natpan.SF4ErrorMessage.ShowTooltip(Me)
+                currentPanel.SF4ErrorMessage.Enabled = True
+                currentPanel.SF4Tooltip.HideTooltip()
+                currentPanel.SF4Tooltip.Enabled = False
+                currentPanel.SF4ErrorMessage.ShowTooltip(Me)
             Else
-                Natpan.SF4ErrorMessage.HideTooltip()
-                Natpan.SF4ErrorMessage.Enabled = False
-                Natpan.SF4Tooltip.Enabled = True
+                currentPanel.SF4ErrorMessage.HideTooltip()
+                currentPanel.SF4ErrorMessage.Enabled = False
+                currentPanel.SF4Tooltip.Enabled = True
             End If
         Else
             If Not IAmValidated Then
@@ -200,19 +198,19 @@ Public Class WebControl
             ' If the previous current control is dirty and fails validation, focus goes back to it
             ' and this control does not become current. Any exception here is swallowed.
             If Me._onPanel = True Then
-                Dim Natpan As Object = GoApplication.GetCurrentPanel(Me.Tag)
-                If Natpan.CurrentControl IsNot Nothing Then
-                    If Natpan.CurrentControl.isdirty Then
-                        If Not Natpan.CurrentControl.DoValidate(False) Then
-                            Natpan.CurrentControl.focus()
+                Dim currentPanel As Object = GoApplication.GetCurrentPanel(Me.Tag)
+                If currentPanel.CurrentControl IsNot Nothing Then
+                    If currentPanel.CurrentControl.isdirty Then
+                        If Not currentPanel.CurrentControl.DoValidate(False) Then
+                            currentPanel.CurrentControl.focus()
                         Else
-                            Natpan.CurrentControl = Me
+                            currentPanel.CurrentControl = Me
                         End If
                     Else
-                        Natpan.CurrentControl = Me
+                        currentPanel.CurrentControl = Me
                     End If
                 Else
-                    Natpan.CurrentControl = Me
+                    currentPanel.CurrentControl = Me
                 End If
 
             Else
@@ -253,12 +251,12 @@ Public Class WebControl
     Private Sub Edit()
         Try
             If _onPanel = True Then
-                Dim Natpan As Object = GoApplication.GetCurrentPanel(Me.Tag)
-                If Natpan IsNot Nothing Then
+                Dim currentPanel As Object = GoApplication.GetCurrentPanel(Me.Tag)
+                If currentPanel IsNot Nothing Then
                     ' On a panel, the control is marked dirty only when the panel is found.
                     ' Exceptions are swallowed.
                     SetDirty(True)
-                    Natpan.edit()
+                    currentPanel.edit()
                 End If
             Else
                 SetDirty(True)
