@@ -28,16 +28,16 @@ Public Class ShopWizard
         currentShops = _currentShops
 
         ' Add any initialization after the InitializeComponent() call.
-        Dim key As String
+        Dim shopFile As String
         Dim item As ListViewItem
 
         ' Each value is passed to ShopData as a file name. checkShopName compares the typed name
         ' against the keys.
-        For Each key In currentShops.Values
+        For Each shopFile In currentShops.Values
 
             ' shopData is reused for each listed shop. LoadShop runs after this loop and replaces
             ' it, so shopData ends up as the shop being edited.
-            shopData = New Classes.ShopData(key)
+            shopData = New Classes.ShopData(shopFile)
 
             item = New ListViewItem(shopData.GetName)
             item.SubItems.Add(shopData.GetCreatedDate)
@@ -53,7 +53,7 @@ Public Class ShopWizard
 
         LoadShop(_fileName)
 
-        SetArrays()
+        SetDefaultShopLocation()
 
         SetTag(Me, "")
 
@@ -178,7 +178,7 @@ Public Class ShopWizard
 
     End Sub
 
-    Private Sub SetArrays()
+    Private Sub SetDefaultShopLocation()
 
         ' The trailing backslash matters because Finish appends the shop name directly. For
         ' example, "C:\App\Shops\" plus "MyShop" gives "C:\App\Shops\MyShop".
