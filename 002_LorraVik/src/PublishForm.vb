@@ -23,7 +23,7 @@ Partial Public Class PublishForm
         ' This call is required by the designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
-        SetTag(CType(Me, Object), "")
+        SetTag(Me, "")
 
         ' Column headers and ribbon items sit in Columns or Items collections, which SetTag does
         ' not walk, so each one is set here. The header calls also pass the header's own name.
@@ -158,17 +158,17 @@ Partial Public Class PublishForm
 
                 End Try
             Next
-            Dim ext As String = ""
+            Dim lowerName As String = ""
             For Each fi As System.IO.FileInfo In info.GetFiles("*.*")
                 Try
-                    ext = fi.Name.ToLower
+                    lowerName = fi.Name.ToLower
                     ' The test is on the end of the whole lower-cased name, not a parsed
                     ' extension. "thumbs.db" is hidden, and so is any name ending in these
                     ' letters.
-                    If ext.EndsWith("db") Then Continue For
-                    If ext.EndsWith("sys") Then Continue For
-                    If ext.EndsWith("com") Then Continue For
-                    If ext.EndsWith("bat") Then Continue For
+                    If lowerName.EndsWith("db") Then Continue For
+                    If lowerName.EndsWith("sys") Then Continue For
+                    If lowerName.EndsWith("com") Then Continue For
+                    If lowerName.EndsWith("bat") Then Continue For
                     item = Me.list_view_local.Items.Add(fi.Name)
                     item.Tag = _location & "\" & fi.Name
 
@@ -176,15 +176,15 @@ Partial Public Class PublishForm
                     ' bmp, 3 gif, 4 jpg, 5 other, 6 htm. Index 0 also marks a row as a directory
                     ' for rename and delete, so reordering the image list changes behaviour, not
                     ' just icons.
-                    If ext.EndsWith("jpg") OrElse ext.EndsWith("jpeg") Then
+                    If lowerName.EndsWith("jpg") OrElse lowerName.EndsWith("jpeg") Then
                         item.ImageIndex = 4
-                    ElseIf ext.EndsWith("png") Then
+                    ElseIf lowerName.EndsWith("png") Then
                         item.ImageIndex = 1
-                    ElseIf ext.EndsWith("gif") Then
+                    ElseIf lowerName.EndsWith("gif") Then
                         item.ImageIndex = 3
-                    ElseIf ext.EndsWith("bmp") Then
+                    ElseIf lowerName.EndsWith("bmp") Then
                         item.ImageIndex = 2
-                    ElseIf ext.EndsWith("htm") OrElse ext.EndsWith("html") Then
+                    ElseIf lowerName.EndsWith("htm") OrElse lowerName.EndsWith("html") Then
                         item.ImageIndex = 6
                     Else
                         item.ImageIndex = 5
@@ -193,7 +193,6 @@ Partial Public Class PublishForm
                     ' VB "/" gives a Double, so 1536 bytes shows as "1536 bytes (1.5kb)".
                     item.SubItems.Add(fi.Length.ToString & " bytes (" & (fi.Length / 1024).ToString & "kb)")
                     item.SubItems.Add(fi.LastWriteTime.ToShortDateString & ", " & fi.LastWriteTime.ToShortTimeString)
-                    Dim perms As String = fi.Attributes.ToString()
 
                     item.SubItems.Add(fi.Attributes.ToString())
                     Me.ContextMenu = Nothing
@@ -240,7 +239,6 @@ Partial Public Class PublishForm
                         item.ImageIndex = 0
                         item.SubItems.Add("Directory")
                         item.SubItems.Add(file.FileDateTime.ToShortDateString)
-                        Dim perms As String = file.Permission
                         item.SubItems.Add(file.Permission)
                         System.Windows.Forms.Application.DoEvents()
                     Catch ec As Exception
@@ -249,29 +247,29 @@ Partial Public Class PublishForm
                 End If
 
             Next
-            Dim ext As String = ""
+            Dim lowerName As String = ""
             For Each file As FTPfileInfo In files
                 If file.IsFile Then
                     Try
                         Me.SendMessage("Reading", file.Filename.ToLower)
-                        ext = file.Filename.ToLower
-                        If ext.EndsWith("db") Then Continue For
-                        If ext.EndsWith("sys") Then Continue For
-                        If ext.EndsWith("com") Then Continue For
-                        If ext.EndsWith("bat") Then Continue For
+                        lowerName = file.Filename.ToLower
+                        If lowerName.EndsWith("db") Then Continue For
+                        If lowerName.EndsWith("sys") Then Continue For
+                        If lowerName.EndsWith("com") Then Continue For
+                        If lowerName.EndsWith("bat") Then Continue For
 
                         item = Me.list_view_remote.Items.Add(file.Filename)
                         item.Tag = _location & "/" & file.NameOnly
 
-                        If ext.EndsWith("jpg") OrElse ext.EndsWith("jpeg") Then
+                        If lowerName.EndsWith("jpg") OrElse lowerName.EndsWith("jpeg") Then
                             item.ImageIndex = 4
-                        ElseIf ext.EndsWith("png") Then
+                        ElseIf lowerName.EndsWith("png") Then
                             item.ImageIndex = 1
-                        ElseIf ext.EndsWith("gif") Then
+                        ElseIf lowerName.EndsWith("gif") Then
                             item.ImageIndex = 3
-                        ElseIf ext.EndsWith("bmp") Then
+                        ElseIf lowerName.EndsWith("bmp") Then
                             item.ImageIndex = 2
-                        ElseIf ext.EndsWith("htm") OrElse ext.EndsWith("html") Then
+                        ElseIf lowerName.EndsWith("htm") OrElse lowerName.EndsWith("html") Then
                             item.ImageIndex = 6
                         Else
                             item.ImageIndex = 5
@@ -279,7 +277,6 @@ Partial Public Class PublishForm
 
                         item.SubItems.Add(file.Size.ToString & " bytes (" & (file.Size / 1024).ToString & "kb)")
                         item.SubItems.Add(file.FileDateTime.ToShortDateString)
-                        Dim perms As String = file.Permission
                         item.SubItems.Add(file.Permission)
 
                         Me.ContextMenu = Nothing
@@ -381,8 +378,7 @@ Partial Public Class PublishForm
             ' successful rename the listing is reloaded so the row gets its real name and path
             ' Tag.
             If Me.list_view_remote.SelectedItems(0).Tag = "SF3.NEWFOLDER" Then
-                Dim path2 As String = Me.list_view_remote.Tag
-                FillRemoteView(path2)
+                FillRemoteView(Me.list_view_remote.Tag)
             End If
         End If
 
