@@ -102,9 +102,9 @@ Public Class ZipForm
         For Each e As ZipEntry In entries
             ' The entry name is split at its last backslash. For "data\shop.xml" the Name column
             ' gets "shop.xml" and the Path column gets "data".
-            Dim extLoc As Integer = e.Name.LastIndexOf("\")
-            Dim dirName As String = e.Name.Substring(0, extLoc)
-            Dim lvi As ListViewItem = New ListViewItem(e.Name.Substring(extLoc + 1))
+            Dim slashPos As Integer = e.Name.LastIndexOf("\")
+            Dim dirName As String = e.Name.Substring(0, slashPos)
+            Dim lvi As ListViewItem = New ListViewItem(e.Name.Substring(slashPos + 1))
             lvi.SubItems.Add(e.ModifiedDateTime.ToString(System.Threading.Thread.CurrentThread. _
                                                          CurrentUICulture))
             lvi.SubItems.Add(e.Size.ToString(System.Threading.Thread.CurrentThread. _
@@ -129,7 +129,7 @@ Public Class ZipForm
                                             CurrentUICulture))
             lvi.SubItems.Add(e.CompressedSize.ToString(System.Threading.Thread. _
                                                        CurrentThread.CurrentUICulture))
-            lvi.SubItems.Add(e.Name.Substring(0, extLoc))
+            lvi.SubItems.Add(dirName)
             fileListView.Items.Add(lvi)
         Next
     End Sub
