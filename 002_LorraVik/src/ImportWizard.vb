@@ -8,7 +8,7 @@ Public Class ImportWizard
     Private _type As String = "Product"
     Private _listcount As Integer = 0
     Private _Import As Boolean = True
-    Private Product As Boolean = False
+    Private isProduct As Boolean = False
 
     Private Sub OptionUp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptionUp.Click
         If list_option_items.SelectedItems.Count > 0 Then
@@ -30,43 +30,43 @@ Public Class ImportWizard
     ''' </summary>
     Private Sub MoveListViewItem(ByRef lv As ListView, ByVal moveUp As Boolean)
         Dim SwapString As String
-        Dim selectedidem As Integer
+        Dim selectedIndex As Integer
         With lv
-            selectedidem = .SelectedItems(0).Index
+            selectedIndex = .SelectedItems(0).Index
 
             If moveUp Then
                 ' The first row cannot move up. Leaving here keeps index -1 from being read.
-                If selectedidem = 0 Then
+                If selectedIndex = 0 Then
                     Exit Sub
                 End If
 
-                For i As Integer = 0 To .Items(selectedidem).SubItems.Count - 1
-                    SwapString = .Items(selectedidem - 1).SubItems(i).Text
-                    .Items(selectedidem - 1).SubItems(i).Text = .Items(selectedidem).SubItems(i).Text
-                    .Items(selectedidem).SubItems(i).Text = SwapString
+                For i As Integer = 0 To .Items(selectedIndex).SubItems.Count - 1
+                    SwapString = .Items(selectedIndex - 1).SubItems(i).Text
+                    .Items(selectedIndex - 1).SubItems(i).Text = .Items(selectedIndex).SubItems(i).Text
+                    .Items(selectedIndex).SubItems(i).Text = SwapString
                 Next
-                Dim SwapTag As Object = .Items(selectedidem - 1).Tag
-                .Items(selectedidem - 1).Tag = .Items(selectedidem).Tag
-                .Items(selectedidem).Tag = SwapTag
-                .Items((selectedidem - 1)).Selected = True
+                Dim SwapTag As Object = .Items(selectedIndex - 1).Tag
+                .Items(selectedIndex - 1).Tag = .Items(selectedIndex).Tag
+                .Items(selectedIndex).Tag = SwapTag
+                .Items((selectedIndex - 1)).Selected = True
                 .Refresh()
                 .Focus()
             Else
 
                 ' The last row cannot move down.
-                If selectedidem = .Items.Count - 1 Then
+                If selectedIndex = .Items.Count - 1 Then
                     Exit Sub
                 End If
 
-                For i As Integer = 0 To .Items(selectedidem).SubItems.Count - 1
-                    SwapString = .Items(selectedidem + 1).SubItems(i).Text
-                    .Items(selectedidem + 1).SubItems(i).Text = .Items(selectedidem).SubItems(i).Text
-                    .Items(selectedidem).SubItems(i).Text = SwapString
+                For i As Integer = 0 To .Items(selectedIndex).SubItems.Count - 1
+                    SwapString = .Items(selectedIndex + 1).SubItems(i).Text
+                    .Items(selectedIndex + 1).SubItems(i).Text = .Items(selectedIndex).SubItems(i).Text
+                    .Items(selectedIndex).SubItems(i).Text = SwapString
                 Next
-                Dim SwapTag As Object = .Items(selectedidem + 1).Tag
-                .Items(selectedidem + 1).Tag = .Items(selectedidem).Tag
-                .Items(selectedidem).Tag = SwapTag
-                .Items((selectedidem + 1)).Selected = True
+                Dim SwapTag As Object = .Items(selectedIndex + 1).Tag
+                .Items(selectedIndex + 1).Tag = .Items(selectedIndex).Tag
+                .Items(selectedIndex).Tag = SwapTag
+                .Items((selectedIndex + 1)).Selected = True
                 .Refresh()
                 .Focus()
             End If
@@ -80,18 +80,18 @@ Public Class ImportWizard
     Public Sub Setup(ByVal _option As String)
         Select Case _option
             Case "PRODIMP"
-                Product = True
+                isProduct = True
                 _Import = True
             Case "CATIMP"
-                Product = False
+                isProduct = False
                 _Import = True
             Case "PRODEXP"
-                Product = True
+                isProduct = True
                 _Import = False
                 Wizard1.FinishButtonText = "Export"
                 Chk_Updateexisting.Visible = False
             Case "CATEXP"
-                Product = False
+                isProduct = False
                 _Import = False
                 Wizard1.FinishButtonText = "Export"
                 Chk_Updateexisting.Visible = False
@@ -100,7 +100,7 @@ Public Class ImportWizard
 
         End Select
 
-        If Product = True Then
+        If isProduct = True Then
             If _option = "PRODIMP" Then
                 Label1.Text = "Welcome to the Product Import Wizard"
             Else
@@ -209,15 +209,15 @@ Public Class ImportWizard
     ''' The _checked flag only colours a field red to mark it as required. Every field ends up
     ''' checked whatever is passed, and the Tag holds the accessor name used by export and import.
     ''' </summary>
-    Public Sub AddItemtoList(ByVal _ItemName As String, ByVal _checked As Boolean, ByVal _FuntionName As String)
-        Dim Temp As ListViewItem
-        Temp = ListViewItemToImport.Items.Add(_ItemName)
-        Temp.Checked = _checked
-        Temp.Tag = _FuntionName
-        If Temp.Checked Then
-            Temp.ForeColor = Color.Red
+    Public Sub AddItemtoList(ByVal _ItemName As String, ByVal _checked As Boolean, ByVal _FunctionName As String)
+        Dim newItem As ListViewItem
+        newItem = ListViewItemToImport.Items.Add(_ItemName)
+        newItem.Checked = _checked
+        newItem.Tag = _FunctionName
+        If newItem.Checked Then
+            newItem.ForeColor = Color.Red
         End If
-        Temp.Checked = True
+        newItem.Checked = True
     End Sub
 
     ''' <summary>
@@ -246,22 +246,22 @@ Public Class ImportWizard
     ''' are matched by their display text.
     ''' </summary>
     Private Sub ReGenList()
-        Dim Temp As ListViewItem
-        Dim Temp2 As ListViewItem
-        Dim Temp3 As ListViewItem
-        For Each Temp In ListViewItemToImport.Items
-            If Temp.Checked Then
-                Temp2 = list_option_items.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(x) x.Text = Temp.Text)
-                If Temp2 Is Nothing Then
-                    Dim _tempItem As New ListViewItem(Temp.Text)
-                    _tempItem.Tag = Temp.Tag
+        Dim field As ListViewItem
+        Dim orderedRow As ListViewItem
+        Dim staleRow As ListViewItem
+        For Each field In ListViewItemToImport.Items
+            If field.Checked Then
+                orderedRow = list_option_items.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(x) x.Text = field.Text)
+                If orderedRow Is Nothing Then
+                    Dim _tempItem As New ListViewItem(field.Text)
+                    _tempItem.Tag = field.Tag
 
                     list_option_items.Items.Add(_tempItem)
                 End If
             Else
-                Temp3 = list_option_items.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(x) x.Text = Temp.Text)
-                If Temp3 IsNot Nothing Then
-                    list_option_items.Items.Remove(Temp3)
+                staleRow = list_option_items.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(x) x.Text = field.Text)
+                If staleRow IsNot Nothing Then
+                    list_option_items.Items.Remove(staleRow)
                 End If
 
             End If
@@ -300,7 +300,7 @@ Public Class ImportWizard
             Text_Filename.BackColor = Color.White
         End If
         Dim result As Boolean = False
-        If Product Then
+        If isProduct Then
             If _Import Then
                 result = ImportProduct()
             Else
@@ -325,14 +325,12 @@ Public Class ImportWizard
         Dim thisProduct As ProductData
         Result = False
 
-        Dim _CSVFILE As String
         Dim _cw As CsvReader
         Dim _fieldcount As Integer
 
-        _CSVFILE = Text_Filename.Text
         ' The reader is opened with headers off, so the first line of the file is imported as
         ' data.
-        _cw = New CsvReader(New IO.StreamReader(_CSVFILE), False)
+        _cw = New CsvReader(New IO.StreamReader(Text_Filename.Text), False)
         _fieldcount = _cw.FieldCount
         Dim filekey As String = ""
 
@@ -403,12 +401,10 @@ Public Class ImportWizard
         Dim thisCategory As CategoryData
         Result = False
 
-        Dim _CSVFILE As String
         Dim _cw As CsvReader
         Dim _fieldcount As Integer
 
-        _CSVFILE = Text_Filename.Text
-        _cw = New CsvReader(New IO.StreamReader(_CSVFILE), False)
+        _cw = New CsvReader(New IO.StreamReader(Text_Filename.Text), False)
         _fieldcount = _cw.FieldCount
         Dim filekey As String = ""
         thisCategory = Nothing
@@ -486,27 +482,21 @@ Public Class ImportWizard
     End Sub
 
     ''' <summary>
-    ''' Product and category export share the same walk. The Product flag decides, inside
+    ''' Product and category export share the same walk. The isProduct flag decides, inside
     ''' ProcessCategory, which kind of row is produced.
     ''' </summary>
     Private Function ExportProduct() As Boolean
-        Dim Result As Boolean
         Dim _ExportList As KeyedList
-        Result = False
         _ExportList = New KeyedList
         ExportShop(_ExportList)
-        Result = WriteFile(_ExportList)
-        Return Result
+        Return WriteFile(_ExportList)
     End Function
 
     Private Function ExportCategories() As Boolean
-        Dim Result As Boolean
         Dim _ExportList As KeyedList
-        Result = False
         _ExportList = New KeyedList
         ExportShop(_ExportList)
-        Result = WriteFile(_ExportList)
-        Return Result
+        Return WriteFile(_ExportList)
     End Function
 
     Private Sub ExportShop(ByRef _export As KeyedList)
@@ -523,14 +513,14 @@ Public Class ImportWizard
     Private Sub ProcessCategory(ByVal _Filename As String, ByRef _export As KeyedList)
         Dim _path As String
         _path = GoApplication.ShopData.GetFilePath & _Filename & ".xml"
-        Dim _sCategories As CategoryData
-        _sCategories = GoCategories.GetCategory(_path)
-        If _sCategories IsNot Nothing Then
-            For Each _SubCategoryFile As String In _sCategories.GetCategories()
+        Dim _category As CategoryData
+        _category = GoCategories.GetCategory(_path)
+        If _category IsNot Nothing Then
+            For Each _SubCategoryFile As String In _category.GetCategories()
                 ProcessCategory(_SubCategoryFile, _export)
             Next
-            If Product Then
-                For Each _productfilename As String In _sCategories.GetProducts
+            If isProduct Then
+                For Each _productfilename As String In _category.GetProducts
                     ' A product listed in several categories is exported once, keyed by its file
                     ' name.
                     If Not _export.Contains(_productfilename) Then
@@ -538,7 +528,7 @@ Public Class ImportWizard
                     End If
                 Next
             Else
-                AddCategory(_sCategories, _export)
+                AddCategory(_category, _export)
 
             End If
 
@@ -551,15 +541,13 @@ Public Class ImportWizard
         _prodfilepath = GoApplication.ShopData.GetFilePath & _filename & ".xml"
         thisProduct = GoProducts.GetProduct(_prodfilepath)
         If thisProduct IsNot Nothing Then
-            Dim _string As String = ExportProductString(thisProduct)
-            _export.Add(_filename, _string)
+            _export.Add(_filename, ExportProductString(thisProduct))
 
         End If
     End Sub
 
-    Private Sub AddCategory(ByVal _catfile As CategoryData, ByRef _export As KeyedList)
-        Dim _string As String = ExportCategoryString(_catfile)
-        _export.Add(_catfile.GetFileName(False), _string)
+    Private Sub AddCategory(ByVal _category As CategoryData, ByRef _export As KeyedList)
+        _export.Add(_category.GetFileName(False), ExportCategoryString(_category))
     End Sub
 
     Private Function ExportProductString(ByVal _prod As ProductData) As String
@@ -712,95 +700,95 @@ Public Class ImportWizard
     ''' <summary>
     ''' Same pattern as AddEPS for categories. Only tags that match a case here produce a column.
     ''' </summary>
-    Private Sub AddECS(ByVal _prod As CategoryData, ByVal _functionname As String, ByRef _EPS As String)
+    Private Sub AddECS(ByVal _cat As CategoryData, ByVal _functionname As String, ByRef _ECS As String)
         Dim _value As String = ""
         Select Case _functionname
             Case "IEID"
-                _value = _prod.GetUniqueID()
+                _value = _cat.GetUniqueID()
             Case "ParentFile"
-                _value = _prod.ParentFile
+                _value = _cat.ParentFile
             Case "IEDescription"
-                _value = _prod.GetDescription()
+                _value = _cat.GetDescription()
             Case "IEName"
-                _value = _prod.GetName()
+                _value = _cat.GetName()
             Case "IEMetaTitle"
-                _value = _prod.GetMetaTitle()
+                _value = _cat.GetMetaTitle()
             Case "IEMetadescription"
-                _value = _prod.GetMetadescription()
+                _value = _cat.GetMetadescription()
             Case "IEKeywords"
-                _value = _prod.GetKeywords()
+                _value = _cat.GetKeywords()
             Case "IEHotspot1"
-                _value = _prod.GetHotspot1()
+                _value = _cat.GetHotspot1()
             Case "IEHotspot2"
-                _value = _prod.GetHotspot2()
+                _value = _cat.GetHotspot2()
             Case "AltIncFile"
-                _value = _prod.AltIncFile
+                _value = _cat.AltIncFile
             Case "IEActive"
-                _value = CStr(_prod.GetActive())
+                _value = CStr(_cat.GetActive())
             Case "UserString1"
-                _value = _prod.UserString1
+                _value = _cat.UserString1
             Case "UserString2"
-                _value = _prod.UserString2
+                _value = _cat.UserString2
             Case "UserString3"
-                _value = _prod.UserString3
+                _value = _cat.UserString3
             Case "UserString4"
-                _value = _prod.UserString4
+                _value = _cat.UserString4
             Case "UserString5"
-                _value = _prod.UserString5
+                _value = _cat.UserString5
             Case "UserString6"
-                _value = _prod.UserString6
+                _value = _cat.UserString6
             Case "UserString7"
-                _value = _prod.UserString7
+                _value = _cat.UserString7
             Case "UserString8"
-                _value = _prod.UserString8
+                _value = _cat.UserString8
             Case "UserString9"
-                _value = _prod.UserString9
+                _value = _cat.UserString9
             Case "UserString10"
-                _value = _prod.UserString10
+                _value = _cat.UserString10
             Case "UserNumber1"
-                _value = CStr(_prod.UserNumber1)
+                _value = CStr(_cat.UserNumber1)
             Case "UserNumber2"
-                _value = CStr(_prod.UserNumber2)
+                _value = CStr(_cat.UserNumber2)
             Case "UserNumber3"
-                _value = CStr(_prod.UserNumber3)
+                _value = CStr(_cat.UserNumber3)
             Case "UserNumber4"
-                _value = CStr(_prod.UserNumber4)
+                _value = CStr(_cat.UserNumber4)
             Case "UserNumber5"
-                _value = CStr(_prod.UserNumber5)
+                _value = CStr(_cat.UserNumber5)
             Case "UserNumber6"
-                _value = CStr(_prod.UserNumber6)
+                _value = CStr(_cat.UserNumber6)
             Case "UserNumber7"
-                _value = CStr(_prod.UserNumber7)
+                _value = CStr(_cat.UserNumber7)
             Case "UserNumber8"
-                _value = CStr(_prod.UserNumber8)
+                _value = CStr(_cat.UserNumber8)
             Case "UserNumber9"
-                _value = CStr(_prod.UserNumber9)
+                _value = CStr(_cat.UserNumber9)
             Case "UserNumber10"
-                _value = CStr(_prod.UserNumber10)
+                _value = CStr(_cat.UserNumber10)
             Case "UserFlag1"
-                _value = CStr(_prod.UserFlag1)
+                _value = CStr(_cat.UserFlag1)
             Case "UserFlag2"
-                _value = CStr(_prod.UserFlag2)
+                _value = CStr(_cat.UserFlag2)
             Case "UserFlag3"
-                _value = CStr(_prod.UserFlag3)
+                _value = CStr(_cat.UserFlag3)
             Case "UserFlag4"
-                _value = CStr(_prod.UserFlag4)
+                _value = CStr(_cat.UserFlag4)
             Case "UserFlag5"
-                _value = CStr(_prod.UserFlag5)
+                _value = CStr(_cat.UserFlag5)
             Case "UserFlag6"
-                _value = CStr(_prod.UserFlag6)
+                _value = CStr(_cat.UserFlag6)
             Case "UserFlag7"
-                _value = CStr(_prod.UserFlag7)
+                _value = CStr(_cat.UserFlag7)
             Case "UserFlag8"
-                _value = CStr(_prod.UserFlag8)
+                _value = CStr(_cat.UserFlag8)
             Case "UserFlag9"
-                _value = CStr(_prod.UserFlag9)
+                _value = CStr(_cat.UserFlag9)
             Case "UserFlag10"
-                _value = CStr(_prod.UserFlag10)
+                _value = CStr(_cat.UserFlag10)
             Case Else
                 Exit Sub
         End Select
-        _EPS = _EPS & Wrap(_value)
+        _ECS = _ECS & Wrap(_value)
     End Sub
 
     Private Function WriteFile(ByVal _Export As KeyedList) As Boolean
@@ -832,9 +820,7 @@ Public Class ImportWizard
     ''' values 1 and Red give the row "1","Red",
     ''' </summary>
     Private Function Wrap(ByVal _string As String) As String
-        Dim _return As String
-        _return = """" & _string & ""","
-        Return _return
+        Return """" & _string & ""","
     End Function
 
 End Class
