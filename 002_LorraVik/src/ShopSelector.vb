@@ -656,14 +656,14 @@ Public Class ShopSelector
         'open xls file
         If OFDXLS.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-            Dim CSVFile As New XLSImport(OFDXLS.FileName)
+            Dim xlsImporter As New XLSImport(OFDXLS.FileName)
 
 
-            If CSVFile.CreatedStatus Then
+            If xlsImporter.CreatedStatus Then
 
-                viewItem = New ListViewItem(CSVFile.GetShopName, 0)
+                viewItem = New ListViewItem(xlsImporter.GetShopName, 0)
 
-                viewItem.Tag = CSVFile.GetFilename
+                viewItem.Tag = xlsImporter.GetFilename
 
                 For Each existingItem As ListViewItem In listViewSelection.Items
 
@@ -852,62 +852,62 @@ Public Class ShopSelector
     End Sub
 
     Private Sub ImportArchive(ByVal _filename As String)
-        Dim infi As New LorraVik.Dialogs.InfoForm("Extracting", "Please Wait", Me)
-        infi.Show()
+        Dim waitForm As New LorraVik.Dialogs.InfoForm("Extracting", "Please Wait", Me)
+        waitForm.Show()
         Application.DoEvents()
 
-        Dim fn As String
+        Dim entryFileName As String
         Dim zip As New ZipFile(_filename)
-        Dim dats As List(Of ZipEntry) = zip.Entries
-        Dim dt As ZipEntry
+        Dim entries As List(Of ZipEntry) = zip.Entries
+        Dim entry As ZipEntry
         Dim start As Integer
-        If dats Is Nothing Then dats = New List(Of ZipEntry)
-        fn = ""
-        Dim nameups As String = ""
-        Dim dfn As Boolean = False
-        For Each dt In dats
-            start = dt.Name.LastIndexOf("\")
-            dt.Name.Substring(0, start)
-            fn = dt.Name.Substring(start + 1)
+        If entries Is Nothing Then entries = New List(Of ZipEntry)
+        entryFileName = ""
+        Dim shopFilePath As String = ""
+        Dim shopFound As Boolean = False
+        For Each entry In entries
+            start = entry.Name.LastIndexOf("\")
+            entry.Name.Substring(0, start)
+            entryFileName = entry.Name.Substring(start + 1)
 
 
-            If fn.StartsWith("sh") And fn.EndsWith(".xml") Then
+            If entryFileName.StartsWith("sh") And entryFileName.EndsWith(".xml") Then
                 'shop
-                nameups = dt.Name
-                dfn = True
+                shopFilePath = entry.Name
+                shopFound = True
                 Exit For
             End If
         Next
 
-        If dfn = True Then
+        If shopFound = True Then
             'ok - dump
             zip.ExtractAll("")
-            Dim uppers As XmlDocumentFragment
-            Dim upd As XmlDocument = New XmlDocument
-            upd.Load(Application.StartupPath + "\config\persist.xml")
-            uppers = upd.CreateDocumentFragment
-            uppers.InnerXml = "<shop>" & nameups & "</shop>"
+            Dim shopFragment As XmlDocumentFragment
+            Dim persistDoc As XmlDocument = New XmlDocument
+            persistDoc.Load(Application.StartupPath + "\config\persist.xml")
+            shopFragment = persistDoc.CreateDocumentFragment
+            shopFragment.InnerXml = "<shop>" & shopFilePath & "</shop>"
 
-            Dim parentNode As XmlNode = upd.SelectSingleNode("/persist/shops")
+            Dim parentNode As XmlNode = persistDoc.SelectSingleNode("/persist/shops")
 
             For Each shopNodeb As XmlNode In parentNode.ChildNodes
 
-                If shopNodeb.InnerText = nameups Then
+                If shopNodeb.InnerText = shopFilePath Then
 
                     parentNode.RemoveChild(shopNodeb)
 
                 End If
 
             Next
-            parentNode.AppendChild(uppers)
-            upd.Save(Application.StartupPath + "\config\persist.xml")
+            parentNode.AppendChild(shopFragment)
+            persistDoc.Save(Application.StartupPath + "\config\persist.xml")
         Else
             'fail
             SFASK.AskQuestion("File does not contain a shop", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End If
         Me.LoadShops()
-        infi.Close()
-        infi = Nothing
+        waitForm.Close()
+        waitForm = Nothing
     End Sub
 End Class
