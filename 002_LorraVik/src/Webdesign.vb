@@ -10,12 +10,12 @@ Public Class WebDesign
     End Sub
     Public Sub Loadsf4(ByVal _htmlString As String, ByVal WrapCategory As String, ByVal ThemeCSS As String)
         ' The link list is built before the editor loads, so links are available from the start.
-        Me.GenerateProducts()
+        Me.BuildLinkList()
         _wrapperclass = WrapCategory
         SF4WebClass1.Loadsf4(_htmlString, WrapCategory, GoApplication.ThemeCSS, GoApplication.ThemeXML)
         SF4WebClass1.Focus()
     End Sub
-    Private Sub GenerateProducts()
+    Private Sub BuildLinkList()
         Dim list As New SF4FckEditor.KeyedList
         Dim counter As Integer = 0
 
@@ -51,7 +51,7 @@ Public Class WebDesign
         ' A tagged node is recorded and its children are still walked. An untagged "Layout Pages"
         ' node is skipped along with its subtree.
         If Not _node.Tag Is Nothing Then
-            GetHTMLNAME(_node)
+            AddNodeLink(_node)
         ElseIf _node.Text = "Layout Pages" Then
             Return
         End If
@@ -59,7 +59,7 @@ Public Class WebDesign
             LoopChildren(node)
         Next
     End Sub
-    Private Sub GetHTMLNAME(ByVal _node As Windows.Forms.TreeNode)
+    Private Sub AddNodeLink(ByVal _node As Windows.Forms.TreeNode)
 
         Dim XMLfile As String = CStr(_node.Tag)
         If XMLfile Is Nothing Then Exit Sub
@@ -71,23 +71,23 @@ Public Class WebDesign
             If XMLfile.StartsWith("sh") Then
                 XMLfile = Nothing
             ElseIf XMLfile.StartsWith("ca") Then
-                XMLfile = Me.RemoveIlleagles(_node.Text.ToString.Replace(" ", "_")) & ".htm"
+                XMLfile = Me.RemoveIllegalChars(_node.Text.Replace(" ", "_")) & ".htm"
                 _catlist.Add(_node.Text, XMLfile)
             ElseIf XMLfile.StartsWith("pr") Then
 
-                XMLfile = Me.RemoveIlleagles(_node.Text.ToString.Replace(" ", "_")) & ".htm"
+                XMLfile = Me.RemoveIllegalChars(_node.Text.Replace(" ", "_")) & ".htm"
                 _Productlist.Add(_node.Text, XMLfile)
             End If
         ElseIf XMLfile.EndsWith(".info") Then
             ' Spaces become underscores, so "About Us" becomes "About_Us.htm".
-            XMLfile = Me.RemoveIlleagles(_node.Text.ToString.Replace(" ", "_")) & ".htm"
+            XMLfile = Me.RemoveIllegalChars(_node.Text.Replace(" ", "_")) & ".htm"
             XMLfile = XMLfile.Replace("home.htm", "index.html")
             _InfoList.Add(_node.Text, XMLfile)
         Else
             XMLfile = Nothing
         End If
     End Sub
-    Friend Function RemoveIlleagles(ByVal filename As String) As String
+    Friend Function RemoveIllegalChars(ByVal filename As String) As String
         If filename.ToUpper.StartsWith("HTTP://") Then
         Else
             ' Any other text has these characters replaced by underscores, so "Tea_&_Cakes?"
