@@ -25,12 +25,12 @@ Module SFASK
     Public Function AskQuestion(ByVal _Message As String, ByVal _caption As String, ByVal _buttons As MessageBoxButtons, ByVal _icon As MessageBoxIcon) As DialogResult
         Return MessageBoxEx.Show(_Message, _caption, _buttons, _icon)
     End Function
-    Public Function AskQuestion(ByVal _Message As String, ByVal _caption As String, ByVal _buttons As MessageBoxButtons, ByVal _icon As MessageBoxIcon, ByVal _defabuttons As MessageBoxDefaultButton) As DialogResult
-        Return MessageBoxEx.Show(_Message, _caption, _buttons, _icon, _defabuttons)
+    Public Function AskQuestion(ByVal _Message As String, ByVal _caption As String, ByVal _buttons As MessageBoxButtons, ByVal _icon As MessageBoxIcon, ByVal _defaultButton As MessageBoxDefaultButton) As DialogResult
+        Return MessageBoxEx.Show(_Message, _caption, _buttons, _icon, _defaultButton)
     End Function
-    Public Function AskQuestion(ByVal _Message As String, ByVal _caption As String, ByVal _buttons As MessageBoxButtons, ByVal _icon As MessageBoxIcon, ByVal _defabuttons As MessageBoxDefaultButton, ByVal _options As MessageBoxOptions) As DialogResult
+    Public Function AskQuestion(ByVal _Message As String, ByVal _caption As String, ByVal _buttons As MessageBoxButtons, ByVal _icon As MessageBoxIcon, ByVal _defaultButton As MessageBoxDefaultButton, ByVal _options As MessageBoxOptions) As DialogResult
         ' This overload alone uses the Windows Forms MessageBox instead of MessageBoxEx, since it
         ' passes MessageBoxOptions through.
-        Return MessageBox.Show(_Message, _caption, _buttons, _icon, _defabuttons, _options)
+        Return MessageBox.Show(_Message, _caption, _buttons, _icon, _defaultButton, _options)
     End Function
 End Module
