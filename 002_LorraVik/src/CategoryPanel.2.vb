@@ -267,8 +267,8 @@ Partial Public Class CategoryPanel
 	End Sub
 
 	Private Sub UpdateHtml()
-		WebControl1.Control()
-		WebControl2.Control()
+		WebControl1.CommitText()
+		WebControl2.CommitText()
 	End Sub
 
 	Public Function ForceSaveCategory(ByVal _closetabs As Boolean) As Boolean
@@ -440,8 +440,8 @@ Partial Public Class CategoryPanel
 	End Sub
 
 	Private Sub SF4_CheckBox_Focus_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles SF4_CheckBox_Focus.GotFocus
-		WebControl1.Control()
-		WebControl2.Control()
+		WebControl1.CommitText()
+		WebControl2.CommitText()
 	End Sub
 
 	''' <summary>

@@ -216,7 +216,7 @@ Public Class InfoPanel
     End Sub
 
     Private Sub UpdateHtml()
-        WebControl1.Control()
+        WebControl1.CommitText()
     End Sub
 
     ''' <summary>
@@ -350,6 +350,6 @@ Public Class InfoPanel
     ''' UpdateHtml.
     ''' </summary>
     Private Sub SF4_CheckBox_Focus_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SF4_CheckBox_Focus.GotFocus
-        WebControl1.Control()
+        WebControl1.CommitText()
     End Sub
 End Class

@@ -420,9 +420,9 @@ Partial Public Class ProductPanel
 #Region "Page heading Button Events"
 
     Private Sub UpdateHtml()
-        WebControl1.Control()
-        WebControl2.Control()
-        WebControl3.Control()
+        WebControl1.CommitText()
+        WebControl2.CommitText()
+        WebControl3.CommitText()
     End Sub
 
 
@@ -705,9 +705,9 @@ Partial Public Class ProductPanel
 
 
     Private Sub SF4_CheckBox_Focus_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles SF4_CheckBox_Focus.GotFocus
-        WebControl1.Control()
-        WebControl2.Control()
-        WebControl3.Control()
+        WebControl1.CommitText()
+        WebControl2.CommitText()
+        WebControl3.CommitText()
     End Sub
 
 #End Region

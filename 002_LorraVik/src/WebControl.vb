@@ -323,7 +323,7 @@ Public Class WebControl
         ' redisplays it through FormatText.
         Me.Innerhtml = sender.text
     End Sub
-    Public Sub Control()
+    Public Sub CommitText()
         ' The checkbox sits at x = -120, outside the visible area. Focusing it only pulls focus
         ' off the text box.
         SF4_CheckBox_Focus.Focus()
