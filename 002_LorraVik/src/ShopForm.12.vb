@@ -78,7 +78,7 @@ Partial Public Class ShopForm
         GoApplication.ShopData.CurrentShopOptions.MinimumOrder = NumMinOrd.Value
         GoApplication.ShopData.CurrentShopOptions.MinimumOrderPrompt = textMinOrder.Text
         GoApplication.ShopData.CurrentShopOptions.EmptyCartPrompt = textEmptyCart.Text
-        GoApplication.ShopData.CurrentShopOptions.BreadCrumbSeperator = textBreadSeperator.Text
+        GoApplication.ShopData.CurrentShopOptions.BreadCrumbSeparator = textBreadSeperator.Text
         GoApplication.ShopData.CurrentShopOptions.UseBreadCrumbs = chkUseBread.Checked
         GoApplication.ShopData.CurrentShopOptions.HomePageName = textHomePage.Text
         GoApplication.ShopData.CurrentShopOptions.UseVoucher = ChkUseVoucher.Checked
@@ -110,7 +110,7 @@ Partial Public Class ShopForm
         NumMinOrd.Value = GoApplication.ShopData.CurrentShopOptions.MinimumOrder
         textMinOrder.Text = GoApplication.ShopData.CurrentShopOptions.MinimumOrderPrompt
         textEmptyCart.Text = GoApplication.ShopData.CurrentShopOptions.EmptyCartPrompt
-        textBreadSeperator.Text = GoApplication.ShopData.CurrentShopOptions.BreadCrumbSeperator
+        textBreadSeperator.Text = GoApplication.ShopData.CurrentShopOptions.BreadCrumbSeparator
         chkUseBread.Checked = GoApplication.ShopData.CurrentShopOptions.UseBreadCrumbs
         textHomePage.Text = GoApplication.ShopData.CurrentShopOptions.HomePageName
         ChkUseVoucher.Checked = GoApplication.ShopData.CurrentShopOptions.UseVoucher

@@ -28,7 +28,7 @@ Public Class ShopOptions
         _ShopOption.MinimumOrder = NumMinOrd.Value
         _ShopOption.MinimumOrderPrompt = textMinOrder.Text
         _ShopOption.EmptyCartPrompt = textEmptyCart.Text
-        _ShopOption.BreadCrumbSeperator = textBreadSeperator.Text
+        _ShopOption.BreadCrumbSeparator = textBreadSeperator.Text
         _ShopOption.UseBreadCrumbs = chkUseBread.Checked
         _ShopOption.HomePageName = textHomePage.Text
     End Sub
@@ -44,7 +44,7 @@ Public Class ShopOptions
         NumMinOrd.Value = _ShopOption.MinimumOrder
         textMinOrder.Text = _ShopOption.MinimumOrderPrompt
         textEmptyCart.Text = _ShopOption.EmptyCartPrompt
-        textBreadSeperator.Text = _ShopOption.BreadCrumbSeperator
+        textBreadSeperator.Text = _ShopOption.BreadCrumbSeparator
         chkUseBread.Checked = _ShopOption.UseBreadCrumbs
         textHomePage.Text = _ShopOption.HomePageName
     End Sub

@@ -17,7 +17,7 @@ Public Class ShopOptionClass
     ''' <summary>
     ''' The property setter ignores an empty string, so the separator can never be made blank.
     ''' </summary>
-    Private _BreadCrumbSeperator As String = ">"
+    Private _BreadCrumbSeparator As String = ">"
     Private _useBreadCrumbs As Boolean = True
     Private _HomePageName As String = "home"
     Private _ReloadPage As Boolean = False
@@ -194,15 +194,15 @@ Public Class ShopOptionClass
         End Set
     End Property
 
-    Friend Property BreadCrumbSeperator() As String
+    Friend Property BreadCrumbSeparator() As String
         Get
-            Return _BreadCrumbSeperator
+            Return _BreadCrumbSeparator
         End Get
         Set(ByVal Value As String)
             ' An empty value is ignored and the previous separator is kept, so a blank
             ' BreadCrumbSep attribute leaves ">" or the last value set.
             If Value <> "" Then
-                _BreadCrumbSeperator = Value
+                _BreadCrumbSeparator = Value
             End If
         End Set
     End Property
@@ -322,7 +322,7 @@ Public Class ShopOptionClass
             End If
             attribute = _myNode.Attributes.GetNamedItem("BreadCrumbSep")
             If attribute IsNot Nothing Then
-                BreadCrumbSeperator = attribute.Value
+                BreadCrumbSeparator = attribute.Value
             End If
             attribute = _myNode.Attributes.GetNamedItem("usebreadcrumbs")
             If attribute IsNot Nothing Then
@@ -462,7 +462,7 @@ Public Class ShopOptionClass
         _inNode.Attributes.Append(myAttribute)
 
         myAttribute = doc.CreateAttribute("BreadCrumbSep")
-        myAttribute.Value = BreadCrumbSeperator
+        myAttribute.Value = BreadCrumbSeparator
         _inNode.Attributes.Append(myAttribute)
 
         myAttribute = doc.CreateAttribute("usebreadcrumbs")

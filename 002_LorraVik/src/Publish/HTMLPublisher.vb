@@ -2839,7 +2839,7 @@ Friend Class HTMLPublisher
         Dim hTail As String
         Dim textString As String
         Dim FileNode As TreeNode
-        Dim hSep As String = " " & GoApplication.ShopData.CurrentShopOptions.BreadCrumbSeperator & " "
+        Dim hSep As String = " " & GoApplication.ShopData.CurrentShopOptions.BreadCrumbSeparator & " "
         'Validate the seperator incase it contains a special htmlChar
         ValidateHTML(hSep)
         hTop = "<span class=""breadcrumb"">"

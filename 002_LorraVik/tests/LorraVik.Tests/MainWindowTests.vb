@@ -166,7 +166,7 @@ Public Class MainWindowTests
         Dim sd As New ShopData(file)
         Assert.Equal("Saved|2|Title|Desc|tea, pots|www.saved.example|/pictures|150|Y| / ",
                      String.Join("|", sd.GetName, sd.GetCurrency, sd.GetMetaTitle, sd.GetMetadescription, sd.GetKeywords, sd.webaddress,
-                                 sd.GetDefaultImagePath, sd.GetThumbx, sd.GetThumbAspect, sd.CurrentShopOptions.BreadCrumbSeperator))
+                                 sd.GetDefaultImagePath, sd.GetThumbx, sd.GetThumbAspect, sd.CurrentShopOptions.BreadCrumbSeparator))
         f = OpenShopForm(file)
         Try
             Assert.Equal("Saved|€|150|True", f.text_name.Text & "|" & f.combo_currency.Text & "|" & f.up_down_thumbx.Value & "|" & f.Radimageheight.Checked)
