@@ -598,7 +598,7 @@ Partial Public Class ShopForm
         End If
     End Sub
     Private Sub button_splice_price_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_splice_price.Click
-        Dim window_splice As New WeightManagenent
+        Dim window_splice As New WeightManagement
         ' A zone must be selected; SelectedIndices.Item(0) throws when none is.
         Dim zone As ZoneDetails = GoApplication.ShopData.getZoneByIndex(list_zones.SelectedIndices.Item(0))
         window_splice.setup(zone.GetItemSplice, "per item", zone.getFixedPrice, zone.isItemSpliced)
@@ -613,7 +613,7 @@ Partial Public Class ShopForm
         UpdateZoneList()
     End Sub
     Private Sub button_splice_cart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_splice_cart.Click
-        Dim window_splice As New WeightManagenent
+        Dim window_splice As New WeightManagement
         Dim zone As ZoneDetails = GoApplication.ShopData.getZoneByIndex(list_zones.SelectedIndices.Item(0))
         window_splice.setup(zone.GetBasketSplice, "per cart", zone.getPerBasket, zone.isBasketSpliced)
         If window_splice.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -625,7 +625,7 @@ Partial Public Class ShopForm
         UpdateZoneList()
     End Sub
     Private Sub button_splice_percentage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_splice_percentage.Click
-        Dim window_splice As New WeightManagenent
+        Dim window_splice As New WeightManagement
         Dim zone As ZoneDetails = GoApplication.ShopData.getZoneByIndex(list_zones.SelectedIndices.Item(0))
         ' Percentage tiers pass False for the spliced flag and never read it back from the dialog.
         window_splice.setup(zone.GetPercSplice, "per percentage", zone.getPercentRate, False)
@@ -636,7 +636,7 @@ Partial Public Class ShopForm
         UpdateZoneList()
     End Sub
     Private Sub button_splice_weight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_splice_weight.Click
-        Dim window_splice As New WeightManagenent
+        Dim window_splice As New WeightManagement
         Dim zone As ZoneDetails = GoApplication.ShopData.getZoneByIndex(list_zones.SelectedIndices.Item(0))
         ' Weight tiers always pass True for the spliced flag, and the dialog's flag is not stored.
         window_splice.setup(zone.GetWeightSplice, "per weight", zone.getPerWeight, True)
@@ -649,7 +649,7 @@ Partial Public Class ShopForm
         UpdateZoneList()
     End Sub
     Private Sub button_splice_Cartweight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_splice_Cartweight.Click
-        Dim window_splice As New WeightManagenent
+        Dim window_splice As New WeightManagement
         Dim zone As ZoneDetails = GoApplication.ShopData.getZoneByIndex(list_zones.SelectedIndices.Item(0))
         window_splice.setup(zone.GetCartWeightSplice, "per cart weight", zone.getPerCartWeight, True)
         If window_splice.ShowDialog = Windows.Forms.DialogResult.OK Then

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class WeightManagenent
+Partial Class WeightManagement
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
     'Form overrides dispose to clean up the component list.
@@ -169,7 +169,7 @@ Partial Class WeightManagenent
         Me.ColumnValue.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.ColumnValue.Width = 174
         '
-        'WeightManagenent
+        'WeightManagement
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -181,7 +181,7 @@ Partial Class WeightManagenent
         Me.Controls.Add(Me.labeldefault)
         Me.Controls.Add(Me.DictionaryEdit)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
-        Me.Name = "WeightManagenent"
+        Me.Name = "WeightManagement"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.SF4_GroupBox1.ResumeLayout(False)
         CType(Me.SF4_NumericUpDown1, System.ComponentModel.ISupportInitialize).EndInit()

@@ -1,4 +1,4 @@
-Public Class WeightManagenent
+Public Class WeightManagement
 
     Sub New()
         '
