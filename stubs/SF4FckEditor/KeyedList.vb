@@ -3,7 +3,7 @@
 '
 ' It is declared inside a module on purpose. VB finds a type nested in a module by its qualified
 ' name (SF4FckEditor.KeyedList, as WebDesign writes it), but for a bare name it prefers a type
-' that an imported namespace holds directly. ProductPanel.3.vb imports both SF4FckEditor and
+' that an imported namespace holds directly. ProductPanel.OptionsAndCommands.vb imports both SF4FckEditor and
 ' PelradexLibrary.Collections and writes a bare KeyedList, which so stays PelradexLibrary's.
 
 Public Module FckLists

@@ -221,7 +221,7 @@ Public Class ShopsTests
         Dim name As String = Unique("Gone")
         Dim file As String = Listed(NewShop(name))
         Dim folder As String = Path.GetDirectoryName(Path.GetDirectoryName(file.Replace("\", "/")))
-        GoApplication.Shopform = Nothing ' as before the first tree fill sets it (ShopForm.7.vb:381)
+        GoApplication.Shopform = Nothing ' as before the first tree fill sets it (timerPopulateShopItems_Tick)
         Try
             InSelector(form, Sub(sel)
                                  Dim list As ListView = sel.listViewSelection

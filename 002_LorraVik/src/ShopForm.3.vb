@@ -1,4 +1,0 @@
-Partial Public Class ShopForm
-    Inherits SF4BaseForm
-
-End Class
