@@ -4,7 +4,7 @@ Imports LorraVik.Classes
 ''' <summary>
 ''' Opens the main window as My.Application does (its default instance, shown: ShopForm_Load runs and
 ''' its expiry check shows the notice), then takes the steps of ShopForm_Load's Else branch, so the
-''' tests start behind the check, as JOBS.md says.
+''' tests start behind the check.
 ''' </summary>
 Friend Module ShopFormHarness
 
