@@ -2,7 +2,7 @@
 # Builds the whole solution and runs the tests under Mono and Xvfb. Prints "N passed, N failed".
 set -uo pipefail
 cd "$(dirname "$0")"
-out=002_LorraVik/tests/LorraVik.Tests/bin/Release/net48
+out=LorraVik/tests/LorraVik.Tests/bin/Release/net48
 rm -f "$out/config/persist.xml"   # the tests change it: each run starts from the shipped one
 dotnet build LorraVik.sln -c Release -nologo -v:q -clp:ErrorsOnly || exit 1
 # The runner is copied beside the tests, so that Application.StartupPath is the folder that holds
