@@ -464,9 +464,8 @@ Public Class CategoryData
 
     ''' <summary>
     ''' Save reloads the file from disk and overwrites only the fields this class manages, so any
-    ''' other elements and attributes in the file survive. The file must already have the altinc
-    ''' attribute and the three meta elements, which Create writes. If one is missing, this method
-    ''' throws before anything is saved.
+    ''' other elements and attributes in the file survive. The altinc attribute and the three meta
+    ''' elements, which Create writes, are added here when the file lacks them.
     ''' </summary>
     Friend Sub Save()
         Dim xmldoc As XmlDocument
@@ -476,7 +475,11 @@ Public Class CategoryData
         xmldoc.Load(myPath & "\" & myFilename)
         Dim rootnode As XmlNode = xmldoc.DocumentElement
         rootnode.Attributes.GetNamedItem("name").Value = GetName()
-        rootnode.Attributes.GetNamedItem("altinc").Value = AltIncFile
+        CType(rootnode, XmlElement).SetAttribute("altinc", AltIncFile)
+        If rootnode.SelectSingleNode("/category/meta") Is Nothing Then rootnode.AppendChild(xmldoc.CreateElement("meta"))
+        For Each metaName As String In New String() {"title", "description", "keywords"}
+            If rootnode.SelectSingleNode("/category/meta/" & metaName) Is Nothing Then rootnode.SelectSingleNode("/category/meta").AppendChild(xmldoc.CreateElement(metaName))
+        Next
         rootnode.SelectSingleNode("/category/meta/title").InnerText = GetMetaTitle()
         rootnode.SelectSingleNode("/category/meta/description").InnerText = GetMetadescription()
         rootnode.SelectSingleNode("/category/meta/keywords").InnerText = GetKeywords()
