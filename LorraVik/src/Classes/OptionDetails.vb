@@ -94,12 +94,16 @@ Namespace Classes
                     Excluded = aNode.Value = "1"
                 End If
 
-                ' Each child needs both name and price attributes. A child without them throws and
-                ' ends the loading.
+                ' Each child needs both name and price attributes. A child without them is skipped
+                ' and the loading goes on.
                 For Each _nNode As XmlNode In _myNode.ChildNodes
                     'These nodes will be Options of this Optionset
-                    Dim nameString As String = _nNode.Attributes.GetNamedItem("name").Value
-                    Dim priceString As String = _nNode.Attributes.GetNamedItem("price").Value
+                    If _nNode.Attributes Is Nothing Then Continue For
+                    Dim nameNode As XmlNode = _nNode.Attributes.GetNamedItem("name")
+                    Dim priceNode As XmlNode = _nNode.Attributes.GetNamedItem("price")
+                    If nameNode Is Nothing OrElse priceNode Is Nothing Then Continue For
+                    Dim nameString As String = nameNode.Value
+                    Dim priceString As String = priceNode.Value
                     Options.Add(nameString, priceString)
                 Next
 
