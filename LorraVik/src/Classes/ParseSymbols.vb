@@ -7,8 +7,8 @@ Namespace Classes
 
         '_______________DON'T THINK THIS IS STILL NEEDED___________________________
 
-        Dim symbolsIn As KeyedList
-        Dim symbolsOut As KeyedList
+        Dim symbolsIn As New KeyedList
+        Dim symbolsOut As New KeyedList
         Friend Shared beenHere As Boolean = False
 
 
@@ -21,16 +21,19 @@ Namespace Classes
             Dim oneLine As String = ""
             Dim symbol As String
 
-            While oneLine <> sr.ReadLine()
+            oneLine = sr.ReadLine()
+            While Not String.IsNullOrEmpty(oneLine)
                 If oneLine.StartsWith("==========") = False Then
 
                 End If
+                oneLine = sr.ReadLine()
             End While
 
 
             'so start just a data grab then later we can load a shop file
 
-            While oneLine <> sr.ReadLine
+            oneLine = sr.ReadLine()
+            While Not String.IsNullOrEmpty(oneLine)
                 'till EOF
                 'add symbol
                 'send char
@@ -39,6 +42,7 @@ Namespace Classes
                 oneLine = oneLine.Remove(0, oneLine.LastIndexOf(",") + 1)
                 symbolsOut.Add(oneLine.Substring(0, oneLine.IndexOf(",")), "")
 
+                oneLine = sr.ReadLine()
             End While
 
             For Each _entry As DictionaryEntry In symbolsIn
@@ -63,12 +67,12 @@ Namespace Classes
         End Function
 
         ''' <summary>
-        ''' Returns the stored value that equals _char, or an empty string when none matches.
+        ''' Returns the key whose stored value equals _char, or an empty string when none matches.
         ''' </summary>
         Friend Function ParseOutCharacters(ByVal _char As Char, ByVal _inString As String) As String
             For Each _entry As DictionaryEntry In symbolsIn
-                If _entry.Value.Equals(_char) Then
-                    Return _entry.Value.ToString
+                If _entry.Value.Equals(_char.ToString()) Then
+                    Return _entry.Key.ToString
                 End If
             Next
             Return ""
