@@ -322,18 +322,18 @@ Namespace Classes
         End Sub
 
         ''' <summary>
-        ''' Builds a "weight" element with "limit" and "price" attributes in myDoc. It is called
+        ''' Builds a "weight" element with "key" and "value" attributes in myDoc. It is called
         ''' only by the "maintain" upgrade in populateMe.
         ''' </summary>
         Private Function createWeight(ByVal _weight As String, ByVal _price As String) As Xml.XmlNode
             Dim _node As Xml.XmlNode
             _node = myDoc.CreateElement("weight")
             Dim newAtt As Xml.XmlAttribute
-            newAtt = myDoc.CreateAttribute("limit")
+            newAtt = myDoc.CreateAttribute("key")
             newAtt.Value = _weight
             _node.Attributes.Append(newAtt)
 
-            newAtt = myDoc.CreateAttribute("price")
+            newAtt = myDoc.CreateAttribute("value")
             newAtt.Value = _price
             _node.Attributes.Append(newAtt)
             Return _node
