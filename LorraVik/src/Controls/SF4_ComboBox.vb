@@ -31,7 +31,7 @@ Public Class SF4_ComboBox
             Return _oldtext
         End Get
     End Property
-    Private _oldindex As Integer = 0
+    Private _oldindex As Integer = -1
     Public ReadOnly Property OldIndex() As Integer
         Get
             Return _oldindex
