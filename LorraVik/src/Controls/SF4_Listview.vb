@@ -27,7 +27,14 @@ Public Class SF4_Listview
     ''' </summary>
     ''' <remarks></remarks>
     Public isDirty As Boolean = False
-    Public HideSelection As Boolean = False
+    Public Shadows Property HideSelection() As Boolean
+        Get
+            Return MyBase.HideSelection
+        End Get
+        Set(ByVal value As Boolean)
+            MyBase.HideSelection = value
+        End Set
+    End Property
     ''' <summary>
     ''' Value that states if control's value is or not VALID, performing validation process.
     ''' </summary>
