@@ -15,6 +15,9 @@ Namespace Dialogs
         Private WithEvents buttonCancel As LorraVik.Controls.SF4_Button
 
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
             MyBase.Dispose(disposing)
         End Sub
 
@@ -105,7 +108,7 @@ Namespace Dialogs
             Me.buttonCancel.Location = New System.Drawing.Point(200, 99)
             Me.buttonCancel.Name = "buttonCancel"
             Me.buttonCancel.OnPanel = False
-            Me.buttonCancel.Size = New System.Drawing.Size(0, 0)
+            Me.buttonCancel.Size = New System.Drawing.Size(80, 24)
             Me.buttonCancel.TabIndex = 141
             Me.buttonCancel.text = "&Cancel"
             '
