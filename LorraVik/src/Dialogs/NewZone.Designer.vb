@@ -11,6 +11,9 @@ Namespace Dialogs
         Private components As System.ComponentModel.IContainer
 
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
             MyBase.Dispose(disposing)
         End Sub
 
