@@ -12,6 +12,9 @@ Namespace Dialogs
         Private label_name As System.Windows.Forms.Label
 
         Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
             MyBase.Dispose(disposing)
         End Sub
         Private Sub InitializeComponent()
