@@ -14,6 +14,9 @@ Namespace Dialogs.ShowOnce
 
         Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
 
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
             MyBase.Dispose(disposing)
 
         End Sub
