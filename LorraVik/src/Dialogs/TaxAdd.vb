@@ -1,5 +1,6 @@
 Imports SF4Library
 Imports System.Text
+Imports System.Globalization
 Imports LorraVik.Controls
 
 Namespace Dialogs
@@ -48,6 +49,7 @@ Public Class TaxAdd
 
         ' Ensure the KeyEventArgs object is not null
         If Myname.Text = "" OrElse args Is Nothing Then
+            If Myname.Text = "" Then errorProvider1.SetError(Myname, "Tax add")
             okButton.Enabled = False
             updateButton.Enabled = False
             Return
@@ -78,6 +80,7 @@ Public Class TaxAdd
             ' Quote characters exist within the string, so
             ' disable the buttons until only valid characters 
             ' exist within the input.
+            errorProvider1.SetError(Myname, "Tax add")
             okButton.Enabled = False
             updateButton.Enabled = False
         End If
@@ -182,7 +185,7 @@ Public Class TaxAdd
             End If
             sb.Append(arr(1).Substring(0, 2))
         End If
-        rate.Value = Decimal.Parse(sb.ToString())
+        rate.Value = Decimal.Parse(sb.ToString(), If(arr.GetUpperBound(0) = 1, CultureInfo.InvariantCulture, CultureInfo.CurrentCulture))
         ' okButton and updateButton share one location, and okButton sits on top because it was
         ' added to the panel first. This call brings Update to the front.
         Me.updateButton.BringToFront()
