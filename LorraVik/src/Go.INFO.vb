@@ -36,7 +36,7 @@ Module GoInfo
         ' On success the overload makes the returned entry current, so the panel is attached to
         ' that entry.
         GetInfo = GetInfo(_XMLFileName)
-        _CurrentInfo.SetPanel(_Panel)
+        If GetInfo IsNot Nothing Then GetInfo.SetPanel(_Panel)
     End Function
 
     Public Function GetInfo(ByVal _XMLFileName As String) As InfoData
@@ -110,7 +110,7 @@ Module GoInfo
                             ' asked.
                             Return False
                         Else
-                            If _closetabs Then DestroyMe(_tempInfo)
+                            If _closetabs Then DestroyConnection(_tempInfo.GetFileName)
                         End If
                     Catch ex As Exception
 
@@ -165,6 +165,7 @@ Module GoInfo
             GoApplication.DotNetBar.Bars.Item("Bar2").Items.Item(_tempinfo.GetBarName).Visible = False
             GoApplication.DotNetBar.Bars.Item("Bar2").Items.Remove(_tempinfo.GetBarName)
         Catch ex As Exception
+            If _tempinfo Is Nothing Then Exit Try
             For Each _bar In GoApplication.DotNetBar.Bars
                 If _bar.items IsNot Nothing Then
                     For Each _baritem In _bar.items
