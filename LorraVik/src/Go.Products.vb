@@ -34,9 +34,9 @@ Module GoProducts
 #Region "PRODUCT Load and Save"
     Function GetProduct(ByVal _XMLFileName As String, ByRef _Panel As ProductPanel) As Classes.ProductData
         ' _Panel is passed ByRef but never reassigned here. It is attached to the entry the lookup
-        ' made current.
+        ' returned, if any.
         GetProduct = GetProduct(_XMLFileName)
-        _CurrentProduct.SetPanel(_Panel)
+        If GetProduct IsNot Nothing Then GetProduct.SetPanel(_Panel)
     End Function
 
     Function GetProduct(ByVal _XMLFileName As String) As Classes.ProductData
@@ -97,7 +97,7 @@ Module GoProducts
                             ' swallowed below leave the result True.
                             Return False
                         Else
-                            If _closetabs Then DestroyMe(_tempProduct)
+                            If _closetabs Then DestroyConnection(_tempProduct.GetFileName)
                         End If
                     Catch ex As Exception
 
