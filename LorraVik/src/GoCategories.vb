@@ -36,7 +36,9 @@ Module GoCategories
         Dim _Newcategorydata As Classes.CategoryData = GetCategory(_XMLFileName)
         ' A successful GetCategory makes the returned category current, so the panel is attached
         ' to it.
-        _CurrentCategory.SetPanel(_Panel)
+        If _Newcategorydata IsNot Nothing Then
+            _Newcategorydata.SetPanel(_Panel)
+        End If
         Return _Newcategorydata
     End Function
     Public Function GetCategory(ByVal _XMLFileName As String) As Classes.CategoryData
@@ -116,7 +118,7 @@ Module GoCategories
                             Return False
                         Else
                             If _closetabs = True Then
-                                DestroyMe(_catdata)
+                                DestroyConnection(_catdata.GetFileName(True))
                             End If
                         End If
                     Catch ex As Exception
@@ -190,6 +192,7 @@ Module GoCategories
         Catch ex As Exception
             ' If removing from "Bar2" fails, searches all bars for one named after the category
             ' and removes that bar. Exit Try leaves both loops.
+            If _categoryData Is Nothing Then Exit Try
             For Each _bar In GoApplication.DotNetBar.Bars
                 If _bar.items IsNot Nothing Then
                     For Each _item In _bar.items
