@@ -76,7 +76,7 @@ Class Language
             ' The error texts come from the errors file through the shared instance, which
             ' replaces that instance's cached document.
             Dim caption As String = SF4BaseForm.languageClass.GetXmlNodeText("/language/button_text_tag_error", "errors", "caption")
-            Dim content As String = SF4BaseForm.languageClass.GetXmlNodeText("/language/xml_node_error", "errors", "content")
+            Dim content As String = SF4BaseForm.languageClass.GetXmlNodeText("/language/button_text_tag_error", "errors", "content")
             content = content.Replace("PARSEBUTTON", _key)
             SFASK.AskQuestion(content, caption, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             returnString = "Error - " & _key
@@ -114,6 +114,9 @@ Class Language
                 returnString = workingXmlDoc.DocumentElement.SelectSingleNode(_xmlPath).Attributes.GetNamedItem(_attr).Value
             End If
         Catch ex As Exception
+            If _xmlPath = "/language/xml_node_error" AndAlso _source = "errors" Then
+                Return "Error - " & _xmlPath
+            End If
             Dim caption As String = SF4BaseForm.languageClass.GetXmlNodeText("/language/xml_node_error", "errors", "caption")
             Dim content As String = SF4BaseForm.languageClass.GetXmlNodeText("/language/xml_node_error", "errors", "content")
             content = content.Replace("PARSENODE", _xmlPath)
