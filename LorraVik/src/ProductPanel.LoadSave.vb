@@ -303,6 +303,13 @@ Partial Public Class ProductPanel
 
         Dim pid As String
 
+        combo_related_1.Items.Clear()
+        combo_related_2.Items.Clear()
+        combo_related_3.Items.Clear()
+        combo_related_4.Items.Clear()
+        combo_related_5.Items.Clear()
+        combo_related_6.Items.Clear()
+
         ' Each of the six combos gets the same list in the same order, so one lookup value finds
         ' its match in each of them.
         For Each pid In GoApplication.AllProducts.Values
