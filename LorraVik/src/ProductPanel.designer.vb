@@ -12,6 +12,8 @@ Partial Class ProductPanel
             Product = Nothing
             Me.Controls.Remove(RibbonControl2)
             Me.Controls.Remove(Bar4)
+            If RibbonControl2 IsNot Nothing Then RibbonControl2.Dispose()
+            If Bar4 IsNot Nothing Then Bar4.Dispose()
             RibbonControl2 = Nothing
             Bar4 = Nothing
             Try
