@@ -12,10 +12,15 @@ Partial Public Class PublishForm
     Private connectionGreen As String
     Private iconList As New ImageList
     ''' <summary>
-    ''' Directory levels below the starting folder. It is the one counter for both lists: local and
-    ''' remote navigation both change it, and the ".." row and the Back button depend on it.
+    ''' Directory levels below the starting remote folder. Remote navigation changes it, and the
+    ''' remote ".." row depends on it.
     ''' </summary>
     Private depth As Integer = 0
+    ''' <summary>
+    ''' Directory levels below the shop web folder. Local navigation changes it, and the local ".."
+    ''' row and the Back button depend on it.
+    ''' </summary>
+    Private localDepth As Integer = 0
     Private publishThread As System.Threading.Thread
     Private connectionThread As System.Threading.Thread
     Private ShopWebPath As String = ""
@@ -137,7 +142,7 @@ Partial Public Class PublishForm
 
             Dim item As ListViewItem = Nothing
             Dim info As New System.IO.DirectoryInfo(_location)
-            If depth <> 0 Then
+            If localDepth <> 0 Then
                 item = Me.list_view_local.Items.Add("..")
                 item.ImageIndex = 0
                 item.SubItems.Add("Directory")
@@ -203,8 +208,9 @@ Partial Public Class PublishForm
             Next
         Catch ex As Exception
 
+        Finally
+            Me.list_view_local.EndUpdate()
         End Try
-        Me.list_view_local.EndUpdate()
 
     End Sub
 
@@ -299,6 +305,8 @@ Partial Public Class PublishForm
             SFASK.AskQuestion("Connected", "FTP Connection", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             Exit Sub
         Catch ex As Exception
+            Me.list_view_remote.EndUpdate()
+            SendMessage("CLOSEDIALOG")
             SFASK.AskQuestion(ex.Message)
         End Try
 
@@ -316,14 +324,14 @@ Partial Public Class PublishForm
             If item.Text.Equals("..") Then
                 ' Cuts the last "\" segment. For example "C:\shopweb\images" becomes "C:\shopweb".
                 path = path.Substring(0, path.LastIndexOf("\"))
-                depth -= 1
+                localDepth -= 1
             Else
                 path &= "\" & item.Text
-                depth += 1
+                localDepth += 1
             End If
 
             Me.FillLocalView(path)
-            Me.Button_up_local.Enabled = (depth > 0)
+            Me.Button_up_local.Enabled = (localDepth > 0)
 
         Else
             Try
@@ -415,8 +423,8 @@ Partial Public Class PublishForm
             End If
 
             Me.FillRemoteView(path)
-            ' Remote navigation also sets the local Back button, because both views share depth.
-            Me.Button_up_local.Enabled = (depth > 0)
+            ' The local Back button follows the local depth only.
+            Me.Button_up_local.Enabled = (localDepth > 0)
 
         End If
 
@@ -478,7 +486,8 @@ Partial Public Class PublishForm
                                                        GoApplication.ShopData.GetFTPPassive)
             UploadDirectories(_ftp, localpath, ftppath)
         Catch ex As Exception
-
+            SendMessage("CLOSEDIALOG")
+            SFASK.AskQuestion(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ' Runs whether or not the upload finished, so the list shows what actually reached the
         ' server.
@@ -506,7 +515,7 @@ Partial Public Class PublishForm
     End Sub
 
     ''' <summary>
-    ''' Back depends on ".." being item 0, which only holds while depth is not 0. It selects that
+    ''' Back depends on ".." being item 0, which only holds while localDepth is not 0. It selects that
     ''' row and reuses the double-click handler.
     ''' </summary>
     Private Sub button_up_local_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button_up_local.Click
@@ -516,8 +525,10 @@ Partial Public Class PublishForm
 
 
     Private Sub button_refresh_local_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonRefresh.Click
-        ' Needs a Tag set by an earlier successful FillLocalView.
-        Me.FillLocalView(Me.list_view_local.Tag.ToString)
+        ' Uses the shop web folder until an earlier successful FillLocalView sets the Tag.
+        Dim path As String = ShopWebPath
+        If Me.list_view_local.Tag IsNot Nothing Then path = Me.list_view_local.Tag.ToString
+        Me.FillLocalView(path)
     End Sub
 
 
