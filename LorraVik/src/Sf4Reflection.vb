@@ -172,7 +172,7 @@ Module Sf4Reflection
             'returns local property from the Receiver
             CurrentSndrProp = DimensionsParentType.GetProperty(PropertyName)
             'first check the type of the propertyName
-            If DimensionsPropertyValue = Nothing Then
+            If DimensionsPropertyValue Is Nothing Then
                 TypeForAssignment = CurrentSndrProp.PropertyType
             Else
                 TypeForAssignment = DimensionsPropertyValue.GetType
