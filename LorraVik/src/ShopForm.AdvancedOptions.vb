@@ -41,9 +41,9 @@ Partial Public Class ShopForm
 
                 ' If the user cancels the save prompt, the exclude flag is left unchanged.
                 If Not GoProducts.GetPanel(path).AskSave(True) Then
+                    GoApplication.LoadingComplete = True
                     Exit Sub
                 End If
-                GoApplication.LoadingComplete = True
                 ' The open panel is closed only after it has saved or discarded its edits, before
                 ' the product data is read.
                 GoProducts.DestroyPanel(path)
