@@ -265,7 +265,7 @@ Partial Public Class ShopForm
 
                 Edit()
                 lv.Text = form_option_edit.getName()
-                lv.SubItems(1).Text = form_option_edit.getAdjustment()
+                lv.SubItems(1).Text = ShopHelper.Decimalise2Places(form_option_edit.getAdjustment())
             End If
             form_option_edit.Dispose()
         End If
@@ -319,6 +319,9 @@ Partial Public Class ShopForm
             For Each lv As ListViewItem In Me.list_zones.Items
                 If lv.Text = newName Then
                     val = SFASK.AskQuestion("Zone name error, already exists", "Zone Error", MessageBoxButtons.RetryCancel, MessageBoxIcon.Stop)
+                    If val = Windows.Forms.DialogResult.Retry Then
+                        button_zone_add_Click(Nothing, Nothing)
+                    End If
                     Exit Sub
                 End If
             Next
@@ -370,7 +373,7 @@ Partial Public Class ShopForm
 
             For Each l As ListViewItem In Me.list_zones.Items
 
-                If l.Text = newName Then
+                If l.Text = newName AndAlso l IsNot Me.list_zones.SelectedItems(0) Then
                     val = SFASK.AskQuestion("Zone name error, already exists", "Zone Error", MessageBoxButtons.RetryCancel, MessageBoxIcon.Stop)
                     If val = Windows.Forms.DialogResult.Retry Then
                         ' Retry reopens the dialog with the selected zone's current name; each
