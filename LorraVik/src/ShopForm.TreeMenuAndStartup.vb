@@ -392,6 +392,9 @@ Partial Public Class ShopForm
     Private Sub _backgroundEditor_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _backgroundEditor.RunWorkerCompleted
         ' The reference is cleared once the work has finished, and the worker is disposed after
         ' it.
+        If e.Error IsNot Nothing Then
+            SFASK.AskQuestion(e.Error.Message, "Editor Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
         _Editor = Nothing
         _backgroundEditor.Dispose()
     End Sub
@@ -557,7 +560,8 @@ Partial Public Class ShopForm
         If startupkey Is Nothing Then
             ' If the key is absent it is created under Software, then reopened as writable.
             startupkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software", True)
-            startupkey.CreateSubKey("PelraDex")
+            startupkey.CreateSubKey("PelraDex").Close()
+            startupkey.Close()
             startupkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\PelraDex", True)
         End If
         ' The path is written on every load, so it follows the program if it is moved.
