@@ -59,8 +59,9 @@ Partial Public Class ShopForm
     ''' <param name="_shXmlFile">The file to load</param>
     ''' <remarks></remarks>
     Friend Sub LoadShop(ByVal _shXmlFile As String)
-        ' Open work is saved or closed before currentXmlFile points at the new shop.
-        TidyShop()
+        ' Open work is saved or closed before currentXmlFile points at the new shop. A Cancel
+        ' keeps the open shop.
+        If Not TidyShop() Then Exit Sub
 
         currentXmlFile = _shXmlFile
 
