@@ -467,7 +467,7 @@ Partial Public Class ShopForm
             ElseIf node.Text.Equals("Layout Pages") Then
                 treeViewMain.ContextMenuStrip = ContextMenuStrip1
 
-            ElseIf node.Tag.ToString.EndsWith("info") Then ' this is the default
+            ElseIf _tag.EndsWith("info") Then ' this is the default
                 DeleteToolStripMenuItem.Image = My.Resources.info_page
                 treeViewMain.ContextMenuStrip = TreeMenu
             End If
@@ -565,6 +565,7 @@ Partial Public Class ShopForm
                             _sr.Close()
                             LoadInfo(_info)
                         Catch ex As Exception
+                            If _sw IsNot Nothing Then _sw.Close()
                             SFASK.AskQuestion("Cannot Find File", "The file " & _info & " does not exist")
                         End Try
                     Else
@@ -576,6 +577,7 @@ Partial Public Class ShopForm
                             _sr.Close()
                             LoadInfo(_info)
                         Catch ex As Exception
+                            If _sw IsNot Nothing Then _sw.Close()
                             SFASK.AskQuestion("Cannot Find File", "The file " & _info & " does not exist")
                         End Try
 
