@@ -193,6 +193,13 @@ Public Class ShopWizard
 
         If isNewShop Then
 
+            If text_shop_name.Text.Trim.Equals("") Then
+                SFASK.AskQuestion("Please enter a shop name", "Shop Name", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                text_shop_name.Focus()
+                e.Cancel = True
+                Exit Sub
+            End If
+
             shopPath = SF4_Filelocation.Text & text_shop_name.Text
 
             'Create the directory
