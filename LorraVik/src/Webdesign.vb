@@ -12,12 +12,15 @@ Public Class WebDesign
         ' The link list is built before the editor loads, so links are available from the start.
         Me.BuildLinkList()
         _wrapperclass = WrapCategory
-        SF4WebClass1.Loadsf4(_htmlString, WrapCategory, GoApplication.ThemeCSS, GoApplication.ThemeXML)
+        SF4WebClass1.Loadsf4(_htmlString, WrapCategory, ThemeCSS, GoApplication.ThemeXML)
         SF4WebClass1.Focus()
     End Sub
     Private Sub BuildLinkList()
         Dim list As New SF4FckEditor.KeyedList
         Dim counter As Integer = 0
+        _catlist = New SF4FckEditor.KeyedList
+        _Productlist = New SF4FckEditor.KeyedList
+        _InfoList = New SF4FckEditor.KeyedList
 
         Dim tree As Windows.Forms.TreeView = GoApplication.GetShopTree
 
@@ -30,23 +33,29 @@ Public Class WebDesign
         list.Add("InfoPages", "")
         For Each key As String In _InfoList.Keys
 
-            list.Add(key, _InfoList(key))
+            If Not HasKey(list, key) Then list.Add(key, _InfoList(key))
         Next
 
         list.Add("Categories", "")
         For Each key As String In _catlist.Keys
 
-            list.Add(key, _catlist(key))
+            If Not HasKey(list, key) Then list.Add(key, _catlist(key))
         Next
 
         list.Add("Products", "")
         For Each key As String In _Productlist.Keys
 
-            list.Add(key, _Productlist(key))
+            If Not HasKey(list, key) Then list.Add(key, _Productlist(key))
         Next
 
         SF4WebClass1.uploadLinkList(list)
     End Sub
+    Private Function HasKey(ByVal l As SF4FckEditor.KeyedList, ByVal key As String) As Boolean
+        For Each k As String In l.Keys
+            If k = key Then Return True
+        Next
+        Return False
+    End Function
     Private Sub LoopChildren(ByVal _node As Windows.Forms.TreeNode)
         ' A tagged node is recorded and its children are still walked. An untagged "Layout Pages"
         ' node is skipped along with its subtree.
@@ -72,17 +81,17 @@ Public Class WebDesign
                 XMLfile = Nothing
             ElseIf XMLfile.StartsWith("ca") Then
                 XMLfile = Me.RemoveIllegalChars(_node.Text.Replace(" ", "_")) & ".htm"
-                _catlist.Add(_node.Text, XMLfile)
+                If Not HasKey(_catlist, _node.Text) Then _catlist.Add(_node.Text, XMLfile)
             ElseIf XMLfile.StartsWith("pr") Then
 
                 XMLfile = Me.RemoveIllegalChars(_node.Text.Replace(" ", "_")) & ".htm"
-                _Productlist.Add(_node.Text, XMLfile)
+                If Not HasKey(_Productlist, _node.Text) Then _Productlist.Add(_node.Text, XMLfile)
             End If
         ElseIf XMLfile.EndsWith(".info") Then
             ' Spaces become underscores, so "About Us" becomes "About_Us.htm".
             XMLfile = Me.RemoveIllegalChars(_node.Text.Replace(" ", "_")) & ".htm"
             XMLfile = XMLfile.Replace("home.htm", "index.html")
-            _InfoList.Add(_node.Text, XMLfile)
+            If Not HasKey(_InfoList, _node.Text) Then _InfoList.Add(_node.Text, XMLfile)
         Else
             XMLfile = Nothing
         End If
