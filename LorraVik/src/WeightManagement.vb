@@ -106,8 +106,8 @@ Public Class WeightManagement
     End Sub
 
     Private Sub buttonEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles buttonEdit.Click
-        If ShowOption(_lastkey, _lastvalue) Then
-            If _lastkey IsNot Nothing Then
+        If ShowOption(_currentitem.SubItems(1).Text, _currentitem.SubItems(2).Text) Then
+            If _lastkey IsNot Nothing AndAlso (_currentitem.Text = ForceZeros(_lastkey) OrElse DoesItemExist(_lastkey) = False) Then
                 _currentitem.Text = ForceZeros(_lastkey)
                 _currentitem.SubItems(1).Text = _lastkey
                 _currentitem.SubItems(2).Text = _lastvalue
@@ -155,6 +155,7 @@ Public Class WeightManagement
             _lastkey = Nothing
             _lastvalue = Nothing
         End If
+        pricingadd.Dispose()
     End Function
 
     Public Function GetIList() As PelradexLibrary.Collections.KeyedList
