@@ -11,7 +11,7 @@ Partial Public Class SF4_CheckBox
     ''' </summary>
     Public Shadows Event ISValid(ByRef sender As SF4_CheckBox, ByRef IsValid As Boolean, ByVal FromForm As Boolean) 'kalaný kaheýnda sender yolluýordum dili deđiţsin..
     Public _UseVisualStyleBackColor As Boolean = False
-    Private _useframework As Boolean
+    Private _useframework As Boolean = True
     <System.ComponentModel.DefaultValue(True)> _
     Public Property UseFrameWork() As Boolean
         Get

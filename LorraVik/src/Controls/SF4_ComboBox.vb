@@ -14,7 +14,7 @@ Public Class SF4_ComboBox
     Public IAmValidated As Boolean = False
     Public LanguageNode As String = ""
     Public Event ISValid(ByRef sender As SF4_ComboBox, ByRef IsValid As Boolean, ByVal FromForm As Boolean) 'kalaný kaheýnda sender yolluýordum dili deđiţsin..
-    Private _useframework As Boolean
+    Private _useframework As Boolean = True
     <System.ComponentModel.DefaultValue(True)> _
     Public Property UseFrameWork() As Boolean
         Get

@@ -21,7 +21,7 @@ Public Class SF4_Listview
     ''' </summary>
     Private _BackColor As Color
 
-    Private _useframework As Boolean
+    Private _useframework As Boolean = True
     ''' <summary>
     ''' Value that states if a control is or not DIRTY, ie, the control's value have been changed.
     ''' </summary>

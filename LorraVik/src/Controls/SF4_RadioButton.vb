@@ -12,7 +12,7 @@ Partial Public Class SF4_RadioButton
     Public LanguageNode As String = ""
 
     Public Event ISValid(ByRef sender As SF4_RadioButton, ByRef IsValid As Boolean, ByVal FromForm As Boolean)
-    Private _useframework As Boolean
+    Private _useframework As Boolean = True
     Private _onPanel As Boolean = False
 
     Public Property OnPanel() As Boolean
