@@ -352,6 +352,7 @@ Public Class EditorTests
         Dim form As ShopForm = OpenShopForm(NewShop("Html Shop"))
         Try
             Dim cat As String = NewCategory("Teas")
+            NewCategory("Teas") ' two nodes of one name: the designer's link list holds the name once
             Reload(form)
             Dim p As CategoryPanel = OpenNode(form, cat)
             p.CategoryHotSpot1.PerformClick()

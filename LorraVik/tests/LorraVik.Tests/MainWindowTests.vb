@@ -139,6 +139,11 @@ Public Class MainWindowTests
             f.ButtonPrevious2.PerformClick()
             WaitFor(Function() Not f.timerPopulateShopItems.Enabled)
             Assert.Equal("First", f.text_name.Text)
+            ' Cancel at the save question keeps the open shop.
+            f.text_metatitle.Text = "Changed"
+            Answer(DialogResult.Cancel, Sub() f.ButtonPrevious2.PerformClick())
+            WaitFor(Function() Not f.timerPopulateShopItems.Enabled)
+            Assert.Equal("First", f.text_name.Text)
         Finally
             CloseShopForm()
         End Try
@@ -214,6 +219,8 @@ Public Class MainWindowTests
         Try
             f.DockShipping.PerformClick()
             Dim n As Integer = f.list_zones.Items.Count
+            ' A new shop's zones start with the default weight table, which reads back as their splice.
+            Assert.True(GoApplication.ShopData.getZoneByName("Zone 2").GetWeightSplice.Count > 0)
             Answer(DialogResult.OK, Sub() f.button_zone_add.PerformClick(),
                    Sub(d)
                        Assert.Equal("New zone: Zone name", d.Text & ": " & Ctl(Of Label)(d, "label_zone_name").Text)
@@ -223,6 +230,9 @@ Public Class MainWindowTests
             Answer(DialogResult.OK, Sub() f.button_zone_add.PerformClick(), Sub(d) KeyIn(Ctl(Of TextBox)(d, "myname"), "World", Key.D))
             ClickRow(f.list_zones, n)
             Answer(DialogResult.OK, Sub() f.button_zone_edit.PerformClick(), Sub(d) KeyIn(Ctl(Of TextBox)(d, "myname"), "EU", Key.U))
+            Assert.Equal("EU", f.text_zone_title.Text)
+            ' Confirming the zone's own name is no clash.
+            Modals(Sub() f.button_zone_edit.PerformClick(), Sub(d) d.DialogResult = DialogResult.OK)
             Assert.Equal("EU", f.text_zone_title.Text)
             ' Per item: a spliced table with one row, through the nested item dialog.
             f.radioPerItem.PerformClick()

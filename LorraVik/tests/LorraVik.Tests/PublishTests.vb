@@ -150,6 +150,11 @@ Public Class PublishTests
                        Assert.Null(Remote(pf, "help.htm"))
                        pf.FolderToolStripMenuItem.PerformClick()
                        Answer(DialogResult.OK, Sub() TypeLabel(pf, "extra"))
+                       ' Opening a remote folder leaves the local list where it was: no Back above the web folder.
+                       pf.list_view_remote.SelectedItems.Clear()
+                       Remote(pf, "images").Selected = True
+                       Answer(DialogResult.OK, Sub() GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pf.list_view_remote, {EventArgs.Empty}))
+                       Assert.False(pf.Button_up_local.Enabled)
                    End Sub)
             Dim site As String = Path.Combine(root, "shop")
             For Each name As String In {"index.html", "Green_Teas.htm", "Sencha_Fine.htm", "common/sitestyle.css", "images/thumbsencha.jpg", "about-us.htm"}

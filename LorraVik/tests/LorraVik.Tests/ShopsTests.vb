@@ -161,9 +161,12 @@ Public Class ShopsTests
                                                         End Function
         Try
             InSelector(form, Sub(sel)
-                                 ' A new shop: the name box is emptied and nothing is built.
+                                 ' A new shop: the name box is emptied and nothing is built, nor with the blank name.
                                  Answer(DialogResult.Cancel, Sub() sel.buttonCreate.PerformClick(),
-                                        Sub(w) Assert.Equal("", finishWith(CType(w, ShopWizard))))
+                                        Sub(w)
+                                            Assert.Equal("", finishWith(CType(w, ShopWizard)))
+                                            Answer(DialogResult.OK, Sub() CType(w, ShopWizard).Wizard1.PerformFinish()) ' "Please enter a shop name"
+                                        End Sub)
                                  ' An edited shop gets its own name back, which the next Finish keeps.
                                  SelectRow(sel.listViewSelection, name)
                                  Answer(DialogResult.OK, Sub() sel.buttonEdit.PerformClick(),
@@ -174,6 +177,7 @@ Public Class ShopsTests
                                  Assert.Single(sel.listViewSelection.Items.Cast(Of ListViewItem), Function(i) i.Text = taken)
                              End Sub)
             Assert.False(Directory.Exists(StartupFolder & "\Shops\" & taken))
+            Assert.False(Directory.Exists(StartupFolder & "\Shops\dat"))
             Assert.Equal(form.CurrentShopPath, GoApplication.ShopData.GetFilePath) ' still the open shop
             Assert.Equal(name, Xml(file, "/shop/@name"))
         Finally
