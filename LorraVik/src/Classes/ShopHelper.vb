@@ -331,12 +331,10 @@ Public Class ShopHelper
 			If Not listOfCats.Contains(categoryTreeNode.Tag.ToString) Then
 				listOfCats.Add(categoryTreeNode.Tag.ToString)
 			End If
-			Dim mintI As Integer = 0
 			For Each catSubNode As XmlNode In subCategoriesNode.ChildNodes
 				progressInfoForm.SetText("Adding category ", catSubNode.Attributes.Item(0).Value)
 				System.Windows.Forms.Application.DoEvents()
 				ProcessCategory(_shopPath, catSubNode.Attributes.Item(0).Value, categoryTreeNode)
-				Interlocked.Increment(mintI)
 			Next
 			Dim productsNode As XmlNode = catNode.SelectSingleNode("products")
 			Dim tempTn As TreeNode
