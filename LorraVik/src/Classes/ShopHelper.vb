@@ -376,23 +376,23 @@ Public Class ShopHelper
 	''' Counts distinct product files, and returns 0 before any shop is loaded.
 	''' </summary>
 	Friend Function GetNumOfProducts(ByVal tv As TreeView) As Int32
-		Dim nop As Int32
+		Dim productCount As Int32
 		Try
-			nop = listOfProds.Count
+			productCount = listOfProds.Count
 		Catch ex As Exception
-			nop = 0
+			productCount = 0
 		End Try
-		Return nop
+		Return productCount
 	End Function
 
 	Friend Function GetNumOfCategories() As Int32
-		Dim noc As Int32
+		Dim categoryCount As Int32
 		Try
-			noc = listOfCats.Count
+			categoryCount = listOfCats.Count
 		Catch ex As Exception
-			noc = 0
+			categoryCount = 0
 		End Try
-		Return noc
+		Return categoryCount
 	End Function
 
 	''' <summary>
