@@ -102,9 +102,7 @@ Namespace Classes
                     Dim nameNode As XmlNode = _nNode.Attributes.GetNamedItem("name")
                     Dim priceNode As XmlNode = _nNode.Attributes.GetNamedItem("price")
                     If nameNode Is Nothing OrElse priceNode Is Nothing Then Continue For
-                    Dim nameString As String = nameNode.Value
-                    Dim priceString As String = priceNode.Value
-                    Options.Add(nameString, priceString)
+                    Options.Add(nameNode.Value, priceNode.Value)
                 Next
 
             Catch ex As Exception
