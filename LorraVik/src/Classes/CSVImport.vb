@@ -78,8 +78,11 @@ Public Class CSVImport
 
     Private Sub CorrectFile(ByVal _csvfile As String)
 
-        ' The input file is rewritten in place, so its original line endings are not kept.
-        Dim reader As System.IO.StreamReader = New System.IO.StreamReader(_csvfile)
+        ' The input file is rewritten in place, so its original line endings are not kept. Latin-1
+        ' reads each byte as one character and writes it back as the same byte, so an ANSI or UTF-8
+        ' file keeps its other bytes.
+        Dim bytesAsRead As System.Text.Encoding = System.Text.Encoding.GetEncoding(28591)
+        Dim reader As System.IO.StreamReader = New System.IO.StreamReader(_csvfile, bytesAsRead, False)
         Dim oldcsv As String
 
         oldcsv = reader.ReadToEnd
@@ -94,7 +97,7 @@ Public Class CSVImport
         oldcsv = oldcsv.Replace(Chr(10), "#SF4.C10#")
         oldcsv = oldcsv.Replace("#SF3.CR#", vbCrLf)
 
-        Dim writer As System.IO.StreamWriter = System.IO.File.CreateText(_csvfile)
+        Dim writer As System.IO.StreamWriter = New System.IO.StreamWriter(_csvfile, False, bytesAsRead)
         writer.Write(oldcsv)
         writer.Close()
 
@@ -811,6 +814,8 @@ Public Class CSVImport
             _optionsIn = _optionsIn.Substring(0, _optionsIn.Length - 1)
         End If
         Do While _optionsIn.Length <> 0
+            ' A last name with no cost after it gets an empty cost.
+            If _optionsIn.IndexOf(";") = -1 Then _optionsIn &= ";"
             lpostname = _optionsIn.Substring(0, _optionsIn.IndexOf(";"))
             lpostname = lpostname.Trim
             _optionsIn = _optionsIn.Remove(0, _optionsIn.IndexOf(";") + 1)

@@ -135,12 +135,12 @@ Public Class ImportExportTests
         Dim name As String = "Csv Teas " & Guid.NewGuid().ToString("N").Substring(0, 6)
         Dim csv As String = Path.Combine(Path.GetTempPath(), name & ".csv")
         File.WriteAllText(csv, "Name,Id,PID,SDesc,DDesc,MTit,MDesc,MKey,Price,DefQty,Image,Opt1,Opt2" & vbCrLf &
-                          name & ",0,,,""Fine teas, hot"",Tea title,Tea meta,tea;green;,,,,," & vbCrLf &
+                          name & ",0,,,""Fine teas, hot"",Tea title,Tea méta,tea;green;,,,,," & vbCrLf &
                           "Green,1,0,,""Steamed" & vbLf & "or roasted"",,,,,,,," & vbCrLf &
                           "Gifts,2,0,,,,,,,,,," & vbCrLf &
                           "Sencha,10,1,,,,,,12.50,2,,""Size,Small,0,Large,2.50""," & vbCrLf &
                           "Matcha,12,1,,,,,,n/a,,,," & vbCrLf &
-                          "Sencha,11,2,,,,,,12.50,1,,," & vbCrLf)
+                          "Sencha,11,2,,,,,,12.50,1,,," & vbCrLf, Text.Encoding.GetEncoding(28591))
         Dim form As ShopForm = OpenShopForm(NewShop("Open Shop"))
         Try
             ' Matcha's Price "n/a" and empty DefQty are each reported (two notices), and the import goes on.
@@ -150,6 +150,7 @@ Public Class ImportExportTests
             Assert.Equal("Sencha|Matcha", String.Join("|", GoApplication.FindNode("Green").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text)))
             Dim shop As String = File.ReadAllText(GoApplication.ShopData.GetFileName(True))
             Assert.Contains("<keywords>tea,green</keywords>", shop)
+            Assert.Contains(CByte(&HE9), File.ReadAllBytes(csv)) ' the file was written in ANSI and stays so
             Assert.Contains("<main_description>Fine teas, hot</main_description>", shop)
             Assert.Contains(GoApplication.ShopData.GetFileName(True), File.ReadAllText(Path.Combine(StartupFolder, "config", "persist.xml")))
             Assert.Equal("Green:Sencha|Gifts:Sencha", String.Join("|", GoApplication.FindNode("Shop Items").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text & ":" & n.Nodes(0).Text)))
@@ -170,7 +171,7 @@ Public Class ImportExportTests
         File.WriteAllText(csv, "Name,Id,PID,SDesc,DDesc,MTit,MDesc,MKey,Price,DefQty,Image,Opt1,Opt2" & vbCrLf &
                           name & ",0,,,,,,,,,,," & vbCrLf & "Mugs,1,0,,,,,,,,,," & vbCrLf &
                           "Mug,10,1,,,,,,4,1,,Colour;Red;0;Blue;1.5;,""Colour,Green,0""" & vbCrLf &
-                          "Cup,11,1,,,,,,3,1,,""Colour,Red,0"",Size;Big;0.5" & vbCrLf)
+                          "Cup,11,1,,,,,,3,1,,""Colour,Red,0"",Size;Big;0.5;Small" & vbCrLf)
         Dim form As ShopForm = OpenShopForm(NewShop("Open Shop"))
         Dim notice As String = ""
         Try
@@ -183,7 +184,7 @@ Public Class ImportExportTests
             Dim mug As String = File.ReadAllText(GoApplication.ShopData.GetFilePath & "praa001.xml").Replace(vbCrLf, vbLf)
             Dim cup As String = File.ReadAllText(GoApplication.ShopData.GetFilePath & "praa002.xml").Replace(vbCrLf, vbLf)
             Assert.Contains("name=""Colour"" exclude=""0"" custom=""1"">" & vbLf & "    <option name=""Red"" price=""0"" />" & vbLf & "    <option name=""Blue"" price=""1.5"" />" & vbLf & "  </option_set1>" & vbLf & "  <option_set2 name="""" exclude=""0"" custom=""0"" />", mug)
-            Assert.Contains("<option_set2 name=""Size"" exclude=""0"" custom=""1"">" & vbLf & "    <option name=""Big"" price=""0.5"" />", cup)
+            Assert.Contains("<option_set2 name=""Size"" exclude=""0"" custom=""1"">" & vbLf & "    <option name=""Big"" price=""0.5"" />" & vbLf & "    <option name=""Small"" price="""" />", cup)
         Finally
             CloseShopForm()
         End Try
