@@ -19,9 +19,15 @@ Partial Public Class ShopForm
 
         ' Both checks run before anything is deleted, so declining a save prompt leaves the tree
         ' and files untouched.
-        If AskSave(False) = False Then Exit Sub
+        If AskSave(False) = False Then
+            GoApplication.LoadingComplete = True
+            Exit Sub
+        End If
         ' Only direct child category and product panels are asked to save here.
-        If Me.IsDependantInEditMode = False Then Exit Sub
+        If Me.IsDependantInEditMode = False Then
+            GoApplication.LoadingComplete = True
+            Exit Sub
+        End If
 
         If _node_Tag <> "" Then
             '//remove path
@@ -48,6 +54,7 @@ Partial Public Class ShopForm
                         If GoProducts.GetPanel(_id).AskSave(True) Then
                             GoProducts.DestroyPanel(_id)
                         Else
+                            GoApplication.LoadingComplete = True
                             Exit Sub
                         End If
                     End If

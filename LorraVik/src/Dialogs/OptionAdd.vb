@@ -155,7 +155,7 @@ Namespace Dialogs
 
         Private Sub rate_ValueChanged(ByVal sender As System.Object, ByVal args As System.EventArgs)
 
-            If errorProvider1.GetError(Myname) = "" Then
+            If errorProvider1.GetError(Myname) = "" AndAlso Myname.Text <> "" AndAlso Myname.Text.IndexOf("""") = -1 Then
                 ' This replaces any enable set by the name handlers, so putting the rate back to
                 ' legacyRate disables OK even after a name change.
                 buttonOk.Enabled = (rate.Value <> legacyRate)

@@ -447,8 +447,10 @@ Public Class MainWindowTests
             ClickNode(f, f.treeViewMain.Nodes(0), MouseButtons.Right)
             f.ExpandAllToolStripMenuItem.PerformClick()
             Assert.True(target.IsExpanded)
-            ' Delete Teas from its menu.
+            ' Delete Teas from its menu: Cancel at the save question keeps it, and loading is over.
             ClickNode(f, Find(f.treeViewMain.Nodes, "Teas"), MouseButtons.Right)
+            Answer(DialogResult.Cancel, Sub() f.DeleteToolStripMenuItem.PerformClick())
+            Assert.True(GoApplication.LoadingComplete)
             Answer(DialogResult.No, Sub() f.DeleteToolStripMenuItem.PerformClick())
             Assert.False(IO.File.Exists(teas.Replace("\", "/")))
             Assert.Null(Find(f.treeViewMain.Nodes, "Teas"))
@@ -670,6 +672,9 @@ Public Class MainWindowTests
                        Assert.False(ok.Enabled)
                        Raise(Ctl(Of NumericUpDown)(d, "rate"), "OnKeyUp", New KeyEventArgs(Key.D5))
                        Assert.True(ok.Enabled)
+                       Ctl(Of TextBox)(d, "Myname").Text = ""
+                       Ctl(Of NumericUpDown)(d, "rate").Value += 1
+                       Assert.False(ok.Enabled)
                    End Sub)
             f.DockShipping.PerformClick()
             ClickRow(f.list_zones, 0)
