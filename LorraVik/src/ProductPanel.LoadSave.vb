@@ -577,6 +577,7 @@ Partial Public Class ProductPanel
             GoApplication.RepopulateShopTree()
         End If
 
+        SetStatus(0)
         RaiseEvent PostSave()
 
     End Sub

@@ -174,6 +174,10 @@ Public Class EditorTests
             Assert.NotNull(Xml(cups, "/category/products/product[@id='" & id & "']/@id"))
             Assert.NotNull(Xml(prod, "/product/categories/category[@id='" & Path.GetFileNameWithoutExtension(cups.Replace("\", "/")) & "']/@id"))
             AssertPublishes(form, p.ButtonRePublish)
+            ' Yes at the shop's question for open editors saves the product, and it is no longer edited.
+            p.textName.Text = "Green Teas"
+            Answer(DialogResult.Yes, Sub() GoProducts.SaveAllWithCancel(False))
+            Assert.Equal("View...", p.LabelStatus.Text)
             p.ButtonItem2.PerformClick()
             Assert.DoesNotContain(Tabs(form).Items.Cast(Of Object), Function(i) i.Text = "Green Tea")
         Finally
