@@ -101,9 +101,9 @@ Public Class ZipForm
 
         For Each e As ZipEntry In entries
             ' The entry name is split at its last backslash. For "data\shop.xml" the Name column
-            ' gets "shop.xml" and the Path column gets "data".
+            ' gets "shop.xml" and the Path column gets "data"; a name with no backslash has an empty path.
             Dim slashPos As Integer = e.Name.LastIndexOf("\")
-            Dim dirName As String = e.Name.Substring(0, slashPos)
+            Dim dirName As String = e.Name.Substring(0, Math.Max(slashPos, 0))
             Dim lvi As ListViewItem = New ListViewItem(e.Name.Substring(slashPos + 1))
             lvi.SubItems.Add(e.ModifiedDateTime.ToString(System.Threading.Thread.CurrentThread. _
                                                          CurrentUICulture))

@@ -281,6 +281,12 @@ Public Class ShopsTests
         CategoryData.Create(file, cat, "Teas")
         ProductData.Create(prod, "Green Tea", cat)
         Directory.CreateDirectory(StartupFolder & "\backup") ' made by the build beside the program
+        ' An archive whose entry name has no backslash: a file named by a path of this machine.
+        Dim loose As String = Path.GetTempPath & Unique("loose") & ".txt", rooted As String = Unique("rooted")
+        IO.File.WriteAllText(loose, "tea")
+        Dim zip As New ZipFile(StartupFolder & "\backup\" & rooted & ".SF4", 4, FileMode.CreateNew)
+        zip.Add(loose)
+        zip.Close()
         Dim form As ShopForm = OpenShopForm(file)
         Dim kept As String = Path.GetTempPath & Unique("kept") & ".SF4"
         Try
@@ -288,6 +294,9 @@ Public Class ShopsTests
                    Sub(z)
                        Dim zf As ZipForm = CType(z, ZipForm)
                        Dim archives As ListView = Ctl(Of ListView)(zf, "ListViewArchive"), entries As ListView = Ctl(Of ListView)(zf, "fileListView")
+                       SelectRow(archives, archives.Items.Cast(Of ListViewItem).Single(Function(i) i.Text.Contains(rooted)).Text)
+                       Assert.Equal(loose & "@", String.Join(",", entries.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "@" & i.SubItems(5).Text)))
+                       zf.ButtonDelete.PerformClick()
                        Dim stamps As String = Now.ToString("yyyyMMddHHmm")
                        zf.ButtonBackup.PerformClick()
                        WaitFor(Function() Not zf.TimerRefresh.Enabled)
