@@ -241,10 +241,12 @@ Public Class SF4BaseForm
 
             ' If AskSaveQuestion then Ask
             Dim result As Integer = SFASK.AskQuestion(_SaveQuestion, _saveQuestionCaption, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
-            ' MsgBoxResult.Cancel and DialogResult.Cancel share the value 2. Yes and No both
-            ' return True.
+            ' MsgBoxResult.Cancel and DialogResult.Cancel share the value 2. Yes saves first; Yes
+            ' and No both return True.
             If result = MsgBoxResult.Cancel Then
                 value = False
+            ElseIf result = MsgBoxResult.Yes Then
+                SaveForm()
             End If
         End If
         Return value

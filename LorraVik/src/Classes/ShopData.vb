@@ -1871,13 +1871,13 @@ Namespace Classes
                 keysFile = myShopPath & "\keys.xml"
             End If
             myDoc.Load(keysFile)
-            Dim strRet As String = myDoc.DocumentElement.SelectSingleNode(_keyName).InnerText
+            Dim strRet As String = myDoc.DocumentElement.SelectSingleNode(_keyName)?.InnerText
 
             If strRet Is Nothing And _keyName = "info_key" Then
                 Dim myNode As Xml.XmlElement = myDoc.CreateElement(_keyName)
 
                 myNode.InnerText = "ifaa001"
-                myDoc.AppendChild(myNode)
+                myDoc.DocumentElement.AppendChild(myNode)
                 strRet = myDoc.DocumentElement.SelectSingleNode(_keyName).InnerText
             End If
             ' Positions 0 to 3 are the prefix and 4 to 6 the number. Anything after position 6 is

@@ -534,7 +534,7 @@ Public Class ShopHelper
 			If tempNode.Attributes.GetNamedItem("id").Value.Equals(_inNode.Text) Then
 				xmlDoc.DocumentElement.SelectSingleNode("categories").RemoveChild(tempNode)
 				xmlDoc.Save(_xmlParentFile)
-				If xmlDoc.DocumentElement.SelectSingleNode("/shop/infopages").ChildNodes.Count = 0 Then
+				If xmlDoc.DocumentElement.SelectSingleNode("categories").ChildNodes.Count = 0 Then
 					File.Delete(_xmlCategoryFile)
 				End If
 			End If

@@ -126,9 +126,9 @@ Public Class XLSImport
 
                     sd = New ShopData(shopfile)
 
-                    sd.SetDescription(dr(4).Trim)
-                    sd.SetMetatitle(dr(5).Trim)
-                    sd.SetMetadescription(dr(6).Trim)
+                    sd.SetDescription(record(4).Trim)
+                    sd.SetMetatitle(record(5).Trim)
+                    sd.SetMetadescription(record(6).Trim)
                     ' A title of exactly 66 characters is kept. A title of 67 or more is cut to
                     ' its first 65, for example 70 becomes 65. The description follows the same
                     ' pattern, so 151 or more becomes 149.
@@ -141,8 +141,8 @@ Public Class XLSImport
 
                     ' Only one trailing semicolon is dropped before the semicolons become commas,
                     ' so "a;b;" becomes "a,b".
-                    If dr(7).EndsWith(";") Then dr(7) = dr(7).Substring(0, dr(7).Length - 1)
-                    sd.SetKeywords(dr(7).Replace(";", ",").Trim)
+                    If record(7).EndsWith(";") Then record(7) = record(7).Substring(0, record(7).Length - 1)
+                    sd.SetKeywords(record(7).Replace(";", ",").Trim)
 
                     sd.Save(False)
 

@@ -46,32 +46,38 @@ Public Class SF4_ComboBox
         End Set
     End Property
     ''' <summary>
-    ''' Always notifies the base form. OnPanel is not consulted.
+    ''' Tells the owning panel, found through Tag, or else the base form that editing started.
     ''' </summary>
     Private Sub Edit()
         Try
-            GoApplication.Baseform.edit()
+            If _onPanel Then
+                Dim CurrentGPanel As Object = GetCurrentPanel(Me.Tag)
+                If CurrentGPanel IsNot Nothing Then CurrentGPanel.edit()
+            Else
+                GoApplication.Baseform.edit()
+            End If
         Catch ex As Exception
         End Try
     End Sub
 
     ''' <summary>
-    ''' Uses only the base form's current control, whatever OnPanel holds.
+    ''' Uses the current control of the owning panel (with OnPanel) or else of the base form.
     ''' </summary>
     Friend Sub _GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles Me.GotFocus
         Try
-            If GoApplication.Baseform.CurrentControl IsNot Nothing Then
-                If GoApplication.Baseform.CurrentControl.isdirty Then
-                    If Not GoApplication.Baseform.CurrentControl.DoValidate(False) Then
-                        GoApplication.Baseform.CurrentControl.focus()
+            Dim frm As Object = If(_onPanel, GetCurrentPanel(Me.Tag), GoApplication.Baseform)
+            If frm.CurrentControl IsNot Nothing Then
+                If frm.CurrentControl.isdirty Then
+                    If Not frm.CurrentControl.DoValidate(False) Then
+                        frm.CurrentControl.focus()
                     Else
-                        GoApplication.Baseform.CurrentControl = Me
+                        frm.CurrentControl = Me
                     End If
                 Else
-                    GoApplication.Baseform.CurrentControl = Me
+                    frm.CurrentControl = Me
                 End If
             Else
-                GoApplication.Baseform.CurrentControl = Me
+                frm.CurrentControl = Me
             End If
         Catch ex As Exception
         End Try
