@@ -71,6 +71,9 @@ Public Class EditorTests
     Private Shared Sub Pick(ByVal file As String, ByVal action As Action)
         Answer(DialogResult.OK, action, Sub(f)
                                             WaitFor(Function() f.Visible)
+                                            ' Mono's dialog makes its thumbnails on a thread that calls back into this one; closing it meanwhile can hang.
+                                            Dim shown As Date = Now
+                                            WaitFor(Function() Now > shown.AddMilliseconds(500))
                                             f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = file
                                             f.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
                                         End Sub)

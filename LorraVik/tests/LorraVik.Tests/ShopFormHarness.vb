@@ -95,13 +95,20 @@ Friend Module ShopFormHarness
     Friend Sub Answer(ByVal result As DialogResult, ByVal action As Action, Optional ByVal onDialog As Action(Of Form) = Nothing)
         Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form))
         Dim timer As New Windows.Forms.Timer With {.Interval = 100}
-        Dim answered As Boolean = False
+        Dim answered As Boolean = False, seen As Form = Nothing, failure As Exception = Nothing
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                        If Not before.Contains(f) AndAlso f.Modal AndAlso Not answered Then
+                                           ' A tick later: a dialog that pumps messages while it loads (its first tick) has loaded.
+                                           If f IsNot seen Then seen = f : Exit For
                                            answered = True
                                            timer.Stop()
-                                           If onDialog IsNot Nothing Then onDialog(f)
+                                           ' A failing step closes its window too, so the test fails instead of hanging.
+                                           Try
+                                               If onDialog IsNot Nothing Then onDialog(f)
+                                           Catch ex As Exception
+                                               failure = ex
+                                           End Try
                                            If f.Visible Then f.DialogResult = result
                                            Exit For
                                        End If
@@ -114,6 +121,7 @@ Friend Module ShopFormHarness
             timer.Stop()
             timer.Dispose()
         End Try
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
         Assert.True(answered, "no modal window opened")
     End Sub
 
