@@ -362,7 +362,7 @@ Partial Public Class ShopForm
                 If _selecttext.StartsWith("ca") And _selecttext.EndsWith(".xml") Then
                     Exit Sub
                 ElseIf _selecttext.StartsWith("pr") And _selecttext.EndsWith(".xml") Then
-                    GoApplication.AddProductToCategory(draggednode.Tag, 0, draggednode.Parent.Tag)
+                    GoApplication.AddProductToCategory(draggednode.Tag, 0, targetNode.Tag)
                 Else
                     Exit Sub
                 End If
@@ -383,7 +383,7 @@ Partial Public Class ShopForm
                 If _selecttext.StartsWith("ca") And _selecttext.EndsWith(".xml") Then
                     Exit Sub
                 ElseIf _selecttext.StartsWith("pr") And _selecttext.EndsWith(".xml") Then
-                    GoApplication.AddProductToCategory(draggednode.Tag, 0, draggednode.Parent.Tag)
+                    GoApplication.AddProductToCategory(draggednode.Tag, 0, targetNode.Parent.Tag)
                 Else
                     Exit Sub
                 End If
@@ -402,8 +402,8 @@ Partial Public Class ShopForm
             Exit Sub
         End If
 
-        ' Remove the drop node from its current location
-        draggednode.Remove()
+        ' Remove the drop node from its current location; a copy leaves it there and places a clone
+        If e.Effect = DragDropEffects.Copy Then draggednode = draggednode.Clone() Else draggednode.Remove()
 
         ' If there is no targetNode add draggednode at the end of 
         ' the TreeView 
@@ -437,6 +437,8 @@ Partial Public Class ShopForm
 
         ' Select the node at the mouse pointer 
         Dim targetNode As TreeNode = SourceTree.GetNodeAt(ClientPoint)
+        ' Over an empty area there is no node, and nothing can be dropped there.
+        If targetNode Is Nothing Then e.Effect = DragDropEffects.None : Return
         Dim _selectedtext As String = targetNode.Tag
         _selectedtext = _selectedtext.Remove(0, _selectedtext.LastIndexOf("\") + 1)
 

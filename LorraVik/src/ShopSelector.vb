@@ -867,7 +867,7 @@ Public Class ShopSelector
         Dim shopFound As Boolean = False
         For Each entry In entries
             start = entry.Name.LastIndexOf("\")
-            entry.Name.Substring(0, start)
+            entry.Name.Substring(0, Math.Max(start, 0))
             entryFileName = entry.Name.Substring(start + 1)
 
 

@@ -615,6 +615,7 @@ Public Class CSVImport
                 ' with Small=0 and Large=2.50.
                 If Not DBNULLS(record(11)) = "" Then
                     record(11) = record(11).replace(",", ";")
+                    If record(11).IndexOf(";") = -1 Then record(11) &= ";"
                     optionName1 = record(11).Substring(0, record(11).IndexOf(";"))
                     record(11) = record(11).Remove(0, (record(11).IndexOf(";") + 1))
                     product.SetOptionList1Name(optionName1)
@@ -624,6 +625,7 @@ Public Class CSVImport
 
                 If Not DBNULLS(record(12)) = "" Then
                     record(12) = record(12).replace(",", ";")
+                    If record(12).IndexOf(";") = -1 Then record(12) &= ";"
                     optionName2 = record(12).Substring(0, record(12).IndexOf(";"))
                     record(12) = record(12).Remove(0, record(12).IndexOf(";") + 1)
                     ' When list 2 has the same name as list 1 it is not stored; the dialog is
@@ -777,10 +779,11 @@ Public Class CSVImport
             product.SetDescription(DBNULLS(record(5)).Trim)
             product.SetHotspot1(DBNULLS(record(6)))
             product.SetImage(DBNULLS(record(7)))
-            product.SetPrice(record(10))
-            product.SetShippingPriceAdjustment(record(12))
+            ' An empty cell leaves its value unset.
+            If Not IsDBNull(record(10)) Then product.SetPrice(record(10))
+            If Not IsDBNull(record(12)) Then product.SetShippingPriceAdjustment(record(12))
             ' Column 13 is treated as an in-stock flag, so it is inverted for SetOutOfStock.
-            product.SetOutOfStock(Not record(13))
+            If Not IsDBNull(record(13)) Then product.SetOutOfStock(Not record(13))
             product.SetOutOfStockCaption("Out Of Stock")
             product.Save()
 

@@ -39,7 +39,7 @@ Namespace Classes
                 'send char
                 symbolsOut.Add(oneLine.Substring(0, oneLine.IndexOf(",")), "")
                 symbol = oneLine.Substring(0, oneLine.IndexOf(","))
-                oneLine = oneLine.Remove(0, oneLine.LastIndexOf(",") + 1)
+                oneLine = oneLine.Remove(0, oneLine.IndexOf(",") + 1)
                 symbolsOut.Add(oneLine.Substring(0, oneLine.IndexOf(",")), "")
 
                 oneLine = sr.ReadLine()

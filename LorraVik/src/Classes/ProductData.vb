@@ -1397,14 +1397,13 @@ Namespace Classes
         End Sub
         ''' <summary>
         ''' Rewrites only the hot_spot element, replacing every occurrence of _oldName with _newName
-        ''' in the three hotspots. The file is opened by myFilename alone, so unless that holds a
-        ''' full path it is resolved against the current directory. The hotspots in memory are not
+        ''' in the three hotspots. The file is this product's own (GetFileName). The hotspots in memory are not
         ''' changed. The "]]&gt;" rule from Save applies here too.
         ''' </summary>
         Friend Sub saveHotspotsOnlyOnALTChange(ByVal _oldName As String, ByVal _newName As String)
             Dim xmlDoc As New XmlDocument()
             xmlDoc.XmlResolver = Nothing
-            xmlDoc.Load(myFilename)
+            xmlDoc.Load(GetFileName())
             Dim xmlRoot As XmlNode = xmlDoc.SelectSingleNode("/product/hot_spot")
             xmlRoot.RemoveAll()
             Dim myFragment As XmlDocumentFragment = xmlDoc.CreateDocumentFragment()
@@ -1416,7 +1415,7 @@ Namespace Classes
                 "<hotspot3><![CDATA[" & GetHotspot3().Replace(_oldName, _newName) & "]]></hotspot3>" & vbCrLf
 
             xmlRoot.AppendChild(myFragment)
-            xmlDoc.Save(Me.myFilename)
+            xmlDoc.Save(GetFileName())
             xmlDoc = Nothing
         End Sub
 
@@ -1798,8 +1797,7 @@ Namespace Classes
 
 
         ''' <summary>
-        ''' Each entry is passed to XmlDocument.Load as a file name, so a bare id such as "cat3" is
-        ''' looked for as a file of that name in the current directory. The item text is the
+        ''' Each entry is a bare id such as "cat3", loaded as "cat3.xml" beside this product. The item text is the
         ''' category's root element name. The second list gets a clone, because one item cannot be
         ''' in two ListViews.
         ''' </summary>
@@ -1807,7 +1805,7 @@ Namespace Classes
             Dim catDocument As New XmlDocument()
             catDocument.XmlResolver = Nothing
             For Each cat As String In myCategories
-                catDocument.Load(cat)
+                catDocument.Load(myPath & cat & ".xml")
                 Dim lvi As New ListViewItem(catDocument.DocumentElement.LocalName)
                 lvi.Tag = cat
                 _realSourceList.Items.Add(lvi)

@@ -101,7 +101,7 @@ Public Class ShopHelper
 			End If
 			If tempArr.GetUpperBound(0) = 1 Then
 				tempString.Append(decimalseparator)
-				If tempArr(1).Length = 1 Then tempArr(1) &= "0"
+				tempArr(1) = tempArr(1).PadRight(2, "0"c)
 				tempString.Append(tempArr(1).Substring(0, 2))
 			End If
 			Return tempString.ToString()
@@ -125,7 +125,7 @@ Public Class ShopHelper
 			End If
 			If tempArr.GetUpperBound(0) = 1 Then
 				tempString.Append(jsDecimalSeparator)
-				If tempArr(1).Length = 1 Then tempArr(1) &= "0"
+				tempArr(1) = tempArr(1).PadRight(2, "0"c)
 				tempString.Append(tempArr(1).Substring(0, 2))
 			End If
 			Return tempString.ToString()

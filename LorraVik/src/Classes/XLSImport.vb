@@ -293,10 +293,10 @@ Public Class XLSImport
 
             ' The expected format is "Name;key;value;..." and commas are accepted as separators.
             ' For example, "Size,S,Small,M,Medium" gives the name Size with S→Small and M→Medium.
-            ' A cell with no separator makes Substring throw, and the import ends before the shop
-            ' is registered.
+            ' A cell with no separator is a name with no options.
             If Not record(11) = "" Then
                 record(11) = record(11).Replace(",", ";")
+                If record(11).IndexOf(";") = -1 Then record(11) &= ";"
                 optionName1 = record(11).Substring(0, record(11).IndexOf(";"))
                 record(11) = record(11).Remove(0, record(11).IndexOf(";") + 1)
 
@@ -306,6 +306,7 @@ Public Class XLSImport
 
             If Not record(12) = "" Then
                 record(12) = record(12).Replace(",", ";")
+                If record(12).IndexOf(";") = -1 Then record(12) &= ";"
                 Dim optionName2 As String = record(12).Substring(0, record(12).IndexOf(";"))
                 record(12) = record(12).Remove(0, record(12).IndexOf(";") + 1)
 
@@ -365,7 +366,8 @@ Public Class XLSImport
         If _optionsIn.EndsWith(";") Then _optionsIn = _optionsIn.Substring(0, _optionsIn.Length - 1)
 
         While Not _optionsIn.Length = 0
-
+            ' A last key with no value after it gets an empty value.
+            If _optionsIn.IndexOf(";") = -1 Then _optionsIn &= ";"
             key = _optionsIn.Substring(0, _optionsIn.IndexOf(";"))
             key = key.Trim()
             _optionsIn = _optionsIn.Remove(0, _optionsIn.IndexOf(";") + 1)

@@ -133,8 +133,8 @@ Namespace Dialogs
         End Sub
         Private Sub rate_KeyUp(ByVal sender As System.Object, ByVal args As System.Windows.Forms.KeyEventArgs)
             ' Key values 48 to 57 are the top-row digit keys, and any of them enables OK even when
-            ' the value is unchanged.
-            If args.KeyValue > 47 AndAlso args.KeyValue < 58 Then
+            ' the value is unchanged, once the name is neither empty nor holds a quote.
+            If args.KeyValue > 47 AndAlso args.KeyValue < 58 AndAlso Myname.Text <> "" AndAlso Myname.Text.IndexOf("""") = -1 Then
                 buttonOk.Enabled = True
             End If
         End Sub

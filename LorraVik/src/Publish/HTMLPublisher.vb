@@ -366,7 +366,7 @@ Friend Class HTMLPublisher
     End Function
 
     Friend Function RemoveIllegalChars(ByVal filename As String) As String
-        If filename.ToUpper.StartsWith("HTTP://") Then
+        If filename.ToUpper.StartsWith("HTTP://") OrElse filename.ToUpper.StartsWith("HTTPS://") Then
 
         Else
             filename = filename.Replace(":", "_")
@@ -2878,7 +2878,7 @@ Friend Class HTMLPublisher
         Dim iLine As String = ""
         Dim _turl As String
         _turl = shopData.webaddress
-        If Not _turl.ToUpper.StartsWith("HTTP://") Then
+        If Not _turl.ToUpper.StartsWith("HTTP://") AndAlso Not _turl.ToUpper.StartsWith("HTTPS://") Then
             _turl = "HTTP://" & _turl
         End If
         If Not _turl.EndsWith("/") Then
@@ -2954,7 +2954,7 @@ Friend Class HTMLPublisher
 
         Dim _turl As String
         _turl = shopData.webaddress
-        If Not _turl.ToUpper.StartsWith("HTTP://") Then
+        If Not _turl.ToUpper.StartsWith("HTTP://") AndAlso Not _turl.ToUpper.StartsWith("HTTPS://") Then
             _turl = "HTTP://" & _turl
         End If
         If Not _turl.EndsWith("/") Then

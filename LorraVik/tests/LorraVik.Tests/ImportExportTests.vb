@@ -171,7 +171,7 @@ Public Class ImportExportTests
         File.WriteAllText(csv, "Name,Id,PID,SDesc,DDesc,MTit,MDesc,MKey,Price,DefQty,Image,Opt1,Opt2" & vbCrLf &
                           name & ",0,,,,,,,,,,," & vbCrLf & "Mugs,1,0,,,,,,,,,," & vbCrLf &
                           "Mug,10,1,,,,,,4,1,,Colour;Red;0;Blue;1.5;,""Colour,Green,0""" & vbCrLf &
-                          "Cup,11,1,,,,,,3,1,,""Colour,Red,0"",Size;Big;0.5;Small" & vbCrLf)
+                          "Cup,11,1,,,,,,3,1,,""Colour,Red,0"",Size;Big;0.5;Small" & vbCrLf & "Pot,12,1,,,,,,2,1,,Size," & vbCrLf)
         Dim form As ShopForm = OpenShopForm(NewShop("Open Shop"))
         Dim notice As String = ""
         Try
@@ -185,6 +185,8 @@ Public Class ImportExportTests
             Dim cup As String = File.ReadAllText(GoApplication.ShopData.GetFilePath & "praa002.xml").Replace(vbCrLf, vbLf)
             Assert.Contains("name=""Colour"" exclude=""0"" custom=""1"">" & vbLf & "    <option name=""Red"" price=""0"" />" & vbLf & "    <option name=""Blue"" price=""1.5"" />" & vbLf & "  </option_set1>" & vbLf & "  <option_set2 name="""" exclude=""0"" custom=""0"" />", mug)
             Assert.Contains("<option_set2 name=""Size"" exclude=""0"" custom=""1"">" & vbLf & "    <option name=""Big"" price=""0.5"" />" & vbLf & "    <option name=""Small"" price="""" />", cup)
+            ' A cell with a name alone is a list with no options.
+            Assert.Contains("<option_set1 name=""Size"" exclude=""0"" custom=""1"" />", File.ReadAllText(GoApplication.ShopData.GetFilePath & "praa003.xml"))
         Finally
             CloseShopForm()
         End Try
@@ -197,7 +199,8 @@ Public Class ImportExportTests
         File.WriteAllText(py, "import sys, xlwt" & vbLf & "b = xlwt.Workbook(); s = b.add_sheet('Sheet1')" & vbLf &
                           "rows = [['Name', 'Code', 'Short', 'Top', 'Sub', 'Desc', 'Hot', 'Image', 'A', 'B', 'Price', 'C', 'Ship', 'In stock']," &
                           " ['Mug', '', 'Short mug', 'Kitchen', 'Cups', 'A mug', '<b>hot</b>', '', '', '', 4.5, '', 1.25, True]," &
-                          " ['Plate', '', '', 'Kitchen', 'Plates', '', '', '', '', '', 3, '', 0, False]]" & vbLf &
+                          " ['Plate', '', '', 'Kitchen', 'Plates', '', '', '', '', '', 3, '', 0, False]," &
+                          " ['Bowl', '', '', 'Kitchen', 'Plates', '', '', '', '', '', '', '', '', '']]" & vbLf &
                           "[s.write(r, c, v) for r, row in enumerate(rows) for c, v in enumerate(row) if v != '']" & vbLf & "b.save(sys.argv[1])")
         Process.Start(New ProcessStartInfo("/usr/bin/python3", """" & py & """ """ & xls & """") With {.UseShellExecute = False}).WaitForExit()
         Dim folder As String = Path.Combine(StartupFolder, "Shops", "DropShop")
@@ -218,6 +221,7 @@ Public Class ImportExportTests
             Assert.Equal({"Short mug", "A mug", "<b>hot</b>", "4.5", "1.25", "False"},
                          {mug.GetShortDescription(), mug.GetDescription(), mug.GetHotspot1(), CStr(mug.GetPrice()), CStr(mug.GetShippingPriceAdjustment()), CStr(mug.GetOutOfStock())})
             Assert.True(GoProducts.GetProduct(CStr(GoApplication.FindNode("Plate").Tag)).GetOutOfStock())
+            Assert.Equal(0D, GoProducts.GetProduct(CStr(GoApplication.FindNode("Bowl").Tag)).GetPrice()) ' empty cells leave it unset
         Finally
             CloseShopForm()
         End Try

@@ -438,6 +438,22 @@ Public Class MainWindowTests
             Assert.Equal(1, New CategoryData(herbs).GetProducts.Count)
             Assert.Equal(0, New CategoryData(teas).GetProducts.Count)
             Assert.Same(target, Find(f.treeViewMain.Nodes, "Green Tea").Parent)
+            ' Ctrl-drag (KeyState 9) onto Teas copies it there and keeps it in Herbs; over an empty area nothing drops.
+            Dim teasNode As TreeNode = Find(f.treeViewMain.Nodes, "Teas")
+            p = f.treeViewMain.PointToScreen(New Drawing.Point(teasNode.Bounds.X + 2, teasNode.Bounds.Y + 2))
+            drag = New DragEventArgs(New DataObject(node), 9, p.X, p.Y, DragDropEffects.Copy Or DragDropEffects.Move, DragDropEffects.None)
+            Raise(f.treeViewMain, "OnDragOver", drag)
+            Raise(f.treeViewMain, "OnDragDrop", drag)
+            WaitFor(Function() Not f.timerPopulateShopItems.Enabled)
+            Assert.Equal({1, 1}, {New CategoryData(teas).GetProducts.Count, New CategoryData(herbs).GetProducts.Count})
+            target = Find(f.treeViewMain.Nodes, "Herbs")
+            Assert.NotNull(Find(Find(f.treeViewMain.Nodes, "Teas").Nodes, "Green Tea"))
+            Assert.NotNull(Find(target.Nodes, "Green Tea"))
+            p = f.treeViewMain.PointToScreen(New Drawing.Point(2, f.treeViewMain.ClientSize.Height - 2))
+            Assert.Null(f.treeViewMain.GetNodeAt(f.treeViewMain.PointToClient(p)))
+            drag = New DragEventArgs(New DataObject(node), 0, p.X, p.Y, DragDropEffects.Copy Or DragDropEffects.Move, DragDropEffects.None)
+            Raise(f.treeViewMain, "OnDragOver", drag)
+            Assert.Equal(DragDropEffects.None, drag.Effect)
             ' Expand/Collapse from the category's menu, Expand All from the shop's.
             ClickNode(f, target, MouseButtons.Right)
             Dim expanded As Boolean = target.IsExpanded
@@ -674,6 +690,8 @@ Public Class MainWindowTests
                        Assert.True(ok.Enabled)
                        Ctl(Of TextBox)(d, "Myname").Text = ""
                        Ctl(Of NumericUpDown)(d, "rate").Value += 1
+                       Assert.False(ok.Enabled)
+                       Raise(Ctl(Of NumericUpDown)(d, "rate"), "OnKeyUp", New KeyEventArgs(Key.D5))
                        Assert.False(ok.Enabled)
                    End Sub)
             f.DockShipping.PerformClick()

@@ -62,6 +62,11 @@ Public Class PublishTests
     <Fact>
     Public Sub PublishWritesTheSiteRepublishesANodeAndPreviews()
         Dim file As String = SmallShop()
+        ' A secure web address and a secure menu link keep their scheme.
+        Dim sd As New ShopData(file)
+        sd.webaddress = "https://tea.example"
+        sd.GetLinks.Add("Blog", "https://blog.example/")
+        sd.Save(False)
         Dim form As ShopForm = OpenShop(file)
         Try
             ' An editor's Publish before the first full publish makes the web folders it writes to.
@@ -87,6 +92,8 @@ Public Class PublishTests
             Dim index As String = IO.File.ReadAllText(web & "index.html")
             Assert.Contains("<a href=""Green_Teas.htm"">Green Teas</a>", index)
             Assert.Contains(css, index)
+            Assert.Contains("<a href=""https://blog.example/"">Blog</a>", index)
+            Assert.Contains("<loc>https://tea.example/index.html</loc>", IO.File.ReadAllText(web & "sitemap.xml"))
             For Each name As String In {"cart.htm", "checkout.htm", "search.htm", "about.htm", "products.js", "common\sfcart.js",
                                         "images\screenshot.jpg", "sitemap.xml", "rss2.xml", "Tea Shop.SF4"}
                 Assert.True(IO.File.Exists(web & name), name)

@@ -287,6 +287,7 @@ Public Class ShopsTests
         Dim zip As New ZipFile(StartupFolder & "\backup\" & rooted & ".SF4", 4, FileMode.CreateNew)
         zip.Add(loose)
         zip.Close()
+        IO.File.Copy(StartupFolder & "\backup\" & rooted & ".SF4", Path.GetTempPath & rooted & ".SF4")
         Dim form As ShopForm = OpenShopForm(file)
         Dim kept As String = Path.GetTempPath & Unique("kept") & ".SF4"
         Try
@@ -324,21 +325,24 @@ Public Class ShopsTests
             InSelector(form, Sub(sel)
                                  Answer(DialogResult.OK, Sub() sel.ButtonFromArchive.PerformClick(), Sub(d) PickFile(d, kept))
                                  Assert.EndsWith("|" & sd.GetName, "|" & Names(sel.listViewSelection))
-                                 ' A file that is no archive: the code's own notice, and the "Extracting" window closes.
+                                 ' A file that is no archive, and one whose entry has no backslash: the code's own notice, and the "Extracting" window closes.
                                  IO.File.WriteAllText(kept, "no zip")
-                                 Dim notice As String = ""
-                                 Modals(Sub() sel.ButtonFromArchive.PerformClick(), Sub(d) PickFile(d, kept),
-                                        Sub(m)
-                                            notice = m.Text
-                                            m.DialogResult = DialogResult.OK
-                                        End Sub)
-                                 Assert.Equal("Error", notice)
-                                 Assert.DoesNotContain(Application.OpenForms.OfType(Of Global.LorraVik.Dialogs.InfoForm), Function(i) i.Text = "Extracting")
+                                 For Each notShop As String In {kept, Path.GetTempPath & rooted & ".SF4"}
+                                     Dim notice As String = ""
+                                     Modals(Sub() sel.ButtonFromArchive.PerformClick(), Sub(d) PickFile(d, notShop),
+                                            Sub(m)
+                                                notice = m.Text
+                                                m.DialogResult = DialogResult.OK
+                                            End Sub)
+                                     Assert.Equal("Error", notice)
+                                     Assert.DoesNotContain(Application.OpenForms.OfType(Of Global.LorraVik.Dialogs.InfoForm), Function(i) i.Text = "Extracting")
+                                 Next
                              End Sub)
             Assert.Equal("Green Tea", Xml(prod, "/product/@name"))
             Assert.Contains("<shop>" & file & "</shop>", PersistShops())
         Finally
             IO.File.Delete(kept)
+            IO.File.Delete(Path.GetTempPath & rooted & ".SF4")
             CloseAll()
         End Try
     End Sub

@@ -68,10 +68,9 @@ Public Class VBKeyedList
 
     Public Sub Remove(ByVal key As Object) Implements IDictionary.Remove
 
-        ' For a key that is not present, the table is left unchanged. IndexOf then returns -1 and
-        ' RemoveAt throws ArgumentOutOfRangeException.
+        ' A key that is not present leaves both unchanged, as IDictionary.Remove requires.
         objectTable.Remove(key)
-        objectList.RemoveAt(Me.IndexOf(key))
+        If Me.IndexOf(key) > -1 Then objectList.RemoveAt(Me.IndexOf(key))
     End Sub
 
     Public Sub RemoveAt(ByVal idx As Integer) Implements IOrderedDictionary.RemoveAt
