@@ -70,7 +70,8 @@ Public Class VBKeyedList
 
         ' A key that is not present leaves both unchanged, as IDictionary.Remove requires.
         objectTable.Remove(key)
-        If Me.IndexOf(key) > -1 Then objectList.RemoveAt(Me.IndexOf(key))
+        Dim idx As Integer = Me.IndexOf(key)
+        If idx > -1 Then objectList.RemoveAt(idx)
     End Sub
 
     Public Sub RemoveAt(ByVal idx As Integer) Implements IOrderedDictionary.RemoveAt
